@@ -1,0 +1,4 @@
+Partial Public Class Scope_Chart
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,62 @@
+Partial Class Script
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Node_VelocityMove As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_VelocityMove As System.Windows.Forms.GroupBox
+    Friend WithEvents ChkBox_WaitForVelocity As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_D2 As System.Windows.Forms.Label
+    Friend WithEvents Label_A2 As System.Windows.Forms.Label
+    Friend WithEvents Label_V2 As System.Windows.Forms.Label
+    Friend WithEvents TBox_VModeDeceleration As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_VModeAcceleration As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_VModeVelocity As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Node_DirectVelocity As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_DirectVelocity As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_V3 As System.Windows.Forms.Label
+    Friend WithEvents TBox_DirectVelocity As System.Windows.Forms.TextBox
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Node_CurrentMove As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_CurrentMove As System.Windows.Forms.GroupBox
+    Friend WithEvents ChkBox_WaitForCurrent As System.Windows.Forms.CheckBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents TBox_CurrentRamp As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_Current As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Node_WaitMoveDone As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_WaitMoveDone As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_TimeOutUnit As System.Windows.Forms.Label
+    Friend WithEvents Combo_WMDLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_JumpTo As System.Windows.Forms.Label
+    Private WithEvents TBox_WaitMoveDone As System.Windows.Forms.TextBox
+    Friend WithEvents Label_WaitTimeOit As System.Windows.Forms.Label
+    Friend WithEvents ChkBox_WaitTimeOut As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBox_WaitMotionAbort As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_WaitMoveDone As System.Windows.Forms.Label
+    Friend WithEvents Node_WaitPosition As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_WaitForPosition As System.Windows.Forms.GroupBox
+    Friend WithEvents Combo_WPJLab As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_WaitPosTOutUnit As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_WaitPosMoreLess As System.Windows.Forms.ComboBox
+    Friend WithEvents TBox_WaitPosTimeOut As System.Windows.Forms.TextBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label_WaitPosJumpSpt As System.Windows.Forms.Label
+    Friend WithEvents Label_WaitPosTOut As System.Windows.Forms.Label
+    Friend WithEvents Label_P2 As System.Windows.Forms.Label
+    Friend WithEvents ChkBox_WaitPosTimeOut As System.Windows.Forms.CheckBox
+    Friend WithEvents TBox_WaitPosPosition As System.Windows.Forms.TextBox
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Node_WaitDelayTime As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_WaitDelayTmie As System.Windows.Forms.GroupBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents TBox_WaitTime As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class Script
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Node_PositionLimit As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_PositionLimit As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_P4 As System.Windows.Forms.Label
+    Friend WithEvents Label_P3 As System.Windows.Forms.Label
+    Friend WithEvents TBox_PosLimitMin As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_PosLimitMax As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Node_VelocityLimit As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_VelocityLimit As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_V4 As System.Windows.Forms.Label
+    Friend WithEvents TBox_VelocityLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Node_CurrentLimit As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_CurrentLimit As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents TBox_CurrCntLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TBox_CurrI2TLimit As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_CurrPeakLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Node_MotorOn As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_MotorOn As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MotorOn As System.Windows.Forms.ComboBox
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Node_Home As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_Home As System.Windows.Forms.GroupBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents TBox_HomeDelayTime As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_HomeCurrentLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents ChkBox_WaitHome As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_P5 As System.Windows.Forms.Label
+    Friend WithEvents TBox_HomeOffset As System.Windows.Forms.TextBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_HomeMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label_A3 As System.Windows.Forms.Label
+    Friend WithEvents Label_V6 As System.Windows.Forms.Label
+    Friend WithEvents Label_V5 As System.Windows.Forms.Label
+    Friend WithEvents TBox_HomeAccDec As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_HomeSlowVel As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_HomeFastVel As System.Windows.Forms.TextBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+End Class

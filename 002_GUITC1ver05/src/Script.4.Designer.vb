@@ -1,0 +1,56 @@
+Partial Class Script
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Node_DirectPosition As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_DirectPostion As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_P6 As System.Windows.Forms.Label
+    Friend WithEvents TBox_DirPosition As System.Windows.Forms.TextBox
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents Node_MotorOff As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_MotorOff As System.Windows.Forms.GroupBox
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Node_DirectTorque As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_DirectTorque As System.Windows.Forms.GroupBox
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents TBox_DirTorqIq As System.Windows.Forms.TextBox
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Node_DirectVoltage As System.Windows.Forms.TabPage
+    Friend WithEvents GBox_DirectVoltage As System.Windows.Forms.GroupBox
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents TBox_DirVoltVq As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_DirVoltVd As System.Windows.Forms.TextBox
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Node_Unconditional_Jump As System.Windows.Forms.TabPage
+    Friend WithEvents GBox_UncondJmp As System.Windows.Forms.GroupBox
+    Friend WithEvents Label108 As System.Windows.Forms.Label
+    Friend WithEvents Combo_UncJLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents Node_ForLoop_Jump As System.Windows.Forms.TabPage
+    Friend WithEvents GBox_ForLoop_Jump As System.Windows.Forms.GroupBox
+    Friend WithEvents Combo_ForJLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents TBox_ForLoopCntN As System.Windows.Forms.TextBox
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Node_Conditional_Jump_Int As System.Windows.Forms.TabPage
+    Friend WithEvents GBox_Conditional_JumpINT As System.Windows.Forms.GroupBox
+    Friend WithEvents Combo_CondJumpReg As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo_CondJumpLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents TBox_CondJumpVal As System.Windows.Forms.TextBox
+    Friend WithEvents Combo_CondJumpOpera As System.Windows.Forms.ComboBox
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Node_IfRegisterSet As System.Windows.Forms.TabPage
+    Friend WithEvents GBox_ConditionalRegisterSet As System.Windows.Forms.GroupBox
+    Friend WithEvents TBox_CondRegSetReg As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_CondRegSetIf As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_CondRegSetVal As System.Windows.Forms.TextBox
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class Script
+	Inherits System.Windows.Forms.Form
+
+	Friend WithEvents TBox_CondRegSetIfVal As System.Windows.Forms.TextBox
+	Friend WithEvents Combo_CondRegSetOpera As System.Windows.Forms.ComboBox
+	Friend WithEvents Label97 As System.Windows.Forms.Label
+	Friend WithEvents Label98 As System.Windows.Forms.Label
+	Friend WithEvents Label99 As System.Windows.Forms.Label
+	Friend WithEvents Label100 As System.Windows.Forms.Label
+	Friend WithEvents Node_Label As System.Windows.Forms.TabPage
+	Friend WithEvents GBox_Label As System.Windows.Forms.GroupBox
+	Friend WithEvents Label107 As System.Windows.Forms.Label
+	Friend WithEvents Label106 As System.Windows.Forms.Label
+	Friend WithEvents Label105 As System.Windows.Forms.Label
+	Friend WithEvents TBox_Label As System.Windows.Forms.TextBox
+	Friend WithEvents Node_IntMath As System.Windows.Forms.TabPage
+	Friend WithEvents GBox_IntMath As System.Windows.Forms.GroupBox
+	Friend WithEvents Combo_IMathResult As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_IMathOpd2 As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_IMathOperator As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_IMathOpd1 As System.Windows.Forms.ComboBox
+	Friend WithEvents Label110 As System.Windows.Forms.Label
+	Friend WithEvents Lab_IntOper2 As System.Windows.Forms.Label
+	Friend WithEvents Lab_IOperator As System.Windows.Forms.Label
+	Friend WithEvents Lab_IntOper1 As System.Windows.Forms.Label
+	Friend WithEvents Label73 As System.Windows.Forms.Label
+	Friend WithEvents Node_FloatMath As System.Windows.Forms.TabPage
+	Friend WithEvents GBox_FloatMath As System.Windows.Forms.GroupBox
+	Friend WithEvents Combo_FMathResult As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_FMathOpd2 As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_FMathOperator As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_FMathOpd1 As System.Windows.Forms.ComboBox
+	Friend WithEvents Label95 As System.Windows.Forms.Label
+	Friend WithEvents Lab_FOPer2 As System.Windows.Forms.Label
+	Friend WithEvents Label112 As System.Windows.Forms.Label
+	Friend WithEvents Label113 As System.Windows.Forms.Label
+	Friend WithEvents Label114 As System.Windows.Forms.Label
+	Friend WithEvents Node_Conditional_Jump_Float As System.Windows.Forms.TabPage
+	Friend WithEvents GBox_CondJpFloat As System.Windows.Forms.GroupBox
+	Friend WithEvents Combo_CondJpFloatReg As System.Windows.Forms.ComboBox
+	Friend WithEvents Combo_CondJpFloatLabel As System.Windows.Forms.ComboBox
+	Friend WithEvents Label115 As System.Windows.Forms.Label
+	Friend WithEvents TBox_CondJpFloatVal As System.Windows.Forms.TextBox
+	Friend WithEvents Combo_CondJpFloatOpera As System.Windows.Forms.ComboBox
+	Friend WithEvents Label116 As System.Windows.Forms.Label
+	Friend WithEvents Label117 As System.Windows.Forms.Label
+	Friend WithEvents Label118 As System.Windows.Forms.Label
+	Friend WithEvents Label119 As System.Windows.Forms.Label
+	Friend WithEvents Node_GetSetRegister As System.Windows.Forms.TabPage
+	Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+	Friend WithEvents Label_GSRegSetVal As System.Windows.Forms.Label
+	Friend WithEvents Label_GSRegSID As System.Windows.Forms.Label
+End Class

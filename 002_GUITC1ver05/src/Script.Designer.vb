@@ -1,0 +1,56 @@
+Partial Class Script
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer5 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox_Script As System.Windows.Forms.GroupBox
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TabControl_ScriptNumber As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents ListView_Step As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Friend WithEvents btnFunctionInsert As System.Windows.Forms.Button
+    Friend WithEvents btnFunctionAdd As System.Windows.Forms.Button
+    Friend WithEvents ToolStrip_ScriptControl As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbImport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSaveScript As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbNewScript As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbAddScript As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbDeleteScript As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbRun As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbPause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbStop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbStep As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSaveToRom As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbViewer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SplitContainer6 As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolStrip_StepEdit As System.Windows.Forms.ToolStrip
+    Friend WithEvents TBox_SptName As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents StripBtn_Delete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_Cut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_Copy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_Paste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_MoveUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_MoveDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_Undo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_CaclUndo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StripBtn_Memory As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents Node_PositionTracking As System.Windows.Forms.TabPage
+    Friend WithEvents GBx_PositionTrack As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TBox_PositionFollowTime As System.Windows.Forms.TextBox
+    Friend WithEvents TBox_PositionFollowWdw As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class WizardForValueChange
+    Inherits System.Windows.Forms.Form
+
+End Class
