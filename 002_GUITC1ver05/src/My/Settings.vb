@@ -1,0 +1,18 @@
+Namespace My
+
+    'This class allows you to handle specific events on the settings class:
+    ' The SettingsSaving event is raised before the setting values are saved.
+    Partial Friend NotInheritable Class MySettings
+
+        ''' <summary>
+        ''' Mono's settings provider writes a value only once it has been assigned (an untouched
+        ''' default is written empty, a collection changed in place is lost), so every value is
+        ''' assigned again before it is saved.
+        ''' </summary>
+        Private Sub MySettings_SettingsSaving(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each p As System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = Me(p.Name)
+            Next
+        End Sub
+    End Class
+End Namespace
