@@ -72,9 +72,9 @@ Partial Public Class CoggingCmp
 
         ' Length, velocity and acceleration are entered in user units and written in counts.
         ' Velocity and acceleration have a lower bound of one count expressed in user units.
-        TextBoxBinder(txtMoveLength, Sub() agent.Write(ComLib.ODList._3305476, CInt(ConvertUnit(txtMoveLength.Text, MotorProp.P, Unit.cnt))), True, True, Integer.MinValue, Integer.MaxValue, Nothing, "P", False)
-        TextBoxBinder(txtMoveVelocity, Sub() agent.Write(ComLib.ODList._3305477, CInt(ConvertUnit(txtMoveVelocity.Text, MotorProp.V, Unit.cnt))), False, True, 1 * CntToUnit_V, Integer.MaxValue, Nothing, "V", False)
-        TextBoxBinder(txtAcceleration, Sub() agent.Write(ComLib.ODList._3305478, CInt(ConvertUnit(txtAcceleration.Text, MotorProp.A, Unit.cnt))), False, True, 1 * CntToUnit_A, Integer.MaxValue, Nothing, "A", False)
+        TextBoxBinder(txtMoveLength, Sub() agent.Write(ComLib.ODList._3305476, CInt(txtMoveLength.Text * UnitToCnt_P)), True, True, Integer.MinValue, Integer.MaxValue, Nothing, "P", False)
+        TextBoxBinder(txtMoveVelocity, Sub() agent.Write(ComLib.ODList._3305477, CInt(txtMoveVelocity.Text * UnitToCnt_V)), False, True, 1 * CntToUnit_V, Integer.MaxValue, Nothing, "V", False)
+        TextBoxBinder(txtAcceleration, Sub() agent.Write(ComLib.ODList._3305478, CInt(txtAcceleration.Text * UnitToCnt_A)), False, True, 1 * CntToUnit_A, Integer.MaxValue, Nothing, "A", False)
 
         radioButtons(OrderNumber.None) = rbNone
         radioButtons(OrderNumber.Harmonic) = rbHarmonic
@@ -108,7 +108,7 @@ Partial Public Class CoggingCmp
         ComboBoxSelectedIndex(cbbOrderRange, 0) 'Set CboBoxOrder Range Keyboard to 16 order 
     End Sub
 
-    Private Sub CoggingCmp_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub CoggingCmp_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         ' While disconnected, none of the state below is reset.
         If agent.IsConnected = False Then Exit Sub
 

@@ -39,6 +39,14 @@ Partial Public Class CoggingCmp
     ''' </summary>
     Dim radioButtons(1) As RadioButton
     ''' <summary>
+    ''' Slot of each move-profile radio button in radioButtons. It equals the button's Tag, the
+    ''' profile value written to and read from the drive.
+    ''' </summary>
+    Private Enum OrderNumber
+        None = 0
+        Harmonic = 1
+    End Enum
+    ''' <summary>
     ''' Upper bound 2 gives three entries, the same count as the three Order/Amp/Phase/ShiftFactor
     ''' text box rows.
     ''' </summary>

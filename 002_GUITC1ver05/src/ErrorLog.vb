@@ -36,7 +36,7 @@ Public Class ErrorLog
         AddHandler readTimer.Elapsed, AddressOf readTimer_Elapsed
     End Sub
 
-    Private Sub ErrorLog_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub ErrorLog_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
         '關閉所有事件處理器
         RemoveHandler readTimer.Elapsed, AddressOf readTimer_Elapsed
         RemoveHandler ModuleErrorHandler.NewError, AddressOf NewErrorHandler

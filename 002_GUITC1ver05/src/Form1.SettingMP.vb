@@ -44,7 +44,7 @@ Partial Public Class SettingMP
         ' the box accepts 0 to 100.
         If ModuleReadOnlyData.Revisions.ControlFunction > 7 Then
             '** Control: Text Limit Command **'
-            ModuleTextBoxValidator.TextBoxBinder(txtCurrentLimtSectionValue, AddressOf txtCurrentLimtSectionValue_TextChanged, False, True, 0, 100, Nothing, "NaN", False)
+            ModuleTextBoxValidator.TextBoxBinder(txtCurrentLimtSectionValue, AddressOf setCurrentLimit, False, True, 0, 100, Nothing, "NaN", False)
             Dim CurrentLimitSectionTask As Task(Of Object) = ModuleDataReader.GetValueAsync(ObjectDictionary.CurrentLimitSectionValue)
             ' The read value is multiplied by 100 for display, so 0.25 shows as 25.
             ModuleCrossThreads.ControlText(txtCurrentLimtSectionValue, (Await CurrentLimitSectionTask) * 100)

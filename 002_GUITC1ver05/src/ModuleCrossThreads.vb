@@ -286,7 +286,7 @@ Module ModuleCrossThreads
         Next
     End Sub
 
-    Public Sub TextBoxsEnabled(ByRef sender As Object, ByVal flag As Boolean, ByVal excluding As Control())
+    Public Sub TextBoxsEnabled(ByRef sender As Object, ByVal flag As Boolean, ByVal ParamArray excluding As Control())
         ' excluding is required even when it is empty. An excluded control skips its whole
         ' subtree, but the starting control is never checked against the list.
         If excluding Is Nothing Then Throw New NullReferenceException
@@ -331,7 +331,7 @@ Module ModuleCrossThreads
         End If
     End Sub
 
-    Public Sub ComboBoxsEnabled(ByRef sender As Object, ByVal flag As Boolean, ByVal excluding As Control())
+    Public Sub ComboBoxsEnabled(ByRef sender As Object, ByVal flag As Boolean, ByVal ParamArray excluding As Control())
         If excluding Is Nothing Then Throw New NullReferenceException
         Dim con As Control = DirectCast(sender, Control)
         If TypeOf con Is ComboBox Then
@@ -763,7 +763,7 @@ Module ModuleCrossThreads
         End If
     End Sub
 
-    Public Sub DataGridViewAdd(ByVal dgv As DataGridView, ByVal row() As Object)
+    Public Sub DataGridViewAdd(ByVal dgv As DataGridView, ByVal ParamArray row() As Object)
         If dgv.InvokeRequired Then
             Try
                 dgv.Invoke(New Action(Of DataGridView, Object())(AddressOf DataGridViewAdd), dgv, row)

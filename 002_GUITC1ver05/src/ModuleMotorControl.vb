@@ -307,7 +307,7 @@ Public Module ModuleMotorControl
                                                       ' enable, and the sequence stops here.
                                                       If GetBit(status, 16) = False Then
                                                           RaiseEvent MotorOnStatus(MotorStatus.WaitExternalEnable.ToString)
-                                                          Return
+                                                          Exit Function
                                                       End If
                                                   End If
                                                   retry += 1

@@ -96,7 +96,7 @@ Partial Public Class Scope
                                             cbbCh7.SelectedIndex, cbbCh8.SelectedIndex}, _
                                             1 / CDbl(cbbSampleRate.Text) * 1000)   'Timing: ms
 
-            Task.Factory.StartNew(AddressOf lw)
+            Task.Factory.StartNew(AddressOf ChkHBData)
             tslScopeStatusValue.Text = "Recording"
         End If
         Scope_Ctrls_Enable(False)

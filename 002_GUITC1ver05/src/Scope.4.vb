@@ -346,8 +346,8 @@ Partial Public Class Scope
         For index As Int16 = 0 To Ch_List.Count - 1
             With Sel_Items(index)
                 If Sel_Index.Count = 0 Then .Ch_Index = 0 Else .Ch_Index = Sel_Index.Item(index)
-                .Ch_Name = HbDataSource.Item(Ch_List.Item(index))
-                .UnitType = ChTable.Item(GetChSrcIdx(Ch_List.Item(index))).UnitType
+                .Ch_Name = HbDataSource(Ch_List.Item(index))
+                .UnitType = ChTable(GetChSrcIdx(Ch_List.Item(index))).UnitType
                 .CntUnit = 1
             End With
         Next
@@ -574,7 +574,7 @@ Partial Public Class Scope
         If Not Me.Visible Then Exit Sub
         If Me.Disposing OrElse Me.IsDisposed Then Exit Sub
 
-        If GetBit(beat.STW, StatusWordBit._TargetReach) AndAlso Not PPmovingType = PPmoveType.Null Then
+        If GetBit(beat.STW, HB_STW.TargetReached) AndAlso Not PPmovingType = PPmoveType.Null Then
             ' With a dwell time the timer issues the next move. With zero dwell the move is sent
             ' straight from the heartbeat.
             If Not dwellTime = 0 AndAlso targetReach = targetReachType.WaitingReach Then
@@ -598,7 +598,7 @@ Partial Public Class Scope
                         End If
                 End Select
             End If
-        ElseIf GetBit(beat.STW, StatusWordBit._TargetReach) Then
+        ElseIf GetBit(beat.STW, HB_STW.TargetReached) Then
             PPmovingType = PPmoveType.Null
         End If
 

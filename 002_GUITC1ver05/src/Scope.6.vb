@@ -29,25 +29,25 @@ Partial Public Class Scope
       AddHandler Me.cbbChannels(i).SelectionChangeCommitted, AddressOf Me.cbbChannels_SelectionChangeCommitted
     Next
 
-    TextBoxBinder(Me.txtTriggerLevel1)
-    TextBoxBinder(Me.txtTriggerLevel2)
+    TextBoxBinder(Me.txtTriggerLevel1, Nothing, True, True, Single.MinValue, Single.MaxValue)
+    TextBoxBinder(Me.txtTriggerLevel2, Nothing, True, True, Single.MinValue, Single.MaxValue)
     TextBoxBinder(Me.txtDVTV, Nothing, True, True, ODList.Velocity.TargetVelocity)
-    TextBoxBinder(Me.txtDCTC, , AddressOf Me.txtDCTCComplete)
-    TextBoxBinder(Me.txtIdRefSoft, AddressOf Me.txtIdRefSoftComplete, True, True, ODList.Loop.IdRefSoft)
-    TextBoxBinder(Me.txtSCurveSmplTime, AddressOf Me.txtSCurveSmplTimeComplete, False, False, 0, 100)
-    TextBoxBinder(Me.txtPPVelocity, AddressOf Me.txtPPVelocityComplete, False, True, 1, Integer.MaxValue, , "V")
-    TextBoxBinder(Me.txtPPAcceleration, AddressOf Me.txtPPAccelerationComplete, False, True, 1, Integer.MaxValue, , "A")
-    TextBoxBinder(Me.txtPPDeceleration, AddressOf Me.txtPPDecelerationComplete, False, True, 1, Integer.MaxValue, , "A")
-    TextBoxBinder(Me.txtPP_AbsPosA, AddressOf Me.txtPP_AbsPosAComplete, Sub()
+    TextBoxBinder(Me.txtDCTC, Nothing, AddressOf Me.txtTCLimitRefresh)
+    TextBoxBinder(Me.txtIdRefSoft, AddressOf Me.txtIdRefSoft_LostFocus, True, True, ODList.Loop.IdRefSoft)
+    TextBoxBinder(Me.txtSCurveSmplTime, AddressOf Me.txtSCurveSmplTime_LostFocus, False, False, 0, 100)
+    TextBoxBinder(Me.txtPPVelocity, AddressOf Me.txtPPVelocity_LostFocus, False, True, 1, Integer.MaxValue, , "V")
+    TextBoxBinder(Me.txtPPAcceleration, AddressOf Me.txtPPAcceleration_LostFocus, False, True, 1, Integer.MaxValue, , "A")
+    TextBoxBinder(Me.txtPPDeceleration, AddressOf Me.txtPPDeceleration_LostFocus, False, True, 1, Integer.MaxValue, , "A")
+    TextBoxBinder(Me.txtPP_AbsPosA, AddressOf Me.txtPPAbsPosA_LostFocus, Sub()
                                                                       End Sub)
-    TextBoxBinder(Me.txtPP_AbsPosB, AddressOf Me.txtPP_AbsPosBComplete, Sub()
+    TextBoxBinder(Me.txtPP_AbsPosB, AddressOf Me.txtPPAbsPosB_LostFocus, Sub()
                                                                       End Sub)
-    TextBoxBinder(Me.txtPPDwellTime, AddressOf Me.txtPPDwellTimeComplete, False, False, 100, 65534)
-    TextBoxBinder(Me.txtTargetVelocity, , True, True, ODList.Velocity.TargetVelocity)
-    TextBoxBinder(Me.txtPVVelocity, AddressOf Me.txtPVVelocityComplete, False, True, 1, Integer.MaxValue, , "V")
-    TextBoxBinder(Me.txtPVAcceleration, AddressOf Me.txtPVAccelerationComplete, False, True, 1, Integer.MaxValue, , "A")
+    TextBoxBinder(Me.txtPPDwellTime, AddressOf Me.txtPPDwell_LostFocus, False, False, 100, 65534)
+    TextBoxBinder(Me.txtTargetVelocity, Nothing, True, True, ODList.Velocity.TargetVelocity)
+    TextBoxBinder(Me.txtPVVelocity, AddressOf Me.txtPVVelocity_LostFocus, False, True, 1, Integer.MaxValue, , "V")
+    TextBoxBinder(Me.txtPVAcceleration, AddressOf Me.txtPVAcceleration_LostFocus, False, True, 1, Integer.MaxValue, , "A")
     TextBoxBinder(Me.txtPVDeceleration, AddressOf Me.txtPVDecelerationComplete, False, True, 1, Integer.MaxValue, , "A")
-    TextBoxBinder(Me.txtTargetCurrent, , AddressOf Me.txtTargetCurrentComplete)
+    TextBoxBinder(Me.txtTargetCurrent, Nothing, AddressOf Me.txtTargetCurrentComplete)
     TextBoxBinder(Me.txtCurrentSlope, AddressOf Me.txtCurrentSlopeComplete, False, True, 0, Single.MaxValue)
     TextBoxBinder(Me.txtCurKp, AddressOf Me.txtCurKpComplete, False, True, ODList.Loop.KpId)
     TextBoxBinder(Me.txtCurKi, AddressOf Me.txtCurKiComplete, False, True, ODList.Loop.KiId)
@@ -136,9 +136,9 @@ Partial Public Class Scope
         ' Both values are divided by 1000 before multiplying, so the limit is their product in
         ' whole units. For example, CurCont 2000 and CurPeak 3000 give ±6.
         CurrentLimitTemp = .MD.CurCont / 1000 * .MD.CurPeak / 1000
-        TextBoxLimiter(.txtTargetCurrent, , , -1 * CurrentLimitTemp, CurrentLimitTemp)
+        TextBoxLimiter(.txtTargetCurrent, True, True, -1 * CurrentLimitTemp, CurrentLimitTemp)
       Else
-        TextBoxLimiter(.txtTargetCurrent, , , -OutputPeakCurrent, OutputPeakCurrent)
+        TextBoxLimiter(.txtTargetCurrent, True, True, -OutputPeakCurrent, OutputPeakCurrent)
       End If
     End With
   End Sub

@@ -69,11 +69,6 @@ Partial Public Class Scope
     Private Txt_TrigLvl() As TextBox
     Private MD As MotorData    '整合所有馬達資料  
 
-    ''' <summary>
-    ''' In a jagged array each row is its own array, so each gain set can have its own length. The
-    ''' field is Nothing until the outer and inner arrays are created.
-    ''' </summary>
-    Dim GainSet()() As Single
 
     Private txtTarget As TextBox
     Private Txt_VelPrfl As TextBox

@@ -171,9 +171,9 @@ Partial Public Class Scope_Chart
         ' Both Interval and LogTime were divided by 1000 above, so the ratio is unchanged. For
         ' example, LogTime 2000 and Interval 2 give 1000 samples.
         sampleCount = (P.Xaxis.LogTime / P.Xaxis.Interval)
-        ' A TimeBase one above TimeUnit.sec gives 1000, two above gives 1000000, and one below
+        ' A TimeBase one above T_Unit.s gives 1000, two above gives 1000000, and one below
         ' gives 0.001.
-        TimeFactor = (1000 ^ (Chart_P.Xaxis.TimeBase - TimeUnit.sec))
+        TimeFactor = (1000 ^ (Chart_P.Xaxis.TimeBase - T_Unit.s))
 
         Me.Invalidate()
         ' Removing first keeps exactly one PlotXY subscription. Without it, each call would add
@@ -360,8 +360,8 @@ Partial Public Class Scope_Chart
         Dim ChkYaxis As String = "ChkYaxis=" & chkYAutoScale.Checked & ","
         Dim Ymax As String = "Ymax=" & txtYMax.Text & ","
         Dim Ymin As String = "Ymin=" & txtYMin.Text & ","
-        Dim TBtop As String = "TBtop=" & tbTop.Value & ","
-        Dim TBbottom As String = "TBbottom=" & tbBottom.Value
+        Dim TBtop As String = "TBtop=" & Me.tbTop.Value & ","
+        Dim TBbottom As String = "TBbottom=" & Me.tbBottom.Value
 
         ' Keep each Chk key ahead of its limit keys. Set_GridParameter reads pairs in sequence and
         ' skips limits while auto-scale is checked.

@@ -341,7 +341,7 @@ Partial Public Class Scope_Chart
 
         ' This relies on the order of the unit-type values: types up to F_U come first, then types
         ' up to F_N. Any other type leaves the factor unchanged.
-        If CtrlPanel(intIndex).UnitType <= ControlPanel.Control_Type.Control_UnitListIndex.F_U Then
+        If CtrlPanel(intIndex).UnitType <= ModuleHeartBeat.UnitList.ACC Then
             If _ComboBox.SelectedIndex = 0 Then
                 Factor_Unit(intIndex) = 1
             Else
@@ -362,7 +362,7 @@ Partial Public Class Scope_Chart
                     Factor_Unit(intIndex) = CSng(1 * (CtrlPanel(intIndex).CntUnit * 1000000000 / CntPerMeter) * (1000 ^ (1 - _ComboBox.SelectedIndex)))
                 End If
             End If
-        ElseIf CtrlPanel(intIndex).UnitType <= ControlPanel.Control_Type.Control_UnitListIndex.F_N Then
+        ElseIf CtrlPanel(intIndex).UnitType <= ModuleHeartBeat.UnitList.Current Then
             Factor_Unit(intIndex) = (1 * CtrlPanel(intIndex).CntUnit * (1000 ^ (1 - _ComboBox.SelectedIndex)))
         End If
         scopeScaleChanged()
@@ -454,7 +454,7 @@ Partial Public Class Scope_Chart
             '1. 某組資料為空值，PASS
             '2. 是否有足夠的資料算FFT()? Data數量需為 2 的倍數
             '3. Y value 需要先減去average 
-            For Each data In FFTCtrl.ToArray
+            For Each data As FFTData_Type In FFTCtrl.ToArray
                 If IsNothing(data.Value) Then
                     _FFTData.Add(New ShowData_Type() With {.Freq = Nothing, .Abs = Nothing})
                     Continue For

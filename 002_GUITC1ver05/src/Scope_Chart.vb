@@ -102,11 +102,6 @@ Partial Public Class Scope_Chart
 
 #Region "Init"
 
-    ''' <summary>
-    ''' This is a jagged array, with each unit type its own String array, so rows may differ in
-    ''' length and each level is bounds-checked separately.
-    ''' </summary>
-    Private UnitTable()() As String ' Unit types 2D string arr created
 
 #End Region
 

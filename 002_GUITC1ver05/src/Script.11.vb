@@ -4,12 +4,6 @@ Partial Public Class Script
     Inherits System.Windows.Forms.Form
     Implements IActivate
 
-    ''' <summary>
-    ''' Number of IR and of FR registers. The validators accept IR1~IR32 and FR1~FR32, and
-    ''' REGCorrespond offsets FR numbers by this value. The branch cap in
-    ''' StripButton_AddScript_Click is also 32, written there as a literal.
-    ''' </summary>
-    Private Const SCRIPTNUM As Integer = 32
 
     ''' <summary>
     ''' Returns "1" when the text starts with IR in any case, otherwise "0". The register number is

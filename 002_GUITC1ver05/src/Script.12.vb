@@ -15,10 +15,6 @@ Partial Public Class Script
     Inherits System.Windows.Forms.Form
     Implements IActivate
 
-    ''' <summary>
-    ''' This is the entry count requested when reading code back from flash.
-    ''' </summary>
-    Private Const SIZE_MACHCODEARR As Integer = 16 * 1024
 
     Private Sub StripButton_MoveDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StripBtn_MoveDown.Click
 

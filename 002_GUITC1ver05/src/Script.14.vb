@@ -14,12 +14,6 @@ Partial Public Class Script
     Inherits System.Windows.Forms.Form
     Implements IActivate
 
-    ''' <summary>
-    ''' Marks an empty breakpoint slot. bpList slots 1 to 7 hold either this value or a 0-based
-    ''' global step index from StepConvert2BP, and this value is also what clearAllBreakPoints
-    ''' writes to the controller.
-    ''' </summary>
-    Private Const BPNONACTIVE As Integer = 8192
 
     '=============== Sub Routines ======================
     Private Sub ListView_Step_SelectedIndexChanged(ByVal sender As Object, _

@@ -2,8 +2,6 @@ Imports GUI_TC1_ver_0_5.ModuleCrossThreads
 Partial Public Class Script
     Inherits System.Windows.Forms.Form
     Implements IActivate
-    Const TABFUNCNUM As Integer = 256               'Number of max programe steps in TC1.1
-    Const BPNONACTIVE As Integer = &H2000
 
 #Region "TabControol Script"
 

@@ -42,7 +42,7 @@ Partial Public Class Script
         ' below overwrites them. The undo record's Back_ values come from this copy, so it must
         ' stay ahead of the edits.
         TempStep.Func = PageEntity.arrayFunc(temp_int)
-        TempStep.JumpTO = PageEntity.TruePage.Item(temp_int).JumpTO
+        TempStep.JumpTO = PageEntity.TruePage(temp_int).JumpTO
         TempStep.Param1 = PageEntity.arrayParam(0 + temp_int * 8)
         TempStep.Param2 = PageEntity.arrayParam(1 + temp_int * 8)
         TempStep.Param3 = PageEntity.arrayParam(2 + temp_int * 8)
@@ -155,9 +155,9 @@ Partial Public Class Script
             TBox_WaitMoveDone.BackColor = Color.White
             ' The jump target is updated only when the line already has one. A line with an empty
             ' JumpTO keeps it empty and gets an empty slot 2, whatever the combo box shows.
-            If PageEntity.TruePage.Item(temp_int).JumpTO <> "" Then
+            If PageEntity.TruePage(temp_int).JumpTO <> "" Then
                 PageEntity.arrayParam(temp_int * 8 + 2) = Combo_WMDLabel.Text
-                PageEntity.TruePage.Item(temp_int).JumpTO = Combo_WMDLabel.Text
+                PageEntity.TruePage(temp_int).JumpTO = Combo_WMDLabel.Text
             Else
                 PageEntity.arrayParam(temp_int * 8 + 2) = ""
             End If
@@ -178,9 +178,9 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 3) = "1"
             ' Same rule as WaitMoveDone: a label is stored only if the line already has a jump
             ' target. Otherwise both slot 4 and JumpTO are cleared.
-            If PageEntity.TruePage.Item(temp_int).JumpTO <> "" Then
+            If PageEntity.TruePage(temp_int).JumpTO <> "" Then
                 PageEntity.arrayParam(temp_int * 8 + 4) = Combo_WPJLab.Text
-                PageEntity.TruePage.Item(temp_int).JumpTO = Combo_WPJLab.Text
+                PageEntity.TruePage(temp_int).JumpTO = Combo_WPJLab.Text
             Else
                 PageEntity.arrayParam(temp_int * 8 + 4) = ""
                 PageEntity.TruePage(temp_int).JumpTO = ""
@@ -267,7 +267,7 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 3) = Combo_UncJLabel.Text
             ' Unconditional jumps always take the chosen label as the line's jump target, even if
             ' the line had none before.
-            PageEntity.TruePage.Item(temp_int).JumpTO = Combo_UncJLabel.Text
+            PageEntity.TruePage(temp_int).JumpTO = Combo_UncJLabel.Text
         ElseIf PageEntity.arrayFunc(temp_int) = "ForLoop_Jump 5" And NumberGroup = 22 Then
             '*************************************************************************************************
             PageEntity.arrayParam(temp_int * 8 + 0) = "0" '"0"=Label
@@ -275,7 +275,7 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 2) = "0" '"0"= Min/Max = -256 ~ 256
             PageEntity.arrayParam(temp_int * 8 + 3) = "0" '"0"=Register, "1"=IR, "2"=FR
             PageEntity.arrayParam(temp_int * 8 + 4) = Combo_ForJLabel.Text '"Label String"
-            PageEntity.TruePage.Item(temp_int).JumpTO = Combo_ForJLabel.Text
+            PageEntity.TruePage(temp_int).JumpTO = Combo_ForJLabel.Text
             TBox_ForLoopCntN.BackColor = Color.White
         ElseIf PageEntity.arrayFunc(temp_int) = "Conditional_Jump_Int 6" And NumberGroup = 23 Then
             '*************************************************************************************************
@@ -287,7 +287,7 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 3) = IRCorrespond(TBox_CondJumpVal.Text)
             PageEntity.arrayParam(temp_int * 8 + 4) = Combo_CondJumpOpera.SelectedIndex.ToString 'Param(5) Is the Opera(Bool,<,<=,=....)
             PageEntity.arrayParam(temp_int * 8 + 5) = Combo_CondJumpLabel.Text
-            PageEntity.TruePage.Item(temp_int).JumpTO = Combo_CondJumpLabel.Text
+            PageEntity.TruePage(temp_int).JumpTO = Combo_CondJumpLabel.Text
             Combo_CondJumpReg.BackColor = Color.White
             TBox_CondJumpVal.BackColor = Color.White
         ElseIf PageEntity.arrayFunc(temp_int) = "IfRegisterSet 7" And NumberGroup = 24 Then
@@ -384,7 +384,7 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 3) = FRCorrespond(TBox_CondJpFloatVal.Text)
             PageEntity.arrayParam(temp_int * 8 + 4) = Combo_CondJpFloatOpera.SelectedIndex.ToString 'Param(5) Is the Opera(Bool,<,<=,=....)
             PageEntity.arrayParam(temp_int * 8 + 5) = Combo_CondJpFloatLabel.Text
-            PageEntity.TruePage.Item(temp_int).JumpTO = Combo_CondJpFloatLabel.Text
+            PageEntity.TruePage(temp_int).JumpTO = Combo_CondJpFloatLabel.Text
             Combo_CondJpFloatReg.BackColor = Color.White
             TBox_CondJpFloatVal.BackColor = Color.White
         ElseIf PageEntity.arrayFunc(temp_int) = "GetSetRegister 3" And NumberGroup = 29 Then
@@ -425,7 +425,7 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 1) = Cbo_IOJ_DINP.SelectedIndex.ToString
             PageEntity.arrayParam(temp_int * 8 + 2) = Cbo_IOJ_HL.SelectedIndex.ToString
             PageEntity.arrayParam(temp_int * 8 + 3) = Cbo_IOJ_Label.Text
-            PageEntity.TruePage.Item(temp_int).JumpTO = Cbo_IOJ_Label.Text
+            PageEntity.TruePage(temp_int).JumpTO = Cbo_IOJ_Label.Text
         End If
         '=====================================================================================================================
 

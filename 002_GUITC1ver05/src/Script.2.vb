@@ -89,7 +89,6 @@ Partial Public Class Script
 
     End Sub
     Private firstLoad As Boolean = True
-    Private Property Byte_Write As ScriptSendData = Nothing
     Private checkSaving As Boolean = False
 
 End Class

@@ -8,16 +8,6 @@ Imports System.ComponentModel
 Partial Public Class Script
     Inherits Form
 
-    ''' <summary>
-    ''' Value written to ScriptFaultAction when exiting the script is chosen. Ignore writes 1 and
-    ''' Pause writes 2.
-    ''' </summary>
-    Const BPNONACTIVE As Integer = &H2000
-    ''' <summary>
-    ''' Scales CurPeak into the current bounds used by Current_TxtChanged. For example, CurPeak 5000
-    ''' gives a range of -5 to 5.
-    ''' </summary>
-    Const mATOA As Single = 0.001F
 #Region "Object Variables"
 #End Region
 

@@ -118,7 +118,7 @@ Partial Public Class Script
 
         Call GetProgramFilecpcPath() ' Ham them vao
         Call GetMyDocumentcpcPath() ' Ham them vao
-        tsbProgramCreateVM.Enabled = False
+        tsbSaveToRom.Enabled = False
     End Sub
 
     ''' <summary>
@@ -289,7 +289,7 @@ Partial Public Class Script
     ''' </summary>
     ''' <remarks></remarks>
     '------------------------------------------------------------------------------------------------------------------------------
-    Private Sub Script_Deactivate() Handles Me.Deactivate
+    Private Sub Script_Deactivate() Handles MyBase.Deactivate
         ' All driver and data events are detached first. After this the form gets no further
         ' beats, dumps or progress.
         CheckForIllegalCrossThreadCalls = True
@@ -389,7 +389,7 @@ Partial Public Class Script
 
     'Add: To machineFile path
     Private Sub GetMyDocumentcpcPath()
-        machineCodePath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\talsalia\MachineBin.bin"
+        machineCodePath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\cpc\MachineBin.bin"
     End Sub
 
     ''' <summary>

@@ -18,12 +18,6 @@ Partial Public Class Script
 
 
     ' Below variables are private
-    Private Const SCRIPTNUM As Integer = 32
-    ''' <summary>
-    ''' 16 * 1024 - 12 = 16372 bytes. Both the code-only and the code-plus-source sizes must stay
-    ''' below this.
-    ''' </summary>
-    Private Const MAXMACHINECODESIZE As Integer = (16 * 1024) - 12
 
 #End Region
 

@@ -535,4 +535,19 @@ Public Class SettingAC
 
     End Sub
 
+    ''' <summary>
+    ''' The input filter is a first-order low-pass run once per PWM period; the device holds its
+    ''' coefficient 1 - e^(-2·π·f / PWMFrequency) scaled by 65536.
+    ''' </summary>
+    Private Function Cal_FilterCoeffee(ByVal freq As UInt32) As UInt32
+        Return CUInt(Math.Round((1 - Math.Exp(-2 * Math.PI * freq / PWMFrequency)) * 65536))
+    End Function
+
+    ''' <summary>
+    ''' The inverse of Cal_FilterCoeffee: the cut-off frequency in Hz of a stored coefficient.
+    ''' </summary>
+    Private Function Cal_FilterFreq(ByVal coeff As UInt32) As UInt32
+        Return CUInt(Math.Round(-Math.Log(1 - coeff / 65536) * PWMFrequency / (2 * Math.PI)))
+    End Function
+
 End Class

@@ -13,8 +13,8 @@ Partial Public Class SettingFeedback
     ''' The key maps to a pair of values. Add throws on a duplicate key, so every key listed in the
     ''' constructor must be unique.
     ''' </summary>
-    Private TAMAGAWAList As New Dictionary(Of UInt16, UInt32())
-    Private NikonList As New Dictionary(Of UInt16, UInt32())
+    Friend TAMAGAWAList As New Dictionary(Of UInt16, UInt32())
+    Friend NikonList As New Dictionary(Of UInt16, UInt32())
 
     Private ListSinCosPoints As New List(Of SinCosPoint)
     Private ListModifiedPoints As New List(Of SinCosPoint)
@@ -134,84 +134,84 @@ Partial Public Class SettingFeedback
     End Sub
 
     Private Sub SettingFeedback_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ModuleTextBoxValidator.TextBoxBinder(txtMotorEncoderResolution, Sub() check_1(),
-                                             Sub() SetMotorEncorderResolution(), True)
-        ModuleTextBoxValidator.TextBoxBinder(txtMotorPolePitch, Sub() check_2(),
-                                             Sub() SetMotorPolePitch(), True)
+        ModuleTextBoxValidator.TextBoxBinder(txtMotorEncoderResolution, Sub() txtResolution_Enter(),
+                                             Sub() txtMotorEncoderResolution_validating(), True)
+        ModuleTextBoxValidator.TextBoxBinder(txtMotorPolePitch, Sub() txtPolePitch_Validated(),
+                                             Sub() txtPolePitch_Validating(), True)
         ' The pattern requires a 0x or 0X prefix followed by one to eight hex digits, which limits
         ' the value to 32 bits.
-        ModuleTextBoxValidator.TextBoxBinder(txtOptionRegister, Sub() check_3(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtOptionRegister, Sub() txtOptionRegister_Validated(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtInterpolationFactor, Sub() check_11(), False, False, 4, UInt16.MaxValue, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtSineOffsetCompensation, Sub() check_12(), False, True, ODList.SinCosSineOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtCosineOffsetCompensation, Sub() check_13(), False, True, ODList.SinCosCosineOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtGainCompensation, Sub() check_14(), False, True, ODList.SinCosGainCompensation, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtPhaseCompensation, Sub() check_15(), False, True, ODList.SinCosPhaseCompensation, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtHysteresis, Sub() check_16(), False, True, ODList.SinCosHysteresis, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtInterpolationFactor, Sub() txtInterpolationFactor_TextChanged(), False, False, 4, UInt16.MaxValue, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtSineOffsetCompensation, Sub() txtSineOffsetCompensation_TextChanged(), False, True, ODList.SinCosSineOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtCosineOffsetCompensation, Sub() txtCosineOffsetCompensation_TextChanged(), False, True, ODList.SinCosCosineOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtGainCompensation, Sub() txtGainCompensation_TextChanged(), False, True, ODList.SinCosGainCompensation, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtPhaseCompensation, Sub() txtPhaseCompensation_TextChanged(), False, True, ODList.SinCosPhaseCompensation, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtHysteresis, Sub() txtHysteresis_TextChanged(), False, True, ODList.SinCosHysteresis, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtIPEFF, Sub() check_17(), False, False, 0, 255, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtFundCycCnt, Sub() txtFundCycCnt_check_1(),
-                                             Sub() txtFundCycCnt_setting_1(), False)
+        ModuleTextBoxValidator.TextBoxBinder(txtIPEFF, Sub() txtIPEFF_TextChanged(), False, False, 0, 255, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtFundCycCnt, Sub() txtInterpolationFactor_Validated(),
+                                             Sub() txtFundCycCnt_TextChanged(), False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtBissSTBitLen, Sub() check_18(), False, False, 8, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissMTBitLen, Sub() check_19(), False, False, 0, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissPosOffset, Sub() check_20(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissSTOffset, Sub() check_21(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissOptionReg, Sub() check_22(), False, False, ODList.BissOptionRegister, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissBusFreq, Sub() check_23(), False, False, ODList.BissBusFrequency, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissDelayBitLen, Sub() check_24(), False, False, ODList.BissDelayBitLength, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissCRCBitLen, Sub() check_25(), False, False, ODList.BissCrcBitLength, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissErrBitMask, Sub() check_26(), False, False, ODList.BissErrorBitMask, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtBissTimeoutprd, Sub() check_27(), False, False, ODList.BissTimeoutPeriod, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissSTBitLen, Sub() txtBissSTBitLen_TextChanged(), False, False, 8, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissMTBitLen, Sub() txtBissMTBitLen_TextChanged(), False, False, 0, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissPosOffset, Sub() txtBissPosOffset_TextChanged(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissSTOffset, Sub() txtBissSTOffset_TextChanged(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissOptionReg, Sub() txtBissOptionReg_TextChanged(), False, False, ODList.BissOptionRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissBusFreq, Sub() txtBissBusFreq_TextChanged(), False, False, ODList.BissBusFrequency, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissDelayBitLen, Sub() txtBissDelayBitLen_TextChanged(), False, False, ODList.BissDelayBitLength, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissCRCBitLen, Sub() txtBissCRCBitLen_TextChanged(), False, False, ODList.BissCrcBitLength, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissErrBitMask, Sub() txtBissErrBitMask_TextChanged(), False, False, ODList.BissErrorBitMask, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtBissTimeoutprd, Sub() txtBissTimeoutprd_TextChanged(), False, False, ODList.BissTimeoutPeriod, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtTWASTBitLen, Sub() check_28(), False, False, 8, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAMTBitLen, Sub() check_29(), False, False, 0, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAPosOffset, Sub() check_30(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTamagawaSTOffset, Sub() check_31(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAOptReg, Sub() check_32(), False, False, ODList.TamagawaOptionRegister, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAENID, Sub() check_33b(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAErrFlagMask, Sub() check_34(), False, False, ODList.TamagawaErrorFlagMask, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWACfgReg, Sub() check_35(), False, False, ODList.TamagawaConfigRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWASTBitLen, Sub() txtTWASTBitLen_TextChanged(), False, False, 8, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAMTBitLen, Sub() txtTWAMTBitLen_TextChanged(), False, False, 0, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAPosOffset, Sub() txtTWAPosOffset_TextChanged(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTamagawaSTOffset, Sub() txtTamagawaSTOffset_TextChanged(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAOptReg, Sub() txtTWAOptReg_TextChanged(), False, False, ODList.TamagawaOptionRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAENID, Sub() txtTWAENID_TextChanged(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAErrFlagMask, Sub() txtTWAErrFlagMask_TextChanged(), False, False, ODList.TamagawaErrorFlagMask, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWACfgReg, Sub() txtTWACfgReg_TextChanged(), False, False, ODList.TamagawaConfigRegister, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_STbitLen, Sub() check_36(), False, False, 8, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_MTbitLen, Sub() check_37(), False, False, 0, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_PosOffset, Sub() check_38(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDat_STOffset, Sub() check_39(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_OptionReg, Sub() check_40(), True, False, ODList.EnDatOptionRegister, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_BusFreq, Sub() check_41(), True, False, ODList.EnDatBusFrequency, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_DelayBitLen, Sub() check_42(), True, False, ODList.EnDatDelayBitLength, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_TimeoutPrd, Sub() check_43(), True, False, ODList.EnDatTimeoutPeriod, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_STbitLen, Sub() txtEnDAT_STbitLen_TextChanged(), False, False, 8, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_MTbitLen, Sub() txtEnDAT_MTbitLen_TextChanged(), False, False, 0, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_PosOffset, Sub() txtEnDAT_PosOffset_TextChanged(), True, False, ODList.AbsEncPositionOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDat_STOffset, Sub() txtEnDat_STOffset_TextChanged(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_OptionReg, Sub() txtEnDAT_OptionReg_TextChanged(), True, False, ODList.EnDatOptionRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_BusFreq, Sub() txtEnDAT_BusFreq_TextChanged(), True, False, ODList.EnDatBusFrequency, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_DelayBitLen, Sub() txtEnDAT_DelayBitLen_TextChanged(), True, False, ODList.EnDatDelayBitLength, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEnDAT_TimeoutPrd, Sub() txtEnDAT_TimeoutPrd_TextChanged(), True, False, ODList.EnDatTimeoutPeriod, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverOptionRegister, Sub() check_4(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverOptionRegister, Sub() txtResolverOptionRegister_TextChanged(), "^0[xX]{1}[0-9a-fA-F]{1,8}\b", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverInterpolationFactor, Sub() check_5(), False, False, 1, UInt32.MaxValue, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverSineOffsetCompensation, Sub() check_6(), True, True, ODList.SinCosSineOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverCosineOffsetCompensation, Sub() check_7(), True, True, ODList.SinCosCosineOffset, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverGainCompensation, Sub() check_8(), False, True, ODList.SinCosGainCompensation, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverPhaseCompensation, Sub() check_9(), False, True, ODList.SinCosPhaseCompensation, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverInterpolationFactor, Sub() txtResolverInterpolationFactor_TextChanged(), False, False, 1, UInt32.MaxValue, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverSineOffsetCompensation, Sub() txtResolverSineOffsetCompensation_TextChanged(), True, True, ODList.SinCosSineOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverCosineOffsetCompensation, Sub() txtResolverCosineOffsetCompensation_TextChanged(), True, True, ODList.SinCosCosineOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverGainCompensation, Sub() txtResolverGainCompensation_TextChanged(), False, True, ODList.SinCosGainCompensation, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverPhaseCompensation, Sub() txtResolverPhaseCompensation_TextChanged(), False, True, ODList.SinCosPhaseCompensation, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverClockPhase1, Sub() check_10(), False, False, 0, 99, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverHysteresis, Sub() check_16b(), False, True, ODList.SinCosHysteresis, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverFundCycCnt, Sub() txtResolverFundCycCnt_check_1(),
-                                             Sub() txtResolverFundCycCnt_setting_1(), False)
-        ModuleTextBoxValidator.TextBoxBinder(txtResolverClockPhase2, Sub() check_44(), False, False, 0, 99, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverClockPhase1, Sub() txtResolverClockPhase1_TextChanged(), False, False, 0, 99, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverHysteresis, Sub() txtResolverHysteresis_TextChanged(), False, True, ODList.SinCosHysteresis, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverFundCycCnt, Sub() UpdateResolverEncoderResolution(),
+                                             Sub() txtResolverFundCycCnt_TextChanged(), False)
+        ModuleTextBoxValidator.TextBoxBinder(txtResolverClockPhase2, Sub() txtResolverClockPhase2_TextChanged(), False, False, 0, 99, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonSTBitLen, Sub() check_45(), False, False, 6, 31, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonMTBitLen, Sub() check_46(), False, False, ODList.AbsEncMultiTurnBitLength, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonTimingStrap, Sub() check_47(), False, False, ODList.NikonTimingStrap, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonOptionReg, Sub() check_48(), True, False, ODList.NikonOptionRegister, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonErrBitMask, Sub() check_49(), False, False, ODList.NikonErrorBitMask, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonOTPLim, Sub() check_50(), True, True, ODList.NikonOtpLimit, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtNikonSTOffset, Sub() check_51(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonSTBitLen, Sub() txtNikonSTBitLen_TextChanged(), False, False, 6, 31, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonMTBitLen, Sub() txtNikonMTBitLen_TextChanged(), False, False, ODList.AbsEncMultiTurnBitLength, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonTimingStrap, Sub() txtNikonTimingStrap_TextChanged(), False, False, ODList.NikonTimingStrap, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonOptionReg, Sub() txtNikonOptionReg_TextChanged(), True, False, ODList.NikonOptionRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonErrBitMask, Sub() txtNikonErrBitMask_TextChanged(), False, False, ODList.NikonErrorBitMask, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonOTPLim, Sub() txtNikonOTPLim_TextChanged(), True, True, ODList.NikonOtpLimit, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtNikonSTOffset, Sub() txtNikonSTOffset_TextChanged(), True, False, ODList.AbsEncSingleTurnOffset, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitQuadPhsErr, Sub() check_52(), False, False, ODList.EventLimitQuadPhaseError, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitBusBusy, Sub() check_53(), False, False, ODList.EventLimitBusBusy, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitChkSum, Sub() check_54(), False, False, ODList.EventLimitChecksum, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitQuadPhsErr, Sub() txtEvtLimitQuadPhsErr_TextChanged(), False, False, ODList.EventLimitQuadPhaseError, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitBusBusy, Sub() txtEvtLimitBusBusy_TextChanged(), False, False, ODList.EventLimitBusBusy, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtEvtLimitChkSum, Sub() txtEvtLimitChkSum_TextChanged(), False, False, ODList.EventLimitChecksum, Nothing, "NaN", False)
 
-        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopOptionReg, Sub() check_60(), False, True, ODList.ServoLoopOptionRegister, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKp, Sub() check_61(), False, True, ODList.ServoLoopKp, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKi, Sub() check_62(), False, True, ODList.ServoLoopKi, Nothing, "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKd, Sub() check_63(), False, True, ODList.ServoLoopKd, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopOptionReg, Sub() txtServoLoopOptionReg_TextChanged(), False, True, ODList.ServoLoopOptionRegister, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKp, Sub() txtServoLoopKp_TextChanged(), False, True, ODList.ServoLoopKp, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKi, Sub() txtServoLoopKi_TextChanged(), False, True, ODList.ServoLoopKi, Nothing, "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtServoLoopKd, Sub() txtServoLoopKd_TextChanged(), False, True, ODList.ServoLoopKd, Nothing, "NaN", False)
 
         ModuleCrossThreads.tcHideTitle(tcEncIfo)
     End Sub

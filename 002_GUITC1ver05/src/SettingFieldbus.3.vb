@@ -237,7 +237,7 @@ Partial Public Class SettingFieldbus
     End Sub
     ' --------------- '
     Private Sub SettingFieldbus_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) _
-    Handles Me.Deactivate
+    Handles MyBase.Deactivate
         ' This releases any thread still waiting on the EDS transfer. Clearing isSaving stops
         ' agent_NewSegment from requesting more segments.
         saveEvent.Set()

@@ -9,6 +9,67 @@ Partial Public Class SettingFieldbus
         EtherCAT
     End Enum
 
+    ''' <summary>
+    ''' Bit lengths a PDO mapping entry holds in its low byte, as listed in bitLengthData.
+    ''' </summary>
+    Public Enum e_bitLength
+        bl00 = 0
+        bl08 = 8
+        bl16 = 16
+        bl32 = 32
+    End Enum
+
+    ''' <summary>
+    ''' Writes the node ID entered in txtPersistentNodeID; btnSaveNodeID then stores it.
+    ''' </summary>
+    Private Sub Save()
+        agent.Write(ODList.fieldbus_PersistentNodeID, txtPersistentNodeID.Text, False)
+    End Sub
+
+    ''' <summary>
+    ''' Calls back on a pool thread 100 ms later, so the click returns at once and the focus has
+    ''' settled on the pressed button.
+    ''' </summary>
+    Private Sub Sleep100BeforeCall(ByVal callback As Threading.WaitCallback, ByVal state As Object)
+        Threading.ThreadPool.QueueUserWorkItem(Sub(s As Object)
+                                                   Threading.Thread.Sleep(100)
+                                                   callback(s)
+                                               End Sub, state)
+    End Sub
+
+    ''' <summary>
+    ''' Sends one mapping group while the waiting form is shown. Rx and Tx apply buttons pass the
+    ''' same buffer number; the pressed one holds the focus.
+    ''' </summary>
+    Private Sub btnApplyWaitingThread_Click(ByVal state As Object)
+        Dim buf As Integer = state
+        Dim isTx As Boolean = ActiveControl Is TxPDO(buf).applyButton
+        ShowWaiting(Me)
+        If isTx Then
+            clickWriteGroup(TxPDO, ODList.PDO_Mapping_Send0_Buf1, buf)
+        Else
+            clickWriteGroup(RxPDO, ODList.PDO_Mapping_Rec0_Buf1, buf)
+        End If
+        CloseWaiting(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Returns the step that reads an entry's edited boxes into its value; the group itself is
+    ''' sent by its apply button.
+    ''' </summary>
+    Private Function waitForEndOfUpdate(ByVal item As PDOMapping.ShowingTextboxes) As Action
+        Return AddressOf item.updateValue
+    End Function
+
+    ''' <summary>
+    ''' Takes the spaces out of the box being edited, which the hex conversion rejects, then calls.
+    ''' </summary>
+    Private Sub DeleteSpaceBeforeCall(ByVal callback As Action)
+        Dim txt As TextBox = TryCast(ActiveControl, TextBox)
+        If txt IsNot Nothing Then txt.Text = txt.Text.Replace(" ", "")
+        callback()
+    End Sub
+
     Private Sub HeartBeatHandler(ByVal data As ModuleHeartBeat.HbData)
         ' The save button stays off while the motor is on.
         Dim isMotorOn As Boolean = GetBit(data.STW, 2)       'bit2: MotorOn 

@@ -16,7 +16,7 @@ Public Class SettingInput
     Public Sub Initialize() Implements IActivate.Initialize
         dgvInput.Rows.Clear()
     End Sub
-    Private Sub SettingInput_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub SettingInput_Deactivate(sender As Object, e As System.EventArgs) Handles MyBase.Deactivate
         Timer1.Stop()
     End Sub
     ''' <summary>

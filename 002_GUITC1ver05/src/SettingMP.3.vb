@@ -151,39 +151,39 @@ Partial Public Class SettingMP
                                                 agent.Write(OD.PositionReachWindow, Me.txtPositionWindow.Text, False)
                                             End Sub, False, False, OD.PositionReachWindow, Nothing, "NaN", False)
 
-        TextBoxBinder(Me.txtPositionWindowTimeout, Sub() WritePositionWindowTimeout(), False, False, OD.PositionReachTimeout, Nothing, "NaN", False)
+        TextBoxBinder(Me.txtPositionWindowTimeout, Sub() setFollowErr(), False, False, OD.PositionReachTimeout, Nothing, "NaN", False)
 
         ' The following error window must be at least 1.
-        TextBoxBinder(Me.txtFollowingErrorWindow, Sub() WriteFollowingErrorWindow(), False, False, 1, UInteger.MaxValue, Nothing, "NaN", False)
+        TextBoxBinder(Me.txtFollowingErrorWindow, Sub() setATFollowErr(), False, False, 1, UInteger.MaxValue, Nothing, "NaN", False)
 
-        TextBoxBinder(Me.txtFollowingErrorWindowTimeout, Sub() WriteFollowingErrorWindowTimeout(), False, False, OD.PositionFollowingWindowTimeout, Nothing, "NaN", False)
+        TextBoxBinder(Me.txtFollowingErrorWindowTimeout, Sub() setATFollowErrTimeout(), False, False, OD.PositionFollowingWindowTimeout, Nothing, "NaN", False)
 #End Region
 
 #Region "Motor Stuck"
         ' The stuck current is entered as a percentage from 0 to 100.
-        TextBoxBinder(Me.txtCurrent, Sub() WriteStuckCurrent(), False, False, 0, 100, Nothing, "NaN", False)
+        TextBoxBinder(Me.txtCurrent, Sub() setCurr(), False, False, 0, 100, Nothing, "NaN", False)
 
-        TextBoxBinder(Me.txtVelocity, Sub() WriteStuckVelocity(), False, False, 0UI, UInteger.MaxValue, Nothing, "V", False)
+        TextBoxBinder(Me.txtVelocity, Sub() setVelo(), False, False, 0UI, UInteger.MaxValue, Nothing, "V", False)
 
-        TextBoxBinder(Me.txtPeriod, Sub() WriteStuckPeriod(), False, False, OD.OutputStuckTimeout, Nothing, "NaN", False)
+        TextBoxBinder(Me.txtPeriod, Sub() setPeriod(), False, False, OD.OutputStuckTimeout, Nothing, "NaN", False)
 #End Region
 
 #Region "Power Stage"
         'Product Voltage protection Limits
-        TextBoxBinder(Me.txtTripVoltageHigh, Sub() WriteTripVoltageHigh(), Sub() LimitTripVoltageHigh(), True)
+        TextBoxBinder(Me.txtTripVoltageHigh, Sub() setVoltageHigh(), Sub() limitVoltageHigh(), True)
 
-        TextBoxBinder(Me.txtTripVoltageLow, Sub() WriteTripVoltageLow(), Sub() LimitTripVoltageLow(), True)
+        TextBoxBinder(Me.txtTripVoltageLow, Sub() setVoltageLow(), Sub() limitVoltageLow(), True)
 
-        TextBoxBinder(Me.txtReadyTime, Sub() WriteReadyTime(), Sub() LimitReadyTime(), True)
+        TextBoxBinder(Me.txtReadyTime, Sub() setReadyTime(), Sub() LimitReadyTime(), True)
 
         'Drive Temperature Protection Limits
-        TextBoxBinder(Me.txtOverFreqLel, Sub() WriteOverFreqLevel(), Sub() LimitOverFreqLevel(), True)
+        TextBoxBinder(Me.txtOverFreqLel, Sub() setOverFreqLevel(), Sub() LimitOverFreqLevel(), True)
 
-        TextBoxBinder(Me.txtUnderFreqLel, Sub() WriteUnderFreqLevel(), Sub() LimitUnderFreqLevel(), True)
+        TextBoxBinder(Me.txtUnderFreqLel, Sub() setUnderFreqLevel(), Sub() LimitUnderFreqLevel(), True)
 
-        TextBoxBinder(Me.txtOTPTripLvl, Sub() WriteOTPTripLevel(), Sub() LimitOTPTripLevel(), False)
+        TextBoxBinder(Me.txtOTPTripLvl, Sub() setOtpTripLevel(), Sub() LimitOTPTripLevel(), False)
 
-        TextBoxBinder(Me.txtOTPClearLvl, Sub() WriteOTPClearLevel(), Sub() LimitOTPClearLevel(), False)
+        TextBoxBinder(Me.txtOTPClearLvl, Sub() setOtpClearLevel(), Sub() LimitOTPClearLevel(), False)
 #End Region
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class SettingMP
         End If
     End Sub
 
-    Private Sub SettingMP_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub SettingMP_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
         ' When no drive is connected, the timer and the SavingToFlash subscription are left
         ' unchanged.
         If agent.IsConnected Then

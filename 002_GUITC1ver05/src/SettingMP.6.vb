@@ -81,8 +81,8 @@ Partial Public Class SettingMP
             ControlEnabled(txtRangeMin, True)
             ' The increase and decrease handlers are attached only when the range fields are
             ' editable.
-            TextBoxBinder(txtRangeMax, AddressOf IncreaseAngleMax, AddressOf DecreaseAngleMax, False)
-            TextBoxBinder(txtRangeMin, AddressOf IncreaseAngleMin, AddressOf DecreaseAngleMin, False)
+            TextBoxBinder(txtRangeMax, AddressOf setModMax, AddressOf limitModMax, False)
+            TextBoxBinder(txtRangeMin, AddressOf setModMin, AddressOf limitModMin, False)
         End If
     End Sub
 

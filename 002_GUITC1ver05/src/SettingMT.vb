@@ -41,7 +41,7 @@ Public Class SettingMT
     Public Sub Initialize() Implements IActivate.Initialize
 
     End Sub
-    Private Sub SettingMT_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub SettingMT_Deactivate(sender As Object, e As System.EventArgs) Handles MyBase.Deactivate
         If agent.IsConnected Then
             motorOperationTimer.Stop()
             ' Activated removes "Rotary type" and this puts it back, both only when

@@ -2,6 +2,33 @@ Imports Microsoft.VisualBasic.ControlChars
 
 Partial Public Class SettingMotorData
     Inherits System.Windows.Forms.Form
+    Implements IActivate
+
+    ''' <summary>
+    ''' Set by the Wizard when its Previous button returns to this first step.
+    ''' </summary>
+    Public WizardPreviousBackHere As Boolean = False
+
+    ''' <summary>
+    ''' Reloads the motor list, also after a language change or the Wizard's reload.
+    ''' </summary>
+    Public Sub ReActivate() Implements IActivate.ReActivate
+        generateContent()
+    End Sub
+
+    Public Sub DeActivate() Implements IActivate.DeActivate
+    End Sub
+
+    Public Sub Initialize() Implements IActivate.Initialize
+        dgvMotor.Rows.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' SettingMotorData_DefineNewMotor calls this once the new motor is saved to UserDefine.xml.
+    ''' </summary>
+    Public Sub DefineDone()
+        generateContent()
+    End Sub
 
     Private Async Sub generateContent()
 

@@ -68,7 +68,7 @@ Public Class SettingPC
         End If
     End Sub
 
-    Private Sub SettingPC_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub SettingPC_Deactivate(sender As Object, e As System.EventArgs) Handles MyBase.Deactivate
 
     End Sub
 

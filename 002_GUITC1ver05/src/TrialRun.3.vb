@@ -100,38 +100,38 @@ Partial Public Class TrialRun
 
         TextBoxBinder(txtDVTV, Nothing, True, True, CType(&H60FF00, ODList), Nothing, True, False)
 
-        TextBoxBinder(txtDCTC, Nothing, AddressOf DCTC_Validate, False)
+        TextBoxBinder(txtDCTC, Nothing, AddressOf LimitDCTC, False)
 
-        TextBoxBinder(txtIdRefSoft, AddressOf IdRefSoft_Validate, True, True, CType(&H312200, ODList), Nothing, "NaN", False)
+        TextBoxBinder(txtIdRefSoft, AddressOf WriteIdRefSoft, True, True, CType(&H312200, ODList), Nothing, "NaN", False)
 
-        TextBoxBinder(txtPPSCS, AddressOf PPSCS_Validate, False, False, 0, 100, Nothing, "NaN", False)
+        TextBoxBinder(txtPPSCS, AddressOf WritePPSCS, False, False, 0, 100, Nothing, "NaN", False)
 
-        TextBoxBinder(txtPPTP, AddressOf PPTP_Validate, AddressOf UpdateCalTime, True)
-        TextBoxBinder(txtPPPV, AddressOf PPPV_Validate, AddressOf PPPV_Changed, True) ' v5.0 Vpps command push the limiter to its max value!
+        TextBoxBinder(txtPPTP, AddressOf UpdateCostingTimeRelative, AddressOf UpdateCalTime, True)
+        TextBoxBinder(txtPPPV, AddressOf WritePPPV, AddressOf LimitPPPVToMaxVelocity, True) ' v5.0 Vpps command push the limiter to its max value!
 
-        TextBoxBinder(txtPPPA, AddressOf PPPA_Validate, False, True, 1, Integer.MaxValue, Nothing, "A", False)
+        TextBoxBinder(txtPPPA, AddressOf WritePPPA, False, True, 1, Integer.MaxValue, Nothing, "A", False)
 
-        TextBoxBinder(txtPPPD, AddressOf PPPD_Validate, False, True, 1, Integer.MaxValue, Nothing, "A", False)
+        TextBoxBinder(txtPPPD, AddressOf WritePPPD, False, True, 1, Integer.MaxValue, Nothing, "A", False)
 
-        TextBoxBinder(txtPP_AbsPosA, AddressOf PosA_Validate, AddressOf UpdateCalTime, True)
-        TextBoxBinder(txtPP_AbsPosB, AddressOf PosB_Validate, AddressOf UpdateCalTime, True)
+        TextBoxBinder(txtPP_AbsPosA, AddressOf SetTargetA, AddressOf UpdateCalTime, True)
+        TextBoxBinder(txtPP_AbsPosB, AddressOf SetTargetB, AddressOf UpdateCalTime, True)
 
-        TextBoxBinder(txtPPDwellTime, AddressOf PPDwellTime_Validate, False, False, 100, 65534, Nothing, True, False)
+        TextBoxBinder(txtPPDwellTime, AddressOf SetDwellTime, False, False, 100, 65534, Nothing, True, False)
       
         TextBoxBinder(txtPVTV, Nothing, True, True, CType(&H60FF00, ODList), Nothing, True, False)
-        TextBoxBinder(txtPVPA, AddressOf PVPA_Validate, False, True, 1, Integer.MaxValue, Nothing, "A", False)
-        TextBoxBinder(txtPVPD, AddressOf PVPD_Validate, False, True, 1, Integer.MaxValue, Nothing, "A", False)
+        TextBoxBinder(txtPVPA, AddressOf WritePVPA, False, True, 1, Integer.MaxValue, Nothing, "A", False)
+        TextBoxBinder(txtPVPD, AddressOf WritePVPD, False, True, 1, Integer.MaxValue, Nothing, "A", False)
 
-        TextBoxBinder(txtPCTC, Nothing, AddressOf PCTC_Validate, False)
+        TextBoxBinder(txtPCTC, Nothing, AddressOf LimitPCTC, False)
 
-        TextBoxBinder(txtPCCS, AddressOf PCCS_Validate, False, True, ">0", CDbl(Single.MaxValue), Nothing, "NaN", False)
+        TextBoxBinder(txtPCCS, AddressOf WritePCCS, False, True, ">0", CDbl(Single.MaxValue), Nothing, "NaN", False)
 
-        TextBoxBinder(txtCycles, Nothing, AddressOf Cycles_Validate, False)
-        TextBoxBinder(txtDistan, Nothing, AddressOf Distan_Validate, False)
-        TextBoxBinder(txtShiftTimes, Nothing, AddressOf ShiftTimes_Validate, False)
-        TextBoxBinder(txtOffset, Nothing, AddressOf Offset_Validate, False)
+        TextBoxBinder(txtCycles, Nothing, AddressOf LimitCycles, False)
+        TextBoxBinder(txtDistan, Nothing, AddressOf LimitDistan, False)
+        TextBoxBinder(txtShiftTimes, Nothing, AddressOf LimitShiftTimes, False)
+        TextBoxBinder(txtOffset, Nothing, AddressOf LimitOffset, False)
 
-        TextBoxBinder(txtWTime, AddressOf WTime_Validate, False, False, 2000, 10000, Nothing, "NaN", False)
+        TextBoxBinder(txtWTime, AddressOf SetWaitTimeInterval, False, False, 2000, 10000, Nothing, "NaN", False)
 
 
         ' The handler is removed before it is added, so a repeated Load never subscribes twice.
@@ -144,8 +144,8 @@ Partial Public Class TrialRun
         ' Tag is an Integer set in TrialRun_Load.
         Dim id As Integer = cbb.Tag
         ' All eight selections are sent on every change, not only the one that changed.
-        SetHbChannels(cbbCh1.SelectedIndex, cbbCh2.SelectedIndex, cbbCh3.SelectedIndex, cbbCh4.SelectedIndex, _
-                       cbbCh5.SelectedIndex, cbbCh6.SelectedIndex, cbbCh7.SelectedIndex, cbbCh8.SelectedIndex)
+        SetHbChannels({cbbCh1.SelectedIndex, cbbCh2.SelectedIndex, cbbCh3.SelectedIndex, cbbCh4.SelectedIndex, _
+                       cbbCh5.SelectedIndex, cbbCh6.SelectedIndex, cbbCh7.SelectedIndex, cbbCh8.SelectedIndex})
         ' This mapping duplicates UpdateChannelUnit, so both must be kept in step.
         Select Case ChTable(GetChSrcIdx(ComboBoxSelectedIndex(ChannelBinds(id).ChCbb))).UnitType
             Case UnitList.Pos
@@ -327,7 +327,7 @@ Partial Public Class TrialRun
 #End Region
 
 
-    Private Sub TrialRun_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub TrialRun_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         ' When disconnected, nothing is unhooked, the dwell timer is left as is and StayTrialRun
         ' is not cleared.
         If Not agent.IsConnected Then Exit Sub

@@ -40,8 +40,6 @@ Partial Public Class TrialRun
     Private CurPeakF32 As Single
     Private CurContF32 As Single
 
-    Public calbr_Pow
-    Public calbr_Start
     Dim flag_Move As Boolean
     Dim flag_PauTime As Boolean
     Dim flag_4SecW As Boolean

@@ -352,6 +352,14 @@ Partial Public Class TrialRun
         CalCostingTime(Math.Abs(CDbl(txtPPTP.Text) * UnitToCnt_P))
     End Sub
 
+    ''' <summary>
+    ''' While a target box is being edited the shown time no longer fits its text, so "-" shows
+    ''' until Enter commits the entry and its write callback works the time out again.
+    ''' </summary>
+    Private Sub UpdateCalTime()
+        CalCostingTime(-1)
+    End Sub
+
     Private Sub WritePPPV()
         agent.Write(ComLib.ODList.ProfileVelocity, Fix(CDbl(txtPPPV.Text) * UnitToCnt_V), False)
         If lastPPmovingType = PPmoveType.Relative Then

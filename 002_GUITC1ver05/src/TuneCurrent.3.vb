@@ -17,19 +17,19 @@ Partial Public Class TuneCurrent
     Private Sub TuneCurrent_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cbbWaveType.SelectedIndex = 0
 
-        TextBoxBinder(txtCurKp, AddressOf tu, False, True, ODList.ADDR_314_D19_ANTI_WINDUP_CLAMPP_AX3, Nothing, "NaN", False)
-        TextBoxBinder(txtCurKi, AddressOf tw, False, True, ODList.ADDR_315_D19_ANTI_WINDUP_CLAMPN_AX3, Nothing, "NaN", False)
-        TextBoxBinder(txtCurKpRFF, AddressOf ty, False, True, ODList.ADDR_316_D19_DDROOP_REG_AX3, Nothing, "NaN", False)
-        TextBoxBinder(txtIFdbLPFCoeff, AddressOf ua, False, True, 0, 1, Nothing, "NaN", False)
-        TextBoxBinder(txtVDCLPFCoeff, AddressOf uc, False, True, ODList.ADDR60e0_Velocity_encoder_factor, Nothing, "NaN", False)
-        TextBoxBinder(txtVIn0LPFCoeff, AddressOf ue, False, True, ODList.ADDR60e1_Velocity_encoder_DP, Nothing, "NaN", False)
-        TextBoxBinder(txtVIn0Offset, AddressOf ug, False, True, ODList.ADDR60e2_Velocity_encoder_DN, Nothing, "NaN", False)
-        TextBoxBinder(txtVIn1LPFCoeff, AddressOf ui, False, True, ODList.ADDR60e3_Velocity_encoder_IP, Nothing, "NaN", False)
-        TextBoxBinder(txtVIn1Offset, AddressOf uk, False, True, ODList.ADDR60e4_Velocity_encoder_IN, Nothing, "NaN", False)
+        TextBoxBinder(txtCurKp, AddressOf txtCurKp_KeyPress, False, True, ODList.ADDR_314_D19_ANTI_WINDUP_CLAMPP_AX3, Nothing, "NaN", False)
+        TextBoxBinder(txtCurKi, AddressOf txtCurKi_KeyPress, False, True, ODList.ADDR_315_D19_ANTI_WINDUP_CLAMPN_AX3, Nothing, "NaN", False)
+        TextBoxBinder(txtCurKpRFF, AddressOf txtCurKpRFF_KeyPress, False, True, ODList.ADDR_316_D19_DDROOP_REG_AX3, Nothing, "NaN", False)
+        TextBoxBinder(txtIFdbLPFCoeff, AddressOf txtIFdbLPFCoeff_KeyPress, False, True, 0, 1, Nothing, "NaN", False)
+        TextBoxBinder(txtVDCLPFCoeff, AddressOf txtVDCLPFCoeff_KeyPress, False, True, ODList.ADDR60e0_Velocity_encoder_factor, Nothing, "NaN", False)
+        TextBoxBinder(txtVIn0LPFCoeff, AddressOf txtVIn0LPFCoeff_KeyPress, False, True, ODList.ADDR60e1_Velocity_encoder_DP, Nothing, "NaN", False)
+        TextBoxBinder(txtVIn0Offset, AddressOf txtVIn0Offset_KeyPress, False, True, ODList.ADDR60e2_Velocity_encoder_DN, Nothing, "NaN", False)
+        TextBoxBinder(txtVIn1LPFCoeff, AddressOf txtVIn1LPFCoeff_KeyPress, False, True, ODList.ADDR60e3_Velocity_encoder_IP, Nothing, "NaN", False)
+        TextBoxBinder(txtVIn1Offset, AddressOf txtVIn1Offset_KeyPress, False, True, ODList.ADDR60e4_Velocity_encoder_IN, Nothing, "NaN", False)
 
-        TextBoxBinder(txtDeadTimeMag, AddressOf un, AddressOf up, False)
-        TextBoxBinder(txtDeadTimeThrld, AddressOf ur, AddressOf uu, False)
-        TextBoxBinder(txtNLfactor, AddressOf uw, AddressOf uy, False)
+        TextBoxBinder(txtDeadTimeMag, AddressOf txtDeadTimeMag_KeyPress, AddressOf txtDeadTimeMag_TextChanged, False)
+        TextBoxBinder(txtDeadTimeThrld, AddressOf txtDeadTimeThrld_KeyPress, AddressOf txtDeadTimeThrld_TextChanged, False)
+        TextBoxBinder(txtNLfactor, AddressOf txtNLfactor_KeyPress, AddressOf txtNLfactor_TextChanged, False)
 
         ' These boxes have no callback; their text is read only when a task starts.
         TextBoxBinder(txtATTC, Nothing, False, False, 0, 100, Nothing, "NaN", False)
@@ -37,13 +37,13 @@ Partial Public Class TuneCurrent
         TextBoxBinder(txtFRTC, Nothing, False, False, 0, 100, Nothing, "NaN", False)
         TextBoxBinder(txtTRTC, Nothing, False, False, 0, 100, Nothing, "NaN", False)
 
-        TextBoxBinder(txtATFS, Nothing, AddressOf va, False)
-        TextBoxBinder(txtATFE, Nothing, AddressOf vc, False)
+        TextBoxBinder(txtATFS, Nothing, AddressOf txtATFS_TextChanged, False)
+        TextBoxBinder(txtATFE, Nothing, AddressOf txtATFE_TextChanged, False)
 
-        TextBoxBinder(txtFRFS, Nothing, AddressOf ve, False)
-        TextBoxBinder(txtFRFE, Nothing, AddressOf vg, False)
+        TextBoxBinder(txtFRFS, Nothing, AddressOf txtFRFS_TextChanged, False)
+        TextBoxBinder(txtFRFE, Nothing, AddressOf txtFRFE_TextChanged, False)
 
-        TextBoxBinder(txtTRFrequency, Nothing, AddressOf vi, False)
+        TextBoxBinder(txtTRFrequency, Nothing, AddressOf txtTRFrequency_TextChanged, False)
 
     End Sub
 #End Region
@@ -81,7 +81,7 @@ Partial Public Class TuneCurrent
         AddHandler ModuleTrace.Trace_D, AddressOf Trace_Trace_D
     End Sub
 
-    Private Sub TuneCurrent_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub TuneCurrent_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
         ' Any running tune, sweep or trace on the visible bottom tab is cancelled before the
         ' status handlers are detached.
         cancelWorking(tabControlSelectedTab(tcBottom))
@@ -188,7 +188,7 @@ Partial Public Class TuneCurrent
         atParam.AccLim = 0
 
         Call StartAutoTuneTask(atParam)
-        Task.Factory.StartNew(AddressOf startAnimation)
+        Task.Factory.StartNew(AddressOf enableBtnCancelTune)
         Main.CurrentRunningMode = Main.MotorRunningMode.CurrentTune
     End Sub
 
@@ -204,7 +204,7 @@ Partial Public Class TuneCurrent
         StopAutoTune(True)
         enableControls(True)
 
-        Task.Factory.StartNew(AddressOf stopAnimation)
+        Task.Factory.StartNew(AddressOf enableBtnStartTuen)
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
 
@@ -244,7 +244,7 @@ Partial Public Class TuneCurrent
         bodeParam.SmplCntMax = CUShort(tbFR.Value)
 
         Call StartBodePlotTask(bodeParam)
-        Task.Factory.StartNew(AddressOf startAnimation)
+        Task.Factory.StartNew(AddressOf enableBtnCancelBodePlot)
         Main.CurrentRunningMode = Main.MotorRunningMode.CurrentBode
     End Sub
 
@@ -260,7 +260,7 @@ Partial Public Class TuneCurrent
         StopBodePlot()
         enableControls(True)
 
-        Task.Factory.StartNew(AddressOf stopAnimation)
+        Task.Factory.StartNew(AddressOf enableBtnStartBodePlot)
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
 #End Region
@@ -283,7 +283,7 @@ Partial Public Class TuneCurrent
         Stop_Trace()
         enableControls(True)
 
-        Task.Factory.StartNew(AddressOf stopAnimation)
+        Task.Factory.StartNew(AddressOf enableBtnStartTrace)
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
 

@@ -281,7 +281,7 @@ Partial Public Class TuneCurrent
     ''' button. The five functions below follow the same pattern.
     ''' </summary>
     Private Async Function enableBtnCancelTune() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
             Sub()
                 Thread.Sleep(1000)
                 Interlocked.Exchange(HitRecover, False)
@@ -291,7 +291,7 @@ Partial Public Class TuneCurrent
     End Function
 
     Private Async Function enableBtnStartTuen() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
             Sub()
                 Thread.Sleep(1000)
                 Interlocked.Exchange(HitRecover, False)
@@ -301,7 +301,7 @@ Partial Public Class TuneCurrent
     End Function
 
     Private Async Function enableBtnCancelBodePlot() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
            Sub()
                Thread.Sleep(1000)
                Interlocked.Exchange(HitRecover, False)
@@ -311,7 +311,7 @@ Partial Public Class TuneCurrent
     End Function
 
     Private Async Function enableBtnStartBodePlot() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
             Sub()
                 Thread.Sleep(1000)
                 Interlocked.Exchange(HitRecover, False)
@@ -321,7 +321,7 @@ Partial Public Class TuneCurrent
     End Function
 
     Private Async Function enableBtnCancelTrace() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
            Sub()
                Thread.Sleep(1000)
                Interlocked.Exchange(HitRecover, False)
@@ -331,7 +331,7 @@ Partial Public Class TuneCurrent
     End Function
 
     Private Async Function enableBtnStartTrace() As Task
-        Dim t = TaskEx.Run(
+        Dim t = Task.Run(
            Sub()
                Thread.Sleep(1000)
                Interlocked.Exchange(HitRecover, False)

@@ -106,8 +106,8 @@ Partial Public Class TuneCurrent
             pbTR.ColorBarBorder = Color.Blue
 
             ModuleCrossThreads.ControlVisible(Chart3, False)
-            ' The trace is collected off the UI thread.
-            Task.Factory.StartNew(AddressOf traceThread)
+            ' The cancel button comes back after a second, off the UI thread.
+            Task.Factory.StartNew(AddressOf enableBtnCancelTrace)
             Main.CurrentRunningMode = Main.MotorRunningMode.CurrentTrace
         End If
 

@@ -42,7 +42,7 @@ Partial Public Class TuneCurrent
             '---read data
             ctrlBits = Await taskCtrlBits
             '---display data
-            CheckBoxChecked(chkDTC, GetBit(ctrlBits, CtrlBitIndex.dead_time_comp))
+            CheckBoxChecked(chkDTC, GetBit(ctrlBits, Lp_CtrlBits.DTCDEnable))
             ' On older revisions the on/off state comes from the control bit, so the amount fields
             ' are hidden.
             ControlVisible(tlpDeadTimeComp, False)

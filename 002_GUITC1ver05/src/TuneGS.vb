@@ -148,7 +148,7 @@ Public Class TuneGS
                                                                        End Sub, False, False, ComLib.ODList.GS_LevelHysteresis, Nothing, "NaN", False)
         chkVerticalMode.Visible = False
     End Sub
-    Private Sub TuneGS_Deactivate(sender As System.Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub TuneGS_Deactivate(sender As System.Object, e As System.EventArgs) Handles MyBase.Deactivate
         ' Stops heartbeat updates while the page is inactive, and TuneGS_Activated subscribes
         ' again.
         RemoveHandler ModuleHeartBeat.HeartBeat, AddressOf HeartBeatHandler

@@ -58,31 +58,32 @@ Partial Public Class TunePhase
             HallEdgeArray(i).initialize()
         Next
 
-        ' The order of these 18 boxes fixes the index that va(i) receives when the boxes are bound
-        ' below, so it must stay in step with that loop.
+        ' The order of these 18 boxes fixes the index that txtH_Array_MouseDoubleClick(i) receives
+        ' when the boxes are bound below, so it must stay in step with that loop.
         txtH_Array = New TextBox() {txtH11, txtH13, txtH31, txtH33, txtH32, txtH23, txtH22, txtH26, txtH62, txtH66, txtH64, txtH46, txtH44, txtH45, txtH54, txtH55, txtH51, txtH15}
         plotBuffer = currentContext.Allocate(pnlPlot.CreateGraphics(), pnlPlot.ClientRectangle)
 
         'AUTO PHASING
-        ModuleTextBoxValidator.TextBoxBinder(txtAutoPhaseTestCurrent, Nothing, , , 0, 100, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtAutoPhaseTestTime, Nothing, , , 1, 65535, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtCycleMargin, Nothing, , , 0, 100, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtThetaSweepVelocity, Nothing, , , 1, 100, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtAutoPhaseTestCurrent, Nothing, False, False, 0, 100, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtAutoPhaseTestTime, Nothing, False, False, 1, 65535, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtCycleMargin, Nothing, False, False, 0, 100, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtThetaSweepVelocity, Nothing, False, False, 1, 100, , "NaN", False)
         'Phase FInd Form
 
         'TW-A ABS ENCODER ST ZERO OFF SET
-        ModuleTextBoxValidator.TextBoxBinder(txtPhaseFindTestCurrent, Sub() vr(), False, False, 0, 100, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtPhaseFindTestTime, Sub() vt(), False, False, ComLib.ODList.TWM_P2P_TEST_TIME, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtTWAAbsEncSTZeroOffset, Sub() vv(), True, False, ComLib.ODList.TWA_ABS_ENC_ST_ZERO_OFF_SET, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtPhaseFindTestCurrent, Sub() txtPhaseFindTestCurrent_TextChanged(), False, False, 0, 100, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtPhaseFindTestTime, Sub() txtPhaseFindTestTime_TextChanged(), False, False, ComLib.ODList.TWM_P2P_TEST_TIME, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtTWAAbsEncSTZeroOffset, Sub() txtTWAAbsEncSTZeroOffset_TextChanged(), True, False, ComLib.ODList.TWA_ABS_ENC_ST_ZERO_OFF_SET, , "NaN", False)
 
         '實際比例
-        ModuleTextBoxValidator.TextBoxBinder(txtSinCosRatio, Sub() vx(), , , 1, 65535, , "NaN", False)
-        ModuleTextBoxValidator.TextBoxBinder(txtSinCosOffset, Sub() vz(), True, True, ComLib.ODList.TWM_SIN_COS_OFFSET_REAL, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtSinCosRatio, Sub() txtSinCosRatio_TextChanged(), False, False, 1, 65535, , "NaN", False)
+        ModuleTextBoxValidator.TextBoxBinder(txtSinCosOffset, Sub() txtSinCosOffset_TextChanged(), True, True, ComLib.ODList.TWM_SIN_COS_OFFSET_REAL, , "NaN", False)
 
         For i As Int32 = 0 To 17 Step 1
             ' Each edge angle is limited to 0 to 6.2831852, which is one turn in radians (about
-            ' 2π).
-            ModuleTextBoxValidator.TextBoxBinder(txtH_Array(i), Sub() va(i), , True, 0, 6.2831852, , "NaN", False)
+            ' 2π). Each callback keeps its own copy of the index, as the loop variable is shared.
+            Dim idx As Int32 = i
+            ModuleTextBoxValidator.TextBoxBinder(txtH_Array(i), Sub() txtH_Array_MouseDoubleClick(idx), False, True, 0, 6.2831852, , "NaN", False)
         Next
 
         ModuleCrossThreads.tcHideTitle(tcMode)
@@ -92,7 +93,7 @@ Partial Public Class TunePhase
 
     End Sub
 
-    Private Sub TunePhase_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub TunePhase_Deactivate(sender As Object, e As System.EventArgs) Handles MyBase.Deactivate
 
         ' The front control of each panel shows the running state. Starting sends the start button
         ' to the back, which puts the cancel button in front, and cancelling sends the cancel

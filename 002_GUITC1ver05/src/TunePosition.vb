@@ -98,7 +98,7 @@ Public Class TunePosition
                                                 End Sub, True)
     End Sub
 
-    Private Sub TunePosition_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
+    Private Sub TunePosition_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Deactivate
         ' The running trace is stopped before unsubscribing, so the mode is reset while the
         ' handlers still exist.
         cancelWorking(tpTimeResponse)

@@ -81,29 +81,29 @@ Partial Public Class TuneVelocity
         cbbWaveType.SelectedIndex = 0
 
 
-        TextBoxBinder(txtVelKpAI, AddressOf Process_OnceVelKpAI, False, True, ODList.VS_KP_AI_F, Nothing, "NaN", False)
-        TextBoxBinder(txtVelKpVI, AddressOf Process_OnceVelKpVI, False, True, ODList.VS_KP_VI_F, Nothing, "NaN", False)
-        TextBoxBinder(txtVelKp, AddressOf Process_OnceVelKp, False, True, ODList.VS_CF1_KP1_F, Nothing, "NaN", False)
-        TextBoxBinder(txtVelKi, AddressOf Process_OnceVelKi, False, True, ODList.VS_CF1_KI1_F, Nothing, "NaN", False)
-        TextBoxBinder(txt1stFrequency, AddressOf Process_Once1stFreq, False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
-        TextBoxBinder(txt2ndFrequency, AddressOf Process_Once2ndFreq, False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
-        TextBoxBinder(txt3rdFrequency, AddressOf Process_Once3rdFreq, False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
-        TextBoxBinder(txt1stDamping, AddressOf Process_Once1stDamping, AddressOf Focus_Once1stDamping, False)
-        TextBoxBinder(txt2ndDamping, AddressOf Process_Once2ndDamping, AddressOf Focus_Once2ndDamping, False)
-        TextBoxBinder(txt3rdDamping, AddressOf Process_Once3rdDamping, AddressOf Focus_Once3rdDamping, False)
-        TextBoxBinder(txt1stDepth, AddressOf Process_Once1stDepth, AddressOf Focus_Once1stDepth, False)
-        TextBoxBinder(txt2ndDepth, AddressOf Process_Once2ndDepth, AddressOf Focus_Once2ndDepth, False)
-        TextBoxBinder(txt3rdDepth, AddressOf Process_Once3rdDepth, AddressOf Focus_Once3rdDepth, False)
+        TextBoxBinder(txtVelKpAI, Sub() txtVelKpAI_TextChanged(Nothing, Nothing), False, True, ODList.VS_KP_AI_F, Nothing, "NaN", False)
+        TextBoxBinder(txtVelKpVI, Sub() txtVelKpVI_TextChanged(Nothing, Nothing), False, True, ODList.VS_KP_VI_F, Nothing, "NaN", False)
+        TextBoxBinder(txtVelKp, Sub() txtVelKp_TextChanged(Nothing, Nothing), False, True, ODList.VS_CF1_KP1_F, Nothing, "NaN", False)
+        TextBoxBinder(txtVelKi, Sub() txtVelKi_TextChanged(Nothing, Nothing), False, True, ODList.VS_CF1_KI1_F, Nothing, "NaN", False)
+        TextBoxBinder(txt1stFrequency, Sub() txtFilterFrequency_TextChanged1(Nothing, Nothing), False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
+        TextBoxBinder(txt2ndFrequency, Sub() txt2ndFrequency_TextChanged(Nothing, Nothing), False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
+        TextBoxBinder(txt3rdFrequency, Sub() txt3rdFrequency_TextChanged(Nothing, Nothing), False, True, ODList.VS_NF_Freq_F, Nothing, "NaN", False)
+        TextBoxBinder(txt1stDamping, Sub() txtFilterDamping1_TextChanged(Nothing, Nothing), Sub() txt1stDamping_LostFocus(Nothing, Nothing), False)
+        TextBoxBinder(txt2ndDamping, Sub() txtFilterDamping2_TextChanged(Nothing, Nothing), Sub() txt2ndDamping_LostFocus(Nothing, Nothing), False)
+        TextBoxBinder(txt3rdDamping, Sub() txtFilterDamping3_TextChanged(Nothing, Nothing), Sub() txt3rdDamping_LostFocus(Nothing, Nothing), False)
+        TextBoxBinder(txt1stDepth, Sub() txtFilterDepth1_TextChanged(Nothing, Nothing), Sub() txt1stDepth_LostFocus(Nothing, Nothing), False)
+        TextBoxBinder(txt2ndDepth, Sub() txtFilterDepth2_TextChanged(Nothing, Nothing), Sub() txt2ndDepth_LostFocus(Nothing, Nothing), False)
+        TextBoxBinder(txt3rdDepth, Sub() txtFilterDepth3_TextChanged(Nothing, Nothing), Sub() txt3rdDepth_LostFocus(Nothing, Nothing), False)
 
-        TextBoxBinder(txtDistanceLimit, Nothing, AddressOf Focus_OnceDistanceLimit, True)
-        TextBoxBinder(txtATVelocityLimit, Nothing, AddressOf Focus_OnceATVelocityLimit, True)
-        TextBoxBinder(txtAccelerationLimit, Nothing, AddressOf Focus_OnceAccelerationLimit, True)
-        TextBoxBinder(txtTestVelocity, AddressOf Process_OnceTestVelocity, AddressOf Focus_OnceTestVelocity, True)
-        TextBoxBinder(txtFrequencyStart, Nothing, AddressOf Focus_OnceFrequencyStart, True)
-        TextBoxBinder(txtFrequencyEnd, Nothing, AddressOf Focus_OnceFrequencyEnd, True)
-        TextBoxBinder(txtTRVelocityLimit, AddressOf Process_OnceTRVelocityLimit, AddressOf Focus_OnceTRVelocityLimit, True)
-        TextBoxBinder(txtFrequency, Nothing, AddressOf Focus_OnceFrequency, True)
-        TextBoxBinder(txtGSFactor, AddressOf Process_OnceGSFactor, AddressOf Focus_OnceGSFactor, False)
+        TextBoxBinder(txtDistanceLimit, Nothing, Sub() txtDistanceLimit_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtATVelocityLimit, Nothing, Sub() txtATVelocityLimit_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtAccelerationLimit, Nothing, Sub() txtAccelerationLimit_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtTestVelocity, Sub() txtTestVelocity_TextChanged(Nothing, Nothing), Sub() txtTestVelocity_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtFrequencyStart, Nothing, Sub() txtFrequencyStart_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtFrequencyEnd, Nothing, Sub() txtFrequencyEnd_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtTRVelocityLimit, Sub() txtTRVelocityLimit_TextChanged(Nothing, Nothing), Sub() txtTRVelocityLimit_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtFrequency, Nothing, Sub() txtFrequency_LostFocus(Nothing, Nothing), True)
+        TextBoxBinder(txtGSFactor, Sub() txtGSFactor_TextChanged(Nothing, Nothing), Sub() txtGSFactor_LostFocus(Nothing, Nothing), False)
 
 
 
@@ -140,7 +140,7 @@ Partial Public Class TuneVelocity
 
     End Sub
 
-    Private Sub TuneVelocity_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub TuneVelocity_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
 
         ' Work on the selected bottom tab is cancelled before the status handlers are detached.
         cancelWorking(tabControlSelectedTab(tcBottom))
@@ -190,7 +190,7 @@ Partial Public Class TuneVelocity
         ' The tuning task starts first, and the motion task then runs on a pool thread.
         StartAutoTuneTask(para)
         'Motion correlated Task
-        Task.Factory.StartNew(AddressOf Control_AutoTune)
+        Task.Factory.StartNew(AddressOf RecoverATCancel)
 
         Main.CurrentRunningMode = Main.MotorRunningMode.VelocityTune
 
@@ -210,7 +210,7 @@ Partial Public Class TuneVelocity
 
         enableControls(True)
 
-        Task.Factory.StartNew(AddressOf Control_Manual)
+        Task.Factory.StartNew(AddressOf RecoverATStart)
 
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
@@ -327,7 +327,7 @@ Partial Public Class TuneVelocity
 
         StartBodePlotTask(para)
         'Motion correlated Task
-        Task.Factory.StartNew(AddressOf Control_Bodeplot)
+        Task.Factory.StartNew(AddressOf RecoverBPCancel)
         Main.CurrentRunningMode = Main.MotorRunningMode.VelocityBode
 
 
@@ -347,7 +347,7 @@ Partial Public Class TuneVelocity
         StopBodePlot()
         enableControls(True)
 
-        Task.Factory.StartNew(AddressOf Control_Manual)
+        Task.Factory.StartNew(AddressOf RecoverBPStart)
 
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
@@ -447,7 +447,7 @@ Partial Public Class TuneVelocity
 
         'Motion correlated Task
 
-        Task.Factory.StartNew(AddressOf Control_Trace)
+        Task.Factory.StartNew(AddressOf RecoverTraceCancel)
         Main.CurrentRunningMode = Main.MotorRunningMode.VelocityTrace
     End Sub
 

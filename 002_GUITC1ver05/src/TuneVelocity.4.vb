@@ -32,7 +32,7 @@ Partial Public Class TuneVelocity
 
         ' Recovery runs on a worker task so the UI thread is not blocked. The mode is set to Rest
         ' without waiting for it to finish.
-        Task.Factory.StartNew(Sub() RecoverCommandAfterStop(motorId, driveId))
+        Task.Factory.StartNew(AddressOf RecoverTraceStart)
         Main.CurrentRunningMode = Main.MotorRunningMode.Rest
     End Sub
 
@@ -118,7 +118,7 @@ Partial Public Class TuneVelocity
         Dim notchIndex As Integer = -1
         ' With the simulator off, or all three filters disabled, the old simulator points are only
         ' made transparent and nothing is recomputed.
-        If chkShowSimulator.Checked = False OrElse (ComboBoxSelectedIndex(Filter(0).Type) = ModuleTraceBodePlotBox.FilterType.Disable AndAlso ComboBoxSelectedIndex(Filter(1).Type) = ModuleTraceBodePlotBox.FilterType.Disable AndAlso ComboBoxSelectedIndex(Filter(2).Type) = ModuleTraceBodePlotBox.FilterType.Disable) Then
+        If chkShowSimulator.Checked = False OrElse (ComboBoxSelectedIndex(Filter(0).Type) = FilterTypeList.OFF AndAlso ComboBoxSelectedIndex(Filter(1).Type) = FilterTypeList.OFF AndAlso ComboBoxSelectedIndex(Filter(2).Type) = FilterTypeList.OFF) Then
             For Each p As DataPoint In Chart1.Series("Simulator").Points
                 p.Color = Color.Transparent
             Next
@@ -149,9 +149,9 @@ Partial Public Class TuneVelocity
             SimulatePhaseData(i).Clear()
 
             Select Case ComboBoxSelectedIndex(Filter(i).Type)
-                Case ModuleTraceBodePlotBox.FilterType.Disable
+                Case FilterTypeList.OFF
 
-                Case ModuleTraceBodePlotBox.FilterType.LowPass
+                Case FilterTypeList.LowPass
                     Dim phase As New List(Of Single)
 
                     'calculate db data
@@ -181,7 +181,7 @@ Partial Public Class TuneVelocity
                         End If
                     Next
 
-                Case ModuleTraceBodePlotBox.FilterType.Notch
+                Case FilterTypeList.Notch
 
                     'calculate db data
                     notchIndex = i
@@ -217,16 +217,16 @@ Partial Public Class TuneVelocity
             'sum
             For i As Integer = 0 To Filter.Count - 1
                 Select Case ComboBoxSelectedIndex(Filter(i).Type)
-                    Case ModuleTraceBodePlotBox.FilterType.Disable
+                    Case FilterTypeList.OFF
 
-                    Case ModuleTraceBodePlotBox.FilterType.LowPass
+                    Case FilterTypeList.LowPass
 
                         totalDb += SimulateDbData(i)(k)
                         ' Cascaded filters multiply, so their dB values and phases simply add.
                         ' Phase is converted from radians to degrees here.
                         totalAng += SimulatePhaseData(i)(k) * 180 / 3.1415926
 
-                    Case ModuleTraceBodePlotBox.FilterType.Notch
+                    Case FilterTypeList.Notch
 
                         totalDb += SimulateDbData(i)(k)
                         totalAng += SimulatePhaseData(i)(k) * 180 / 3.1415926
@@ -443,10 +443,10 @@ Partial Public Class TuneVelocity
         ' Leaves the handler when every filter is disabled. One enabled filter is enough to
         ' continue.
         For i As Integer = 0 To Filter.Count - 1
-            If Not Filter(i).Type.SelectedIndex = ModuleTraceBodePlotBox.FilterType.Disable Then
+            If Not Filter(i).Type.SelectedIndex = FilterTypeList.OFF Then
                 Exit For
             Else
-                If Filter(i).Type.SelectedIndex = ModuleTraceBodePlotBox.FilterType.Disable AndAlso (i = Filter.Count - 1) Then
+                If Filter(i).Type.SelectedIndex = FilterTypeList.OFF AndAlso (i = Filter.Count - 1) Then
                     Exit Sub
                 End If
             End If

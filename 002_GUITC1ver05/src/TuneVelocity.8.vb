@@ -29,7 +29,7 @@ Partial Public Class TuneVelocity
 #End Region
 
     Private Async Sub updateFilter()
-        tlpFilterDepth.ControlEnabled(IIf(Revisions.ControlLoop >= 5, True, False))
+        ControlEnabled(tlpFilterDepth, IIf(Revisions.ControlLoop >= 5, True, False))
         ready = False
         For i As Int32 = 0 To (Filter.Count - 1) Step 1
             ' All reads start before any await so they overlap. Flag, frequency and damping
@@ -47,20 +47,20 @@ Partial Public Class TuneVelocity
             ' Values 0 to 2 match FilterTypeList OFF, LowPass and Notch; any other value shows as
             ' OFF.
             If Flags < 3 Then
-                Filter(i).Type.ComboBoxSelectedIndex(Flags)
+                ComboBoxSelectedIndex(Filter(i).Type, Flags)
             Else
-                Filter(i).Type.ComboBoxSelectedIndex(0)
+                ComboBoxSelectedIndex(Filter(i).Type, 0)
             End If
 
-            Filter(i).Freq.ControlText(Await FreqTask)
-            Filter(i).Damping.ControlText(Await DampingTask)
+            ControlText(Filter(i).Freq, Await FreqTask)
+            ControlText(Filter(i).Damping, Await DampingTask)
 
             If Revisions.ControlLoop >= 5 Then
                 Dim Depth As Single = Await DepthTask
-                Filter(i).Depth.ControlText(Depth)
+                ControlText(Filter(i).Depth, Depth)
                 With Filter(i)
                     ' Depth applies only to a notch filter, so it is editable only then.
-                    .Depth.ControlEnabled(IIf(.Type.ComboBoxSelectedIndex = TuneVelocity.FilterTypeList.Notch, True, False))
+                    ControlEnabled(.Depth, IIf(ComboBoxSelectedIndex(.Type) = TuneVelocity.FilterTypeList.Notch, True, False))
                 End With
 
 
@@ -75,11 +75,11 @@ Partial Public Class TuneVelocity
         Dim tGSFactor = GetValueAsync(ODList.GAIN_SCHEDULING_FACTOR)
         Dim tCtrlBits = GetValueAsync(ODList.CTRLBITS_FILTERS)
 
-        txtGSFactor.ControlText(Await tGSFactor)
+        ControlText(txtGSFactor, Await tGSFactor)
 
         ctrlBits = Await tCtrlBits
         If (ctrlBits And (ControlBits.GAIN_SCHEDULING_UPPER Or ControlBits.GAIN_SCHEDULING_LOWER)) Then _
-        chkUseGainScheduling.CheckBoxChecked(IIf(ctrlBits And (ControlBits.GAIN_SCHEDULING_UPPER Or ControlBits.GAIN_SCHEDULING_LOWER), True, False))
+        CheckBoxChecked(chkUseGainScheduling, IIf(ctrlBits And (ControlBits.GAIN_SCHEDULING_UPPER Or ControlBits.GAIN_SCHEDULING_LOWER), True, False))
 
     End Sub
 

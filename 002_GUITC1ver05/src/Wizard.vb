@@ -415,7 +415,7 @@ Public Class Wizard
                         ControlEnabled(btnNext, False)
                     End If
 
-                Case ErrorCode_List.EC_CPC_ExcessTemperatureMotor
+                Case ErrorCode_List.EC_TALSALIA_ExcessTemperatureMotor
                     If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         If Not hl.Visible Then hl.Show(Main)
                         tlp = SettingMP.tlpOTP

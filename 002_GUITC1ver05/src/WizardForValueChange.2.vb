@@ -106,42 +106,42 @@ Partial Public Class WizardForValueChange
             ControlText(lbl_FB_ABZpolepitchUnit, "mm")
         End If
 
-        TextBoxBinder(txt_FB_ABZpolepitch, AddressOf ChangeFeedbackABZpolepitch, AddressOf NewResolutionSimulator)
-        TextBoxBinder(txt_FB_SinCosInterpolationFactor, AddressOf SetFeedBackSinCos_Interpolation,, , 4, 65535US)
-        TextBoxBinder(txt_FB_SinCosFundCycCnt, AddressOf SetFeedBackSinCos_FundamentalCycleCount, AddressOf SinCosNewResolutionUnit)
-        TextBoxBinder(txt_FB_SinCosResolution, AddressOf SetFeedBackSinCos_Resolution, AddressOf NewResolutionSimulator)
-        TextBoxBinder(txt_FB_BissSTBitLen, AddressOf SetFeedBackBiss_STBitLen_Simulator,, , 8, 31)
+        TextBoxBinder(txt_FB_ABZpolepitch, AddressOf ApplyABZPolepitch, AddressOf NewResolutionSimulator)
+        TextBoxBinder(txt_FB_SinCosInterpolationFactor, AddressOf UpdateSinCosResolutionByFactor, False, False, 4, 65535US)
+        TextBoxBinder(txt_FB_SinCosFundCycCnt, AddressOf UpdateSinCosResolutionByCycleCount, AddressOf LimitSinCosFundCycleCount)
+        TextBoxBinder(txt_FB_SinCosResolution, AddressOf ApplySinCosResolution, AddressOf NewResolutionSimulator)
+        TextBoxBinder(txt_FB_BissSTBitLen, AddressOf UpdateBissResolution, False, False, 8, 31)
         ' The empty lambda means the field is only range-checked, 0 to 31, and nothing runs when
         ' it changes.
         TextBoxBinder(txt_FB_BissMTBitLen, Sub()
-                                           End Sub,, , 0, 31)
-        TextBoxBinder(txt_FB_BissResolution, AddressOf SetFeedBackBiss_Resolution, AddressOf NewResolutionSimulator)
-        TextBoxBinder(txt_FB_TamagawaSTurnBitLen, AddressOf SetFeedbackTamagawaSTBitLen_Sim,, , 8, 31)
+                                           End Sub, False, False, 0, 31)
+        TextBoxBinder(txt_FB_BissResolution, AddressOf ApplyBissResolution, AddressOf NewResolutionSimulator)
+        TextBoxBinder(txt_FB_TamagawaSTurnBitLen, AddressOf UpdateTamagawaResolution, False, False, 8, 31)
         TextBoxBinder(txt_FB_TamagawaMTurnBitLen, Sub()
-                                                  End Sub, , , 0, 31)
+                                                  End Sub, False, False, 0, 31)
         ' Only a 0x or 0X prefix followed by 1 to 8 hex digits passes.
-        TextBoxBinder(txt_FB_TamagawaENID, AddressOf SetFeedBackTamagawa_ENID, "^0[xX]{1}[0-9a-fA-F]{1,8}\b")
+        TextBoxBinder(txt_FB_TamagawaENID, AddressOf ApplyTamagawaEncoderId, "^0[xX]{1}[0-9a-fA-F]{1,8}\b")
 
         If MotTyp = MotorType.Rotary Then
-            TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf SetFeedbackEnDatSTBitLen_Sim,, , 8, 31)
+            TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf UpdateEnDatResolution, False, False, 8, 31)
         Else
             ' Linear motors with EncoderFeedback revision above 6 use the extended simulator and
             ' allow up to 57 single-turn bits instead of 31.
             If Revisions.EncoderFeedback > 6 Then
-                TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf SetFeedbackEnDatSTBitLen_SimEx,, , 8, 57)
+                TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf RefreshEnDatResolution, False, False, 8, 57)
             Else
-                TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf SetFeedbackEnDatSTBitLen_Sim,, , 8, 31)
+                TextBoxBinder(txt_FB_EnDatSTurnBitLen, AddressOf RecalculateEnDatResolution, False, False, 8, 31)
             End If
         End If
 
         TextBoxBinder(txt_FB_EnDatMTurnBitLen, Sub()
-                                               End Sub,, , 0, 31)
-        TextBoxBinder(txt_FB_EnDatResolution, AddressOf SetFeedbackEnDat_Resolution, AddressOf NewResolutionSimulator)
-        TextBoxBinder(txt_FB_ResolverInterpolationFactor, AddressOf SetFeedBackResolver_interpolation,, , 1, UInt32.MaxValue)
-        TextBoxBinder(txt_FB_ResolverFundCycleCnt, AddressOf SetFeedBackResolver_FundamentalCycleCount, AddressOf ResolverNewResolutionUnit)
-        TextBoxBinder(txt_FB_NikonSTBitLen, AddressOf SetFeedbackSTBitLen_Sim,, , 8, 31)
+                                               End Sub, False, False, 0, 31)
+        TextBoxBinder(txt_FB_EnDatResolution, AddressOf ApplyEnDatResolution, AddressOf NewResolutionSimulator)
+        TextBoxBinder(txt_FB_ResolverInterpolationFactor, AddressOf UpdateResolverResolutionByFactor, False, False, 1, UInt32.MaxValue)
+        TextBoxBinder(txt_FB_ResolverFundCycleCnt, AddressOf UpdateResolverResolutionByCycleCount, AddressOf LimitResolverFundCycleCount)
+        TextBoxBinder(txt_FB_NikonSTBitLen, AddressOf UpdateNikonResolution, False, False, 8, 31)
         TextBoxBinder(txt_FB_NikonMTBitLen, Sub()
-                                            End Sub,, , ComLib.ODList.NikonMTBitLen)
+                                            End Sub, False, False, ComLib.ODList.NikonMTBitLen)
     End Sub
 
 
@@ -173,5 +173,13 @@ Partial Public Class WizardForValueChange
     Private Sub SetFeedbackNewResolution(ByVal str As String)
         ControlText(txt_FB_ShowNewResolution, str)
         ControlText(txt_FB_NewResolution, str)
+    End Sub
+
+    ''' <summary>
+    ''' The A/B resolution entered becomes the new resolution, and the page is recomputed from it.
+    ''' </summary>
+    Private Sub ChangeFeedbackNewResolution()
+        SetFeedbackNewResolution(txt_FB_ABZresolution.Text)
+        NewResolutionSimulator()
     End Sub
 End Class

@@ -59,12 +59,12 @@ Partial Public Class WizardForValueChange
     ''' </summary>
     Private Sub SetFeedbackDataChangedTextboxBinder()
         'lin
-        TextBoxBinder(txt_FB_NewResolution, Sub() FB_NewResolutionChanged(), Sub() SetFeedbackNewResolution(txt_FB_NewResolution.Text), False)
-        TextBoxBinder(txt_FB_NewPolepitch, Sub() FB_NewPolepitchChanged(), Sub() SetFeedbackNewPolepitch(txt_FB_NewPolepitch.Text), False)
+        TextBoxBinder(txt_FB_NewResolution, Sub() ApplyNewResolution(), Sub() SetFeedbackNewResolution(txt_FB_NewResolution.Text), False)
+        TextBoxBinder(txt_FB_NewPolepitch, Sub() ApplyNewPolepitch(), Sub() LimitNewPolepitch(), False)
         TextBoxBinder(txt_FB_NewModuloMax, Sub()
-                                           End Sub, Sub() SetFeedbackNewModuloMax(txt_FB_NewModuloMax.Text), False)
+                                           End Sub, Sub() LimitNewModuloMax(), False)
         TextBoxBinder(txt_FB_NewModuloMin, Sub()
-                                           End Sub, Sub() SetFeedbackNewModuloMin(txt_FB_NewModuloMin.Text), False)
+                                           End Sub, Sub() LimitNewModuloMin(), False)
 
         'pls
         TextBoxBinder(txt_FB_NewOverPosFaultLimit, Sub()
@@ -73,7 +73,7 @@ Partial Public Class WizardForValueChange
                                                     End Sub, True, True, -2147483638 * New_cntToUnitP, 2147483637 * New_cntToUnitP, Nothing, "NaN", False)
 
         'vel
-        TextBoxBinder(txt_FB_NewMotorRatedSpeed, Sub() FB_NewMotorRatedSpeedChanged(), Sub()
+        TextBoxBinder(txt_FB_NewMotorRatedSpeed, Sub() LimitNewProfileVelocityByRatedSpeed(), Sub()
                                                                                        End Sub, True)
         ' A nonzero over-velocity protect caps the rated speed. Zero or non-numeric text means no
         ' cap, so the limit falls back to Int32.MaxValue counts.
@@ -82,8 +82,8 @@ Partial Public Class WizardForValueChange
         Else
             TextBoxLimiter(txt_FB_NewMotorRatedSpeed, False, True, 1 * New_cntToUnitV, 2147483647 * New_cntToUnitV)
         End If
-        TextBoxBinder(txt_FB_NewOverVelocityProtect, Sub() FB_NewOverVelocityProtectChanged(), False, True, 0, 2147483647 * New_cntToUnitV, Nothing, "NaN", False)
-        TextBoxBinder(txt_FB_NewQuickStopDec, Sub() FB_NewQuickStopDecChanged(), False, True, 1 * New_cntToUnitA, 2147483647 * New_cntToUnitA, Nothing, "NaN", False)
+        TextBoxBinder(txt_FB_NewOverVelocityProtect, Sub() LimitNewMotorRatedSpeed(), False, True, 0, 2147483647 * New_cntToUnitV, Nothing, "NaN", False)
+        TextBoxBinder(txt_FB_NewQuickStopDec, Sub() LimitNewProfileAccDec(), False, True, 1 * New_cntToUnitA, 2147483647 * New_cntToUnitA, Nothing, "NaN", False)
 
         ' Stuck velocity allows zero and goes up to the UInt32 maximum, unlike the other
         ' velocities.
@@ -100,7 +100,7 @@ Partial Public Class WizardForValueChange
 
         'profile
         TextBoxBinder(txt_FB_NewProfileVelocity, Sub()
-                                                 End Sub, Sub() SetFeedbackNewProfileVelocity(txt_FB_NewProfileVelocity.Text), True)
+                                                 End Sub, Sub() LimitNewProfileVelocity(), True)
 
         ' Profile acc/dec are capped by the quick-stop decel text as it stands at bind time.
         ' Rescale re-applies the cap after quick-stop changes.
@@ -148,6 +148,118 @@ Partial Public Class WizardForValueChange
         ControlEnabled(gb_FB_top, True)
         ControlEnabled(pnl_FB_mid, False)
         ControlEnabled(pnl_FB_bottom, False)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the new resolution and pole pitch, the encoder parameters and the rescaled values in
+    ''' counts, then hides the page. Each rescaled write waits up to 50 ms for agent_WriteOK.
+    ''' </summary>
+    Private Async Sub btn_FB_Apply_Click(sender As Object, e As EventArgs) Handles btn_FB_Apply.Click
+        Dim selectedEncoder As String = ComboBoxGetItem(cbb_FB_EncoderType, ComboBoxSelectedIndex(cbb_FB_EncoderType))
+        ' A change of encoder type writes 0 to the interface control first, as the motor page does.
+        If txt_FB_OriEncoderType.Text <> selectedEncoder Then
+            agent.Write(ComLib.ODList.InterfaceControl1, 0, False)
+        End If
+        If Revisions.ControlFunction > 5 Then
+            Dim newResolutionValue As UInt32 = CUInt(txt_FB_NewResolution.Text)
+            ' Values above 2147483647 are written as Integer.MaxValue.
+            Dim resolutionCnt As Integer = IIf(newResolutionValue > 2147483647, Integer.MaxValue, newResolutionValue)
+            If MotTyp = MotorType.Rotary Then
+                ' Multiplier / divisor is resolution / pole pairs, as SettingFeedback writes them.
+                agent.Write(ComLib.ODList.FeedBackLinearMultiplierValue, resolutionCnt, False)
+                agent.Write(ComLib.ODList.FeedBackLinearDivisorValue, txt_FB_NewPolepitch.Text, False)
+                agent.Write(ComLib.ODList.MCP1_MS_CntPerRevolution, resolutionCnt, False)
+                ChangeRotaryResolution(newResolutionValue)
+            Else
+                agent.Write(ComLib.ODList.MCP1_MS_CntPerMeter, resolutionCnt, False)
+                ChangeLinearResolution(newResolutionValue)
+                ' The linear counts per pitch are pitch × resolution / 1000, written as a fraction
+                ' with a power-of-ten divisor: 32.5 becomes 325 / 10. The numerator is capped at
+                ' 2147483647.
+                Dim pitchCountsText As String = (Val(txt_FB_NewPolepitch.Text) * newResolutionValue / 1000).ToString()
+                Dim pitchNumerator As UInt32 = 1
+                Dim pitchDenominator As UInt32 = 1
+                If pitchCountsText.Contains(".") Then
+                    pitchDenominator = CUInt(Pow(10, pitchCountsText.Length - (pitchCountsText.IndexOf(".") + 1)))
+                    If CDbl(pitchCountsText) * pitchDenominator > 2147483647 Then
+                        pitchNumerator = 2147483647
+                    Else
+                        pitchNumerator = CUInt(CDbl(pitchCountsText) * pitchDenominator)
+                    End If
+                ElseIf Val(pitchCountsText) > 2147483647 Then
+                    pitchNumerator = 2147483647
+                Else
+                    pitchNumerator = CUInt(Val(pitchCountsText))
+                End If
+                agent.Write(ComLib.ODList.FeedBackLinearMultiplierValue, pitchNumerator, False)
+                agent.Write(ComLib.ODList.FeedBackLinearDivisorValue, pitchDenominator, False)
+            End If
+        Else
+            ' Older revisions hold the resolution times 1000 and the pole pitch in resolution
+            ' units, so the pitch is converted with the old resolution and back with the new one.
+            Dim oldPolePitch As Single = Await GetValueAsync(ComLib.ODList.P03_02_Module_Quick_Shift)
+            Dim oldResolutionValue As UInt32 = Await GetValueAsync(ComLib.ODList.P03_01_Linear_Encoder_Resolution)
+            oldPolePitch = oldResolutionValue / 1000 * oldPolePitch
+            oldResolutionValue = CUInt(CDbl(txt_FB_NewResolution.Text) * 1000)
+            agent.Write(ComLib.ODList.P03_01_Linear_Encoder_Resolution, oldResolutionValue, False)
+            agent.Write(ComLib.ODList.P03_02_Module_Quick_Shift, oldPolePitch / (oldResolutionValue / 1000), False)
+        End If
+        ' The encoder parameters are written before the encoder type, so the type changes last.
+        Select Case selectedEncoder
+            Case "Incremental A/B"
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.AB, False)
+            Case "Sine/Cosine"
+                agent.Write(ComLib.ODList.Interpolation_Factor, txt_FB_SinCosInterpolationFactor.Text, False)
+                agent.Write(ComLib.ODList.Fundemental_Cycle_Cnt, txt_FB_SinCosFundCycCnt.Text, False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.SinCos, False)
+            Case "BiSS-C"
+                agent.Write(ComLib.ODList.Absolute_SerialAbsSTBitLen, txt_FB_BissSTBitLen.Text, False)
+                agent.Write(ComLib.ODList.Absolute_SerialAbsMTBitLen, txt_FB_BissMTBitLen.Text, False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.BiSSUni, False)
+            Case "Tamagawa"
+                agent.Write(ComLib.ODList.Absolute_SerialAbsSTBitLen, txt_FB_TamagawaSTurnBitLen.Text, False)
+                agent.Write(ComLib.ODList.Absolute_SerialAbsMTBitLen, txt_FB_TamagawaMTurnBitLen.Text, False)
+                ' Base-16 parsing accepts the "0x" prefix.
+                agent.Write(ComLib.ODList.TAMAGAWA_ENID, Convert.ToUInt32(txt_FB_TamagawaENID.Text, 16), False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.TAMAGAWA, False)
+            Case "EnDat"
+                agent.Write(ComLib.ODList.Absolute_SerialAbsSTBitLen, txt_FB_EnDatSTurnBitLen.Text, False)
+                agent.Write(ComLib.ODList.Absolute_SerialAbsMTBitLen, txt_FB_EnDatMTurnBitLen.Text, False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.EnDAT, False)
+            Case "Resolver"
+                agent.Write(ComLib.ODList.Interpolation_Factor, txt_FB_ResolverInterpolationFactor.Text, False)
+                agent.Write(ComLib.ODList.Fundemental_Cycle_Cnt, txt_FB_ResolverFundCycleCnt.Text, False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.Resolver, False)
+            Case "Nikon"
+                agent.Write(ComLib.ODList.Absolute_SerialAbsSTBitLen, txt_FB_NikonSTBitLen.Text, False)
+                agent.Write(ComLib.ODList.Absolute_SerialAbsMTBitLen, txt_FB_NikonMTBitLen.Text, False)
+                ' The selected index maps back to a type key in NikonList's Keys order.
+                agent.Write(ComLib.ODList.Nikon_Type, SettingFeedback.NikonList.Keys.ElementAtOrDefault(ComboBoxSelectedIndex(cbb_FB_NikonType)), False)
+                agent.Write(ComLib.ODList.EncoderRegister, EncFdbType.Nikon, False)
+        End Select
+        ' Modulo limits are written only for rotary motors with A/B, Sine/Cosine or Resolver
+        ' feedback, the cases btn_FB_Next_Click leaves them editable.
+        If MotTyp = MotorType.Rotary AndAlso (selectedEncoder = "Incremental A/B" OrElse selectedEncoder = "Sine/Cosine" OrElse selectedEncoder = "Resolver") Then
+            agent.Write(ComLib.ODList.ModuloMax_P0, Fix(txt_FB_NewModuloMax.Text), False)
+            stepEvent.WaitOne(50)
+            agent.Write(ComLib.ODList.ModuloMin_P0, Fix(txt_FB_NewModuloMin.Text), False)
+            stepEvent.WaitOne(50)
+        End If
+        ' Values go back to counts with the New_unitToCnt factors, truncated toward zero by Fix.
+        Dim rescaled As ComLib.ODList() = {ComLib.ODList.OverPositiveFaultLimit_P0, ComLib.ODList.OverNegativeFaultLimit_P0, ComLib.ODList.OverVelocit_ProtectP0, ComLib.ODList.QuickStopDec, ComLib.ODList.MotorMalVelP0, ComLib.ODList.MotorRatedSpeedP0, ComLib.ODList.Home_VelSwitch, ComLib.ODList.Home_Velindex, ComLib.ODList.HomeAccDec, ComLib.ODList.Profile_PeakVelocith, ComLib.ODList.Profile_Acceleration, ComLib.ODList.Profile_Deceleration}
+        For i As Integer = 0 To FBarray.Length - 1
+            Dim toCnt As Double = Choose(InStr("PVA", FBarray(i).cvrtStr), New_unitToCntP, New_unitToCntV, New_unitToCntA)
+            agent.Write(rescaled(i), Fix(CDbl(FBarray(i).NewTxt.Text) * toCnt), False)
+            stepEvent.WaitOne(50)
+        Next
+        ' Units are re-initialised only after every value has been written in the new counts.
+        InitUnit()
+        Me.Hide()
+        ' Returns to the main wizard only if it is not already shown, then enables steps 4 to 10.
+        If Not Wizard.Visible Then
+            Main.SelectForm("Wizard", False)
+            Wizard.SetProcessAndNextBtnEnable(True, "4,5,6,7,8,9,10")
+        End If
     End Sub
 
     ''' <summary>
