@@ -559,6 +559,30 @@ Partial Public Class ODTable
             .R_W(0) = R_WType.RO
         End With
 
+        i = &H204AUS                                            'VM_Flag_Control
+        subindex = 0
+        With Index_LUT(i)
+            .Name = "VM_Flag"                                   'OD data check/pseudo code directive
+            .ObjectCode = OBType.VAR                            'OD data check/pseudo code directive
+            .EntrySize = subindex
+            ReDim .DataType(subindex)
+            ReDim .R_W(subindex)
+            .DataType(0) = DType.Datatype_u16
+            .R_W(0) = R_WType.RW
+        End With
+
+        i = &H204BUS                                            'ScriptFaultAction
+        subindex = 0
+        With Index_LUT(i)
+            .Name = "VM_FaultAction"                            'OD data check/pseudo code directive
+            .ObjectCode = OBType.VAR                            'OD data check/pseudo code directive
+            .EntrySize = subindex
+            ReDim .DataType(subindex)
+            ReDim .R_W(subindex)
+            .DataType(0) = DType.Datatype_u16
+            .R_W(0) = R_WType.RW
+        End With
+
         i = &H2050US
         subindex = 0
         With Index_LUT(i)
@@ -571,11 +595,40 @@ Partial Public Class ODTable
             .R_W(0) = R_WType.RW
         End With
 
+        i = &H2051US                                            'HbChsCount
+        subindex = 0
+        With Index_LUT(i)
+            .Name = "HB_ChCnt"                                  'OD data check/pseudo code directive
+            .ObjectCode = OBType.VAR                            'OD data check/pseudo code directive
+            .EntrySize = subindex
+            ReDim .DataType(subindex)
+            ReDim .R_W(subindex)
+            .DataType(0) = DType.Datatype_u16
+            .R_W(0) = R_WType.RW
+        End With
+
+        i = &H2052US                                            'HbChsIndex
+        ' The eight heartbeat channel sources, laid out as LOG_ChSrc[]: slots 1 to 8 RW u16
+        ' behind a read-only u8 count.
+        subindex = 8
+        With Index_LUT(i)
+            .Name = "HB_ChSrc[]"                                'OD data check/pseudo code directive
+            .ObjectCode = OBType.ARRAY                          'OD data check/pseudo code directive
+            .EntrySize = subindex
+            ReDim .DataType(subindex)
+            ReDim .R_W(subindex)
+            .DataType(0) = DType.Datatype_u8
+            .R_W(0) = R_WType.RO
+            For j As Integer = 1 To subindex Step 1
+                .DataType(j) = DType.Datatype_u16
+                .R_W(j) = R_WType.RW
+            Next
+        End With
+
         i = &H2053US
         subindex = 2
         With Index_LUT(i)
-            ' Two RW u16 sub-entries behind a read-only u16 count. &H2051 and &H2052 are not
-            ' assigned and stay "Empty".
+            ' Two RW u16 sub-entries behind a read-only u16 count.
             .Name = "HB_BeatPeriod[]"                          'OD data check/pseudo code directive
             .ObjectCode = OBType.ARRAY                          'OD data check/pseudo code directive
             .EntrySize = subindex

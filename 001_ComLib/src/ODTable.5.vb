@@ -437,7 +437,7 @@ Partial Public Class ODTable
     Index_LUT(idx).R_W(0) = R_WType.RO
     For i = 1 To subIdx
       Index_LUT(idx).DataType(i) = DType.Datatype_u16
-      Index_LUT(idx).R_W(i) = R_WType.RO
+      Index_LUT(idx).R_W(i) = R_WType.RW
     Next
     '31DB Absolute_Encoder_Settings
     idx = 12763 : subIdx = 5
@@ -561,7 +561,7 @@ Partial Public Class ODTable
     Index_LUT(idx).DataType(0) = DType.Datatype_u8
     Index_LUT(idx).R_W(0) = R_WType.RO
     Index_LUT(idx).DataType(1) = DType.Datatype_u32
-    Index_LUT(idx).R_W(1) = R_WType.RO
+    Index_LUT(idx).R_W(1) = R_WType.RW
     For i = 2 To 6
       Index_LUT(idx).DataType(i) = DType.Datatype_u16
       Index_LUT(idx).R_W(i) = R_WType.RW

@@ -132,7 +132,17 @@ Partial Public Class ODTable
         Index_LUT(odIndex).DataType(0) = DType.Datatype_u32
         Index_LUT(odIndex).R_W(0) = R_WType.RW
 
-        ' 0x3209 is never defined, so it keeps the reset loop's placeholder.
+        'Auxiliary function bits, the low two select the aux encoder reference mode
+        odIndex = &H3209
+        maxSub = 0
+        Index_LUT(odIndex).Name = "AuxIntFunction"
+        Index_LUT(odIndex).ObjectCode = OBType.VAR
+        Index_LUT(odIndex).EntrySize = maxSub
+        ReDim Index_LUT(odIndex).DataType(maxSub)
+        ReDim Index_LUT(odIndex).R_W(maxSub)
+        Index_LUT(odIndex).DataType(0) = DType.Datatype_u16
+        Index_LUT(odIndex).R_W(0) = R_WType.RW
+
         odIndex = &H320A
         maxSub = 0
         Index_LUT(odIndex).Name = "MCP1_CF_AuxEncMlt2nd "
@@ -418,7 +428,18 @@ Partial Public Class ODTable
         Index_LUT(odIndex).DataType(0) = DType.Datatype_float
         Index_LUT(odIndex).R_W(0) = R_WType.RW
 
-        ' 0x3236 to 0x3238 are never defined and stay placeholders. This gain is u32, unlike the
+        'Position loop cycle in microseconds
+        odIndex = &H3236
+        maxSub = 0
+        Index_LUT(odIndex).Name = "CtrlLoop.PosLoopCycle"
+        Index_LUT(odIndex).ObjectCode = OBType.VAR
+        Index_LUT(odIndex).EntrySize = maxSub
+        ReDim Index_LUT(odIndex).DataType(maxSub)
+        ReDim Index_LUT(odIndex).R_W(maxSub)
+        Index_LUT(odIndex).DataType(0) = DType.Datatype_u32
+        Index_LUT(odIndex).R_W(0) = R_WType.RO
+
+        ' 0x3237 and 0x3238 are never defined and stay placeholders. This gain is u32, unlike the
         ' float gains around it, so writers must encode it as an unsigned integer.
         odIndex = &H3239
         maxSub = 0
@@ -833,8 +854,9 @@ Partial Public Class ODTable
 
         'Cogging compensator
         odIndex = &H3270
-        ' u16, u16 and u32 subentries: subindex 3 is wider than 1 and 2.
-        maxSub = 3
+        ' u16, u16 and u32 subentries: subindex 3 is wider than 1 and 2. Subindexes 4 to 6 are
+        ' the test move's length, velocity and acceleration in counts, i32.
+        maxSub = 6
         Index_LUT(odIndex).Name = "Cogging_Compensator_Parameter"
         Index_LUT(odIndex).ObjectCode = OBType.RECORD
         Index_LUT(odIndex).EntrySize = maxSub
@@ -848,6 +870,10 @@ Partial Public Class ODTable
         Index_LUT(odIndex).R_W(2) = R_WType.RW
         Index_LUT(odIndex).DataType(3) = DType.Datatype_u32
         Index_LUT(odIndex).R_W(3) = R_WType.RW
+        For ix As Integer = 4 To maxSub
+            Index_LUT(odIndex).DataType(ix) = DType.Datatype_i32
+            Index_LUT(odIndex).R_W(ix) = R_WType.RW
+        Next
 
         odIndex = &H3271
         ' Every subindex is read-only. Subindex 4 is u32 while 2 and 3 are floats, so a reader has

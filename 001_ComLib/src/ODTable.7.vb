@@ -41,6 +41,20 @@ Partial Public Class ODTable
         Datatype_Char
         Datatype_bulk
         Datatype_DOMAIN
+        ''' <summary>
+        ''' The program's names for the types above, each with the value of the type it names:
+        ''' the text box limits pick min and max by them, and a file keeps the bits of a float
+        ''' (real_Hex, 7 in the older file code) so it loads back exactly.
+        ''' </summary>
+        real_Hex = Datatype_float
+        CFloat = Datatype_float
+        [SByte] = Datatype_i8
+        Bool = Datatype_u8
+        Int16 = Datatype_i16
+        UInt16 = Datatype_u16
+        Int32 = Datatype_i32
+        UInt32 = Datatype_u32
+        None = Datatype_Null
     End Enum
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports System.Threading
 Imports System.Threading.Tasks
-Imports ComLib.ODIndex
+Imports ComLib.ODList, ObjectDictionary = ComLib.ODList
 
 Partial Public Class SettingMP
     Inherits System.Windows.Forms.Form
