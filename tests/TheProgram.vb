@@ -1,0 +1,94 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+
+' The program is driven from one thread at a time: its forms, default instances and agent are shared.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program as a user starts it, shared by every test: socat's pseudo-terminal pairs with the
+''' stand-in drive on drive.pty (the program's end, ttyHOST, is first in Communication's port list;
+''' ttySILENT is a port nobody answers), and the program's own start (My.Application: the splash,
+''' then Main with Communication) on its UI thread. Tests act on that thread with Run.
+''' </summary>
+Public Module TheProgram
+    Public ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "drive" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly processes As New List(Of Process)
+    Private mainForm As Main
+
+    ''' <summary>The main window, once the program has started (on the first call).</summary>
+    Public ReadOnly Property MainWindow As Main
+        Get
+            SyncLock processes
+                If mainForm Is Nothing Then Start()
+            End SyncLock
+            Return mainForm
+        End Get
+    End Property
+
+    Private Sub Start()
+        Directory.CreateDirectory(Dir)
+        processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttyHOST pty,raw,echo=0,link={Dir}/drive.pty"))
+        processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttySILENT pty,raw,echo=0,link={Dir}/silent.pty"))
+        WaitUntil(Function() {"ttyHOST", "drive.pty", "ttySILENT"}.All(Function(f) File.Exists(Path.Combine(Dir, f))), 5)
+        Dim exe = Path.Combine(Path.GetDirectoryName(GetType(TheProgram).Assembly.Location), "StandInDrive.exe")
+        processes.Add(Process.Start("mono", $"""{exe}"" {Dir}/drive.pty"))
+        AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf StopAll
+        Environment.SetEnvironmentVariable("COMLIB_PORTS_DIR", Dir)
+
+        Dim ui As New Thread(Sub()
+                                 Dim app = GetType(Main).Assembly.GetType("GUI_TC1_ver_0_5.My.MyApplication")
+                                 app.GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, {New String() {}})
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        WaitUntil(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.IsHandleCreated AndAlso f.Visible), 30)
+        mainForm = Application.OpenForms.OfType(Of Main).First()
+        WaitUntil(Function() CStr(mainForm.Invoke(Function() mainForm.currentForm)) <> "", 30)
+    End Sub
+
+    Private Sub StopAll(sender As Object, e As EventArgs)
+        For Each p In processes
+            If Not p.HasExited Then p.Kill()
+        Next
+    End Sub
+
+    ''' <summary>Runs act on the program's UI thread and returns its result.</summary>
+    Public Function Run(Of T)(act As Func(Of T)) As T
+        Return CType(MainWindow.Invoke(act), T)
+    End Function
+
+    Public Sub Run(act As Action)
+        MainWindow.Invoke(act)
+    End Sub
+
+    ''' <summary>Polls done (on the test's thread) until it holds or seconds pass.</summary>
+    Public Function WaitUntil(done As Func(Of Boolean), Optional seconds As Integer = 10) As Boolean
+        Dim until = DateTime.Now.AddSeconds(seconds)
+        While Not done() AndAlso DateTime.Now < until
+            Thread.Sleep(20)
+        End While
+        Return done()
+    End Function
+
+    ''' <summary>Opens the page named as Main's tree does, and returns it.</summary>
+    Public Function Page(Of T As Form)(name As String) As T
+        Return Run(Function()
+                       MainWindow.SelectForm(name, True)
+                       Return Application.OpenForms.OfType(Of T).First()
+                   End Function)
+    End Function
+
+    ''' <summary>Connects to the stand-in drive through Communication, as a user does; waits for the heartbeat.</summary>
+    Public Sub Connect()
+        If Run(Function() ComLib.RS232Agent.Instance.IsConnected) Then Return
+        Dim form = Page(Of Communication)("Communication")
+        Run(Sub()
+                form.cbbPort.SelectedIndex = form.cbbPort.FindStringExact(Path.Combine(Dir, "ttyHOST"))
+                form.btnConnect.PerformClick()
+            End Sub)
+        Assert.True(WaitUntil(Function() Run(Function() form.btnDisconnect.Enabled), 30), "connect")
+    End Sub
+End Module
