@@ -32,7 +32,7 @@ Public Module TheProgram
         processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttyHOST pty,raw,echo=0,link={Dir}/drive.pty"))
         processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttySILENT pty,raw,echo=0,link={Dir}/silent.pty"))
         WaitUntil(Function() {"ttyHOST", "drive.pty", "ttySILENT"}.All(Function(f) File.Exists(Path.Combine(Dir, f))), 5)
-        Dim exe = Path.Combine(Path.GetDirectoryName(GetType(TheProgram).Assembly.Location), "StandInDrive.exe")
+        Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInDrive.exe")
         processes.Add(Process.Start("mono", $"""{exe}"" {Dir}/drive.pty"))
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf StopAll
         Environment.SetEnvironmentVariable("COMLIB_PORTS_DIR", Dir)
