@@ -6,11 +6,12 @@ Public Class StartTests
         Dim main = MainWindow
         Assert.Equal("Communication", Run(Function() main.currentForm))
         Connect()
+        ' Each page polls the drive with its Timer1 while it is the current page (ReActivate) and stops on DeActivate.
         Dim input = Page(Of SettingInput)("SettingInput")
-        Assert.True(Run(Function() input.Timer1.Enabled))
+        Assert.True(WaitUntil(Function() Run(Function() input.Timer1.Enabled)), "input polls")
         Dim output = Page(Of SettingOutput)("SettingOutput")
         Assert.Equal("SettingOutput", Run(Function() main.currentForm))
-        Assert.False(Run(Function() input.Timer1.Enabled))
-        Assert.True(WaitUntil(Function() Run(Function() output.Timer1.Enabled)))
+        Assert.False(Run(Function() input.Timer1.Enabled), "input stopped")
+        Assert.True(WaitUntil(Function() Run(Function() output.Timer1.Enabled)), "output polls")
     End Sub
 End Class

@@ -14,13 +14,15 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Module TheProgram
     Public ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "drive" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly processes As New List(Of Process)
+    Private ReadOnly started As New Object
     Private mainForm As Main
+    ''' <summary>Made on the UI thread before the program starts; Run marshals through it.</summary>
+    Private ui As Control
 
     ''' <summary>The main window, once the program has started (on the first call).</summary>
     Public ReadOnly Property MainWindow As Main
         Get
-            SyncLock processes
+            SyncLock started
                 If mainForm Is Nothing Then Start()
             End SyncLock
             Return mainForm
@@ -29,39 +31,45 @@ Public Module TheProgram
 
     Private Sub Start()
         Directory.CreateDirectory(Dir)
-        processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttyHOST pty,raw,echo=0,link={Dir}/drive.pty"))
-        processes.Add(Process.Start("socat", $"pty,raw,echo=0,link={Dir}/ttySILENT pty,raw,echo=0,link={Dir}/silent.pty"))
+        StartWithUs($"socat pty,raw,echo=0,link={Dir}/ttyHOST pty,raw,echo=0,link={Dir}/drive.pty")
+        StartWithUs($"socat pty,raw,echo=0,link={Dir}/ttySILENT pty,raw,echo=0,link={Dir}/silent.pty")
         WaitUntil(Function() {"ttyHOST", "drive.pty", "ttySILENT"}.All(Function(f) File.Exists(Path.Combine(Dir, f))), 5)
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInDrive.exe")
-        processes.Add(Process.Start("mono", $"""{exe}"" {Dir}/drive.pty"))
-        AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf StopAll
+        StartWithUs($"mono {exe} {Dir}/drive.pty")
         Environment.SetEnvironmentVariable("COMLIB_PORTS_DIR", Dir)
+        ' Settings, the exception log and the script folders of this run stay in its folder.
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Dir)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Dir)
 
-        Dim ui As New Thread(Sub()
-                                 Dim app = GetType(Main).Assembly.GetType("GUI_TC1_ver_0_5.My.MyApplication")
-                                 app.GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, {New String() {}})
-                             End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-        WaitUntil(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.IsHandleCreated AndAlso f.Visible), 30)
+        ' Mono's Control.Invoke runs inline on a thread it takes for the creator, so Run marshals through
+        ' a control of its own, made on the UI thread.
+        Dim uiThread As New Thread(Sub()
+                                       ui = New Control()
+                                       ui.CreateControl()
+                                       Dim app = GetType(Main).Assembly.GetType("GUI_TC1_ver_0_5.My.MyApplication")
+                                       app.GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, {New String() {}})
+                                   End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        WaitUntil(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.Visible), 30)
         mainForm = Application.OpenForms.OfType(Of Main).First()
-        WaitUntil(Function() CStr(mainForm.Invoke(Function() mainForm.currentForm)) <> "", 30)
+        WaitUntil(Function() CStr(ui.Invoke(Function() mainForm.currentForm)) <> "", 30)
     End Sub
 
-    Private Sub StopAll(sender As Object, e As EventArgs)
-        For Each p In processes
-            If Not p.HasExited Then p.Kill()
-        Next
+    ''' <summary>Starts command, which ends when the test host does (it exits without ProcessExit).</summary>
+    Private Sub StartWithUs(command As String)
+        Dim host = Process.GetCurrentProcess().Id
+        Process.Start("sh", $"-c ""{command} & c=$!; while kill -0 {host} 2>/dev/null; do sleep 1; done; kill $c""")
     End Sub
 
     ''' <summary>Runs act on the program's UI thread and returns its result.</summary>
     Public Function Run(Of T)(act As Func(Of T)) As T
-        Return CType(MainWindow.Invoke(act), T)
+        Return If(MainWindow Is Nothing, Nothing, CType(ui.Invoke(act), T))
     End Function
 
     Public Sub Run(act As Action)
-        MainWindow.Invoke(act)
+        If MainWindow IsNot Nothing Then ui.Invoke(act)
     End Sub
 
     ''' <summary>Polls done (on the test's thread) until it holds or seconds pass.</summary>

@@ -1,0 +1,251 @@
+' A plain stand-in for the drive: its status word, motor, logger and protothread tasks, each in the plainest form that lets the program's jobs run to their result.
+
+''' <summary>
+''' What the drive does beyond storing values: the seeds the program reads on connect, the status
+''' word, motor on and off, faults, and the tasks that jobs start and then poll, each stepped by
+''' Tick every 200 ms.
+''' </summary>
+Public Module DriveTasks
+    ''' <summary>
+    ''' The numbers ModuleProtoThread writes to PT_Func.
+    ''' </summary>
+    Private Enum PtFunc
+        Save_VMCode = 2
+        Theta_Init = 4
+        Autoptune_PID = 5
+        Test_PID = 6
+        AutoPhase = 7
+        Save_EMTable = 10
+    End Enum
+    Private Const PT_INIT As Integer = 1, PT_KILL As Integer = 4, PT_RUN As Integer = 1
+    Private Const FSM_RUNNING As Integer = 2, FSM_DONE As Integer = 3
+    Private Const LOG_INIT As Integer = 1, LOG_COMPLETE As Integer = 4
+    Private Const AP_WAIT_PUSH As Integer = 1, AP_CONFIRM_MOVE As Integer = 3, AP_DONE As Integer = 7
+
+    Private motorOn As Boolean = False
+
+    ''' <summary>
+    ''' Revisions at the minima ValidateRevisions accepts, the revision count, a device name, small
+    ''' table counts with a name for each entry, and the fault code given on the command line.
+    ''' </summary>
+    Public Sub Seed(fault As UShort)
+        For Each kv In New Dictionary(Of ODList, Integer) From {
+                {ODList.REVBootloader, 1}, {ODList.REVRS232, 3}, {ODList.REVFieldbus, 0}, {ODList.REVNVMService, 1},
+                {ODList.REVProtothread, 1}, {ODList.REVControlFunction, 5}, {ODList.REVControlLoop, 3},
+                {ODList.REVCommutation, 2}, {ODList.REVPowerStage, 5}, {ODList.REVAutotuner, 1}, {ODList.REVFrontPanel, 0},
+                {ODList.REVDigitalInput, 2}, {ODList.REVDigitalOutput, 2}, {ODList.REVEncoderFeedback, 3},
+                {ODList.REVAuxiliaryCommand, 2}, {ODList.REVLogger, 1}, {ODList.REVVirtualMachine, 4},
+                {ODList.REVErrorMapping, 2}, {ODList.REVEncoderEmulation, 0}, {ODList.REVCoggingCompensator, 0},
+                {ODList.REVPositionComparator, 1}, {ODList.APIVersion, 21},
+                {ODList.DInFuncCnt, 4}, {ODList.DOutFuncCnt, 4}, {ODList.HMErrCodeCnt, 2}, {ODList.ATErrCodeCnt, 2},
+                {ODList.DInPinCnt, 4}, {ODList.DInNoLimitPinCnt, 2}, {ODList.DInLimitActivePinCnt, 2},
+                {ODList.DOutPinCnt, 2}, {ODList.DOutNoMotorOnPinCnt, 1}, {ODList.DOutMotorOnPinCnt, 1}}
+            Put(kv.Key, kv.Value)
+        Next
+        Put(ODList.DeviceName, "Stand-in drive")
+        For i = 0 To 3
+            Put(ODList.REVDInFuncName0 + i, "Input function " & i)
+            Put(ODList.REVDOutFuncName0 + i, "Output function " & i)
+        Next
+        For i = 0 To 1
+            Put(ODList.REVHMErrCodeName0 + i, "Homing error " & i)
+            Put(ODList.REVATErrCode0 + i, "Tuning error " & i)
+        Next
+        Put(ODList.ErrorState, fault)
+    End Sub
+
+#Region "Status word"
+    ''' <summary>
+    ''' Bit 16 external enable, always; bits 2, 10 and 17 while the motor is on (on, target
+    ''' reached, operation enabled); bit 3 while ErrorState holds a code; bit 8 while the VM runs
+    ''' (bit 0 of VM1_FSM).
+    ''' </summary>
+    Public Function StatusWord() As UInteger
+        Dim stw As UInteger = 1UI << 16
+        If motorOn Then stw = stw Or (1UI << 2) Or (1UI << 10) Or (1UI << 17)
+        If Value(ODList.ErrorState) <> 0 Then stw = stw Or (1UI << 3)
+        If (CInt(Value(ODList.VM1_FSM)) And 1) <> 0 Then stw = stw Or (1UI << 8)
+        Return stw
+    End Function
+
+    ''' <summary>
+    ''' The heartbeat's VM word: bit 15 paused (bit 4 of VM1_FSM), the rest VM1_StepNum.
+    ''' </summary>
+    Public Function VmWord() As UShort
+        Return CUShort(If((CInt(Value(ODList.VM1_FSM)) And 16) <> 0, &H8000, 0) Or (CInt(Value(ODList.VM1_StepNum)) And &H7FFF))
+    End Function
+
+    ''' <summary>
+    ''' Entries that report the drive's state are set just before they are read.
+    ''' </summary>
+    Public Sub BeforeRead(index As UInteger)
+        Select Case index
+            Case ODList.status_register : Put(index, StatusWord())
+            Case ODList.pwm_control_status : Put(index, If(motorOn, 1, 0))
+        End Select
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' What a write sets going: the motor from pwm_control_disable (non-zero on) or from the
+    ''' controlword (bits 0-3 all set on, bit 7 clears the fault); a protothread command; the
+    ''' auto-phasing confirmation.
+    ''' </summary>
+    Public Sub Written(index As UInteger)
+        Select Case index
+            Case ODList.pwm_control_disable
+                motorOn = Value(index) <> 0 AndAlso Value(ODList.ErrorState) = 0
+            Case ODList.CTW
+                Dim ctw = CInt(Value(index))
+                If (ctw And &H80) <> 0 Then Put(ODList.ErrorState, 0)
+                motorOn = (ctw And &HF) = &HF AndAlso Value(ODList.ErrorState) = 0
+            Case ODList.PT_Cmd
+                If Value(index) = PT_INIT Then StartTask(CInt(Value(ODList.PT_Func)))
+                If Value(index) = PT_KILL Then Put(ODList.PT_Status, 0)
+            Case ODList.StartCalibrate
+                Put(ODList.AutoPhase_FSM, Value(index))
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Save_VMCode copies the blocks written to LOG_SmplRB_1/2 to the read-back blocks
+    ''' Segment_VMCode_1/2 and marks code present; Save_EMTable copies the first 17 to LOG_EMTable.
+    ''' The polled tasks reset their progress and report Run.
+    ''' </summary>
+    Private Sub StartTask(func As PtFunc)
+        Select Case func
+            Case PtFunc.Save_VMCode
+                For k = 0 To 127
+                    Put(ODList.Segment_VMCode_1 + k, Stored(ODList.LOG_SmplRB_1 + k))
+                    Put(ODList.Segment_VMCode_2 + k, Stored(ODList.LOG_SmplRB_2 + k))
+                Next
+                Put(ODList.haveStxCode, 1)
+            Case PtFunc.Save_EMTable
+                For k = 0 To 16
+                    Put(ODList.LOG_EMTable + k, Stored(ODList.LOG_SmplRB_1 + k))
+                Next
+            Case PtFunc.Theta_Init, PtFunc.Autoptune_PID, PtFunc.Test_PID, PtFunc.AutoPhase
+                Put(ODList.At_Progress, 0)
+                Put(ODList.Velocity_Err_Var, 0)
+                If func = PtFunc.AutoPhase Then Put(ODList.AutoPhase_FSM, AP_WAIT_PUSH)
+                Put(ODList.PT_Status, PT_RUN)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' One step of each running task. Logger: 1 Init, 2 Armed, 3 Recording, 4 Complete, with the
+    ''' ring filled on Complete. Phase find: Fault bit 1 (finding), then bit 0 (found). Auto-tune and
+    ''' Bode: see Advance. Auto-phasing: WaitPush to WaitConfirm, then after the confirmation
+    ''' ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
+    ''' </summary>
+    Public Sub Tick()
+        Dim logFsm = CInt(Value(ODList.tc_odch_oscp_sts))
+        If logFsm >= LOG_INIT AndAlso logFsm < LOG_COMPLETE Then
+            If logFsm + 1 = LOG_COMPLETE Then FillRing(LoggerSamples())
+            Put(ODList.tc_odch_oscp_sts, logFsm + 1)
+        End If
+        If Value(ODList.PT_Status) <> PT_RUN Then Return
+        Select Case CInt(Value(ODList.PT_Func))
+            Case PtFunc.Theta_Init
+                Dim sts = CInt(Value(ODList.Fault))
+                Put(ODList.Fault, If((sts And 2) = 0, sts Or 2, (sts And Not 2) Or 1))
+                If (sts And 2) <> 0 Then Put(ODList.PT_Status, 0)
+            Case PtFunc.Autoptune_PID
+                Advance(ODList.At_FSM, ODList.At_Progress, AddressOf TuneResults)
+            Case PtFunc.Test_PID
+                Advance(ODList.Velocity_Sts_Var, ODList.Velocity_Err_Var, Sub() FillRing(BodeSamples()))
+            Case PtFunc.AutoPhase
+                Dim fsm = CInt(Value(ODList.AutoPhase_FSM))
+                If fsm = AP_WAIT_PUSH OrElse (fsm >= AP_CONFIRM_MOVE AndAlso fsm < AP_DONE) Then
+                    Put(ODList.AutoPhase_Theta, fsm * 60)
+                    If fsm + 1 = AP_DONE Then
+                        Put(ODList.AP_ActualCnt, 1000)
+                        Put(ODList.PT_Status, 0)
+                    End If
+                    Put(ODList.AutoPhase_FSM, fsm + 1)
+                End If
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' While the task's FSM entry holds Running, its progress entry climbs 10 a tick; at 100 the
+    ''' results are set, the FSM becomes Done and the task ends.
+    ''' </summary>
+    Private Sub Advance(fsm As UInteger, progress As UInteger, results As Action)
+        If Value(fsm) <> FSM_RUNNING Then Return
+        Put(progress, Value(progress) + 10)
+        If Value(progress) < 100 Then Return
+        results()
+        Put(fsm, FSM_DONE)
+        Put(ODList.PT_Status, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Auto-tune's results: the current loop's gains and phase resistances, or the first velocity
+    ''' gain set, by At_LoopSelection (1 current, else velocity or position).
+    ''' </summary>
+    Private Sub TuneResults()
+        If Value(ODList.At_LoopSelection) = 1 Then
+            For Each index In {ODList.PI_PH_U_i_dq_Kp, ODList.PI_PH_U_i_dq_Ki, ODList.CST_Ua_Res, ODList.CST_Ub_Res, ODList.CST_Uc_Res}
+                Put(index, 1)
+            Next
+        Else
+            Put(ODList.VelKp_Set0_3250_06, 1)
+            Put(ODList.VelKi_Set0_3250_07, 1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes up to 4096 float32 samples to the 256 bulk blocks of the ring (LOG_SmplRB_1 then
+    ''' LOG_SmplRB_2, 64 bytes each) and sets the read start index to 0.
+    ''' </summary>
+    Private Sub FillRing(samples As Single())
+        Dim bytes(16383) As Byte
+        Buffer.BlockCopy(samples, 0, bytes, 0, Math.Min(samples.Length * 4, bytes.Length))
+        For k = 0 To 255
+            Put(If(k < 128, ODList.LOG_SmplRB_1 + k, ODList.LOG_SmplRB_2 + (k - 128)), bytes.Skip(k * 64).Take(64).ToArray())
+        Next
+        Put(ODList.tc_od_rd_levelT, 0)
+    End Sub
+
+    ''' <summary>
+    ''' tc_odch_smpl_cnt samples (as many as the ring holds) of tc_odch_smpl_src_cnt channels,
+    ''' interleaved by channel: channel c is a sine of amplitude c + 1, 64 samples a period.
+    ''' </summary>
+    Private Function LoggerSamples() As Single()
+        Dim chCnt = Math.Max(1, CInt(Value(ODList.tc_odch_smpl_src_cnt)))
+        Dim n = Math.Min(CInt(Value(ODList.tc_odch_smpl_cnt)), 4096 \ chCnt)
+        Dim samples(n * chCnt - 1) As Single
+        For k = 0 To n - 1
+            For c = 0 To chCnt - 1
+                samples(k * chCnt + c) = CSng((c + 1) * Math.Sin(2 * Math.PI * k / 64))
+            Next
+        Next
+        Return samples
+    End Function
+
+    ''' <summary>
+    ''' SmplCntMax_Var points (100 while unwritten, at most 1365) of frequency, magnitude and phase
+    ''' in radians of a first-order low pass at the geometric mean of FreqStart_Var and
+    ''' FreqEnd_Var, log-spaced between them (10 to 1000 Hz while unset); the count goes to
+    ''' SmplCnt_Var.
+    ''' </summary>
+    Private Function BodeSamples() As Single()
+        Dim n = CInt(Value(ODList.SmplCntMax_Var))
+        n = If(n <= 0, 100, Math.Min(n, 4096 \ 3))
+        Put(ODList.SmplCnt_Var, n)
+        Dim f0 = Value(ODList.FreqStart_Var), f1 = Value(ODList.FreqEnd_Var)
+        If f0 <= 0 OrElse f1 <= f0 Then
+            f0 = 10
+            f1 = 1000
+        End If
+        Dim samples(3 * n - 1) As Single
+        For k = 0 To n - 1
+            Dim f = f0 * (f1 / f0) ^ (k / Math.Max(n - 1, 1))
+            samples(3 * k) = CSng(f)
+            samples(3 * k + 1) = CSng(1 / Math.Sqrt(1 + f * f / (f0 * f1)))
+            samples(3 * k + 2) = CSng(-Math.Atan(f / Math.Sqrt(f0 * f1)))
+        Next
+        Return samples
+    End Function
+End Module
