@@ -14,5 +14,15 @@ Namespace My
                 Me(p.Name) = Me(p.Name)
             Next
         End Sub
+
+        ''' <summary>
+        ''' Saves one at a time: the unit changes save from several threads at once, and Mono's
+        ''' settings file then refuses the second writer.
+        ''' </summary>
+        Public Overrides Sub Save()
+            SyncLock Me
+                MyBase.Save()
+            End SyncLock
+        End Sub
     End Class
 End Namespace
