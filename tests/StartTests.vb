@@ -11,7 +11,7 @@ Public Class StartTests
         Assert.True(WaitUntil(Function() Run(Function() input.Timer1.Enabled)), "input polls")
         Dim output = Page(Of SettingOutput)("SettingOutput")
         Assert.Equal("SettingOutput", Run(Function() main.currentForm))
-        Assert.False(Run(Function() input.Timer1.Enabled), "input stopped")
+        Assert.True(WaitUntil(Function() Not Run(Function() input.Timer1.Enabled)), "input stopped")
         Assert.True(WaitUntil(Function() Run(Function() output.Timer1.Enabled)), "output polls")
     End Sub
 End Class

@@ -1790,6 +1790,7 @@ Public Enum ODList As UInteger
     MC_TARGET_VELOCITY = VelRefSoft
     TargetVelocity = VelRefSoft
     vel_target = VelRefSoft
+    CURRENT_VALUE_IN_UNIT_1To6 = VelRefSoft
     ''' <summary>
     ''' Names whose object has no member above. Their callers pin no index, so each sits at a free
     ''' index beside the entries of the same object (heartbeat channels next to HB_FSM as the
@@ -1807,7 +1808,6 @@ Public Enum ODList As UInteger
     VELOCITY_VALUE_IN_UNIT_4 = &H31C700
     VELOCITY_VALUE_IN_UNIT_5 = &H31C800
     VELOCITY_VALUE_IN_UNIT_6 = &H31C900
-    CURRENT_VALUE_IN_UNIT_1To6 = &H31CA00
     Internal_Auxiliary_Function = &H320900
     PosLoopCyc = &H323600
     _3305476 = &H327004

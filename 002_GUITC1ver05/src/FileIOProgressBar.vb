@@ -18,11 +18,12 @@ Public Class FileIOProgressBar
     End Sub
 
     ''' <summary>
-    ''' Closing is cancelled and the form is only hidden, so the same instance can be shown again.
+    ''' The form is only hidden, so the same instance can be shown again. A modal close already
+    ''' keeps the form; cancelling it would leave its owner disabled under Mono.
     ''' </summary>
     Private Sub LoadFileProgress_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Visible = False
-        e.Cancel = True
+        e.Cancel = Not Me.Modal
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -171,10 +171,12 @@ Public Class Main
     End Property
 
     ''' <summary>
-    ''' Preview and a serial connection exclude each other.
+    ''' Preview and a serial connection exclude each other. Leaving preview drops the file's values,
+    ''' so the pages read the drive again.
     ''' </summary>
     Private Sub chkPreview_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreview.CheckedChanged
         Communication.EnabledRS2323Page(Not chkPreview.Checked)
+        If Not chkPreview.Checked Then ModuleOfflineReader.clearOfflineDic()
     End Sub
 #End Region
 

@@ -771,7 +771,11 @@ Module ModuleCrossThreads
                 DBG(ex.Message, True)
             End Try
         Else
-            dgv.Rows.Add(row)
+            ' The row gets its values before it joins the grid: Mono's Rows.Add(values) adds it
+            ' empty first, so a CellEnter raised by the add would read empty cells.
+            Dim newRow As DataGridViewRow = CType(dgv.RowTemplate.Clone(), DataGridViewRow)
+            newRow.CreateCells(dgv, row)
+            dgv.Rows.Add(newRow)
         End If
     End Sub
 

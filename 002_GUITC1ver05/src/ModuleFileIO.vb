@@ -151,7 +151,7 @@ Module ModuleFileIO
 
             ' Only the file name is kept. The XML is written into AppFolder first and copied to
             ' filePath at the end, so a cancelled save leaves the target file untouched.
-            Dim str_arr As String() = filePath.Split("\")
+            Dim str_arr As String() = filePath.Split("\"c, "/"c)
             Dim count As Integer = 0
             Dim ignoreCount As Integer = 0
             ' This first pass only counts the ODList entries in the embedded filter, so progress
@@ -550,7 +550,7 @@ Module ModuleFileIO
                                             If FileVersion < 2 Then
                                                 IOflag = False
                                                 RaiseEvent IOCancel()
-                                                ModuleCrossThreads.ShowWarning(Main, "This version of config file can't support offline browsing.", True, "Warning")
+                                                ModuleCrossThreads.ShowWarning(Application.OpenForms("Main"), "This version of config file can't support offline browsing.", True, "Warning")
                                                 Exit Function
                                             End If
                                             Exit While

@@ -13,7 +13,8 @@ Partial Public Class Scope_Chart
 #Region "Form Event"
     ''' <summary>
     ''' Writes the current data as semicolon-separated text, one row per sample, with a trailing ";"
-    ''' on time-mode rows.
+    ''' on time-mode rows. The header names each channel in use (not ChOff): under Mono every check
+    ''' box reads Enabled = False while this dialog is modal.
     ''' </summary>
     Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles SaveFileDialog1.FileOk
@@ -25,7 +26,7 @@ Partial Public Class Scope_Chart
         If tsmiFFT.Checked Then
             Wstr = "No.;Freq;"
             For i = 0 To Y_Real.Count - 1
-                If Chk_Channel(i).Enabled Then
+                If CtrlPanel(i).Ch_Name <> "ChOff" Then
                     Wstr += "Abs_" & Chk_Channel(i).Text & ";"
                 End If
             Next
@@ -48,7 +49,7 @@ Partial Public Class Scope_Chart
 
             Wstr = "No.;Time(ms);"
             For i = 0 To Y_Real.Count - 1
-                If Chk_Channel(i).Enabled Then
+                If CtrlPanel(i).Ch_Name <> "ChOff" Then
                     Wstr += (Chk_Channel(i).Text)
                     Wstr &= "(" & UnitCombo(i).SelectedItem & ")" & ";"
                 End If

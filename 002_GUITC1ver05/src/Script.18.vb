@@ -372,9 +372,10 @@ Partial Public Class Script
     End Sub
 
     Private Sub TabControl_ScriptNumber_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles TabControl_ScriptNumber.Selected
-        ' The event can fire before TabPage_List exists or while no tab is selected.
+        ' The event can fire before TabPage_List exists, while no tab is selected, or while the
+        ' tabs are cleared after the list (Mono selects the next tab as each one is removed).
         If IsNothing(TabPage_List) = True Then Exit Sub
-        If TabControl_ScriptNumber.SelectedIndex < 0 Then Exit Sub
+        If TabControl_ScriptNumber.SelectedIndex < 0 Or TabControl_ScriptNumber.SelectedIndex >= TabPage_List.Count Then Exit Sub
         TBox_SptName.Text = TabPage_List(TabControl_ScriptNumber.SelectedIndex).Page.Text
         Dim ii As Integer
         Dim tmpTab As New ScriptTabPage

@@ -754,6 +754,9 @@ Partial Public Class Script
         newPage.StepSize = 0
         newPage.FunctionText = New ListView
         newPage.FunctionText = ListView_Step
+        ' ListView_Step still holds the old Script0's steps when another page was selected or a
+        ' file was loaded since.
+        newPage.FunctionText.Items.Clear()
         newPage.Page.Controls.Add(newPage.FunctionText)
         newPage.LastShow = 0
         newPage.arrayFunc = New String(MAXSTEPS_) {}

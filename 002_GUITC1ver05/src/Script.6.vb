@@ -102,6 +102,8 @@ Partial Public Class Script
             line = ReadFile.ReadLine
             Dim str_array() As String = Split(line, " ")
             Dim str As String
+            ' Each later script page starts with its own "#New" header line.
+            If str_array(0) = "#New" Then Continue Do
 
 
             ' Every line needs at least two space-separated tokens, or indexing throws

@@ -97,6 +97,8 @@ Public Class Script_IL_Editor
         If Not Me.Visible Then Return
         sendpro.ShowProgress(Cnt)
         If Cnt = 100 Then
+            ' The breakpoint lines To FLASH collected go to the drive with the code.
+            SetBreakPT(True)
             ' Runs off the UI thread because of the sleeps. Order: CRC first, then progress
             ' 101-105, then the save command, then Verify_Prm, whose WriteOK shows 106-110 and
             ' closes the dialog.

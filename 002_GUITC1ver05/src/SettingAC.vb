@@ -537,16 +537,20 @@ Public Class SettingAC
 
     ''' <summary>
     ''' The input filter is a first-order low-pass run once per PWM period; the device holds its
-    ''' coefficient 1 - e^(-2·π·f / PWMFrequency) scaled by 65536.
+    ''' coefficient, 0 to 1 (ODTable: 1 is no filter), as 1 - e^(-2·π·f / PWMFrequency) scaled by
+    ''' 65536. 0 Hz stands for no filter.
     ''' </summary>
     Private Function Cal_FilterCoeffee(ByVal freq As UInt32) As UInt32
+        If freq = 0 Then Return 65536
         Return CUInt(Math.Round((1 - Math.Exp(-2 * Math.PI * freq / PWMFrequency)) * 65536))
     End Function
 
     ''' <summary>
-    ''' The inverse of Cal_FilterCoeffee: the cut-off frequency in Hz of a stored coefficient.
+    ''' The inverse of Cal_FilterCoeffee: the cut-off frequency in Hz of a stored coefficient; 0 for
+    ''' 1 and above (no filter), where it would be infinite.
     ''' </summary>
     Private Function Cal_FilterFreq(ByVal coeff As UInt32) As UInt32
+        If coeff >= 65536 Then Return 0
         Return CUInt(Math.Round(-Math.Log(1 - coeff / 65536) * PWMFrequency / (2 * Math.PI)))
     End Function
 

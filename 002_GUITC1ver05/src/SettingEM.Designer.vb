@@ -36,6 +36,8 @@ Partial Class SettingEM
         Me.CboBox_ErrUnit = New System.Windows.Forms.ComboBox()
         Me.btnConvertTool = New System.Windows.Forms.Button()
         Me.btnCalibrate = New System.Windows.Forms.Button()
+        Me.btnRead = New System.Windows.Forms.Button()
+        Me.btnWrite = New System.Windows.Forms.Button()
         Me.DataGridView_ErrMap = New System.Windows.Forms.DataGridView()
         Me.DataGridViewNumberColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewPosColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -136,6 +138,22 @@ Partial Class SettingEM
         Me.btnCalibrate.TabIndex = 6
         Me.btnCalibrate.Text = "Calibrate"
         '
+        'btnRead
+        '
+        Me.btnRead.Location = New System.Drawing.Point(680, 10)
+        Me.btnRead.Name = "btnRead"
+        Me.btnRead.Size = New System.Drawing.Size(100, 25)
+        Me.btnRead.TabIndex = 9
+        Me.btnRead.Text = "Read"
+        '
+        'btnWrite
+        '
+        Me.btnWrite.Location = New System.Drawing.Point(680, 42)
+        Me.btnWrite.Name = "btnWrite"
+        Me.btnWrite.Size = New System.Drawing.Size(100, 25)
+        Me.btnWrite.TabIndex = 10
+        Me.btnWrite.Text = "Write"
+        '
         'DataGridView_ErrMap
         '
         Me.DataGridView_ErrMap.AllowUserToAddRows = False
@@ -206,6 +224,8 @@ Partial Class SettingEM
         Me.Controls.Add(Me.CboBox_ErrUnit)
         Me.Controls.Add(Me.btnConvertTool)
         Me.Controls.Add(Me.btnCalibrate)
+        Me.Controls.Add(Me.btnRead)
+        Me.Controls.Add(Me.btnWrite)
         Me.Controls.Add(Me.DataGridView_ErrMap)
         Me.Controls.Add(Me.Chart_ErrMap)
         Me.Font = New System.Drawing.Font("Verdana", 9.0!)
@@ -229,6 +249,8 @@ Partial Class SettingEM
     Friend WithEvents CboBox_ErrUnit As System.Windows.Forms.ComboBox
     Friend WithEvents btnConvertTool As System.Windows.Forms.Button
     Friend WithEvents btnCalibrate As System.Windows.Forms.Button
+    Friend WithEvents btnRead As System.Windows.Forms.Button
+    Friend WithEvents btnWrite As System.Windows.Forms.Button
     Friend WithEvents DataGridView_ErrMap As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewNumberColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewPosColumn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -100,4 +100,84 @@ Public Class SettingEM
         ControlVisible(TrialRun.gbCalibr, True)
     End Sub
 
+#Region "Drive table"
+    ''' <summary>
+    ''' The drive's table image, as ModuleFileIO.EMtableTransfer lays it out: version (the
+    ''' ErrorMapping revision) u32, start in counts i32, interval exponent u16, then the point count
+    ''' u16 (the last index up to revision 2), and from offset 12 one i32 error in counts a point
+    ''' (up to revision 2 the absolute position plus the error), 256 at most: 1036 bytes, which travel
+    ''' as 17 blocks of 64.
+    ''' </summary>
+    Private agent As RS232Agent = RS232Agent.Instance
+
+    ''' <summary>
+    ''' Reads the table from the drive behind the progress bar, which has no cancel for this page.
+    ''' </summary>
+    Private Sub btnRead_Click(sender As Object, e As EventArgs) Handles btnRead.Click
+        If Not agent.IsConnected Then Return
+        AddHandler ModuleBigData.BigDataProgress, AddressOf TableProgress
+        AddHandler ModuleBigData.EMTableData, AddressOf TableRead
+        ShowProgress(Me, "Reading Error Map")
+        ModuleBigData.Start_AskEMTable(New ModuleBigData.BigDataParam With {.DataCnt = 12 + 4 * 256})
+    End Sub
+
+    Private Sub TableProgress(percent As Integer)
+        UpdateProgress(Me, percent)
+    End Sub
+
+    ''' <summary>
+    ''' Shows a table read from the drive: start, interval and points, then the errors in the grid.
+    ''' A version of 0 or all ones is no table, and the page stays as it is.
+    ''' </summary>
+    Private Sub TableRead(image As Byte())
+        RemoveHandler ModuleBigData.BigDataProgress, AddressOf TableProgress
+        RemoveHandler ModuleBigData.EMTableData, AddressOf TableRead
+        CloseProgress(Me)
+        Dim version As UInteger = BitConverter.ToUInt32(image, 0)
+        If version = 0 OrElse version = UInteger.MaxValue Then Return
+        Dim multipler() As Single = Nothing
+        getPosErrMultipler(multipler)
+        Dim start As Integer = BitConverter.ToInt32(image, 4)
+        Dim power As Integer = BitConverter.ToUInt16(image, 8)
+        Dim count As Integer = BitConverter.ToUInt16(image, 10) + IIf(version <= 2, 1, 0)
+        ControlText(TxtBox_Start, start / multipler(0))
+        ControlText(TxtBox_Interv, power)
+        ControlText(TxtBox_Points, count)
+        Invoke(New Action(Sub() TextBox_Keypress(TxtBox_Points, Nothing)))
+        For i As Integer = 0 To count - 1
+            Dim err As Integer = BitConverter.ToInt32(image, 12 + 4 * i)
+            If version <= 2 Then err -= start + CInt(i * 2 ^ power)
+            DataGridViewCellValue(DataGridView_ErrMap, i, "ErrorColumn", err / multipler(1))
+        Next
+        Invoke(New Action(AddressOf ShowErrChart))
+    End Sub
+
+    ''' <summary>
+    ''' Writes the grid to the drive in its own ErrorMapping revision, then the Save_EMTable task
+    ''' stores it, as loading a configuration file does.
+    ''' </summary>
+    Private Sub btnWrite_Click(sender As Object, e As EventArgs) Handles btnWrite.Click
+        Dim multipler() As Single = Nothing
+        getPosErrMultipler(multipler)
+        Dim version As UInteger = Revisions.ErrorMapping
+        Dim start As Integer = CInt(Val(TxtBox_Start.Text) * multipler(0))
+        Dim power As Integer = CInt(Val(TxtBox_Interv.Text))
+        Dim count As Integer = DataGridView_ErrMap.RowCount
+        Dim image(17 * 64 - 1) As Byte
+        BitConverter.GetBytes(version).CopyTo(image, 0)
+        BitConverter.GetBytes(start).CopyTo(image, 4)
+        BitConverter.GetBytes(CUShort(power)).CopyTo(image, 8)
+        BitConverter.GetBytes(CUShort(IIf(version <= 2, count - 1, count))).CopyTo(image, 10)
+        For i As Integer = 0 To count - 1
+            Dim err As Integer = CInt(Val(DataGridView_ErrMap.Rows(i).Cells("ErrorColumn").Value) * multipler(1))
+            If version <= 2 Then err += start + CInt(i * 2 ^ power)
+            BitConverter.GetBytes(err).CopyTo(image, 12 + 4 * i)
+        Next
+        For k As Integer = 0 To 16
+            agent.Write(CType(ODList.SystemMemory_Message + k, ODList), image.Skip(k * 64).Take(64).ToArray(), False)
+        Next
+        ModuleProtoThread.ExecuteTask(ModuleProtoThread.PT_Func_List.Save_EMTable)
+    End Sub
+#End Region
+
 End Class

@@ -318,7 +318,15 @@ Partial Public Class SettingFieldbus
         If result = Windows.Forms.DialogResult.OK Then   'check if user pressed "Save"
             ShowWaiting(Me)
             Task.Factory.StartNew(Sub()
-
+                                      ' agent_NewSegment appends each segment of the EDS object, asks for
+                                      ' the next one and sets saveEvent after the last; Deactivate sets it too.
+                                      edsStr.Clear()
+                                      saveEvent.Reset()
+                                      isSaving = True
+                                      agent.ReadSegment(ComLib.ODList.fieldbus_EDS_Segment)
+                                      saveEvent.WaitOne()
+                                      IO.File.WriteAllText(dlg.FileName, edsStr.ToString)
+                                      CloseWaiting(Me)
                                   End Sub)
         End If
     End Sub

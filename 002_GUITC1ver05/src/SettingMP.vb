@@ -82,11 +82,10 @@ Partial Public Class SettingMP
     Friend WithEvents lblCurrentLimtSectionValueUnit As System.Windows.Forms.Label
 
     ''' <summary>
-    ''' A class-level Dim is Private, so this link is reachable only from inside the form. It stays
-    ''' Nothing until it is assigned, and any call through it before then throws a
-    ''' NullReferenceException.
+    ''' A class-level Dim is Private, so this link is reachable only from inside the form. It is the
+    ''' shared agent, as on the other pages.
     ''' </summary>
-    Dim agent As RS232Agent
+    Dim agent As RS232Agent = RS232Agent.Instance
     ''' <summary>
     ''' An Integer field starts at 0 until it is assigned, so code that reads it before any
     ''' assignment sees 0.

@@ -28,7 +28,9 @@ Partial Class SettingMotorData
         Me.colPolePitch = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colFeedback = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.gbFeature = New System.Windows.Forms.GroupBox()
+        Me.btnNewMotor = New System.Windows.Forms.Button()
         CType(Me.dgvMotor, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.gbFeature.SuspendLayout()
         Me.SuspendLayout()
         '
         'dgvMotor
@@ -68,12 +70,22 @@ Partial Class SettingMotorData
         '
         'gbFeature
         '
+        Me.gbFeature.Controls.Add(Me.btnNewMotor)
         Me.gbFeature.Location = New System.Drawing.Point(12, 220)
         Me.gbFeature.Name = "gbFeature"
         Me.gbFeature.Size = New System.Drawing.Size(520, 200)
         Me.gbFeature.TabIndex = 1
         Me.gbFeature.TabStop = False
         Me.gbFeature.Text = "Feature"
+        '
+        'btnNewMotor
+        '
+        Me.btnNewMotor.Location = New System.Drawing.Point(12, 24)
+        Me.btnNewMotor.Name = "btnNewMotor"
+        Me.btnNewMotor.Size = New System.Drawing.Size(120, 30)
+        Me.btnNewMotor.TabIndex = 0
+        Me.btnNewMotor.Text = "New Motor"
+        Me.btnNewMotor.UseVisualStyleBackColor = True
         '
         'SettingMotorData
         '
@@ -86,6 +98,7 @@ Partial Class SettingMotorData
         Me.Name = "SettingMotorData"
         Me.Text = "Motor Data"
         CType(Me.dgvMotor, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.gbFeature.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
@@ -95,4 +108,5 @@ Partial Class SettingMotorData
     Friend WithEvents colPolePitch As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFeedback As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents gbFeature As System.Windows.Forms.GroupBox
+    Friend WithEvents btnNewMotor As System.Windows.Forms.Button
 End Class

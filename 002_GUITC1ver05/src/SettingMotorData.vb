@@ -30,6 +30,13 @@ Partial Public Class SettingMotorData
         generateContent()
     End Sub
 
+    ''' <summary>
+    ''' Opens SettingMotorData_DefineNewMotor, which places itself over gbFeature.
+    ''' </summary>
+    Private Sub btnNewMotor_Click(sender As Object, e As EventArgs) Handles btnNewMotor.Click
+        SettingMotorData_DefineNewMotor.Show(Me)
+    End Sub
+
     Private Async Sub generateContent()
 
         With Me.dgvMotor
@@ -40,6 +47,16 @@ Partial Public Class SettingMotorData
             .Rows.Add("Test1", "M2", 8, "Z")
             .Rows.Add("Test1", "M3", 8, "Z")
             .Rows.Add("Test1", "M4", 8, "Z")
+            ' The motors saved by SettingMotorData_DefineNewMotor follow, one row per ListElement
+            ' of UserDefine.xml, with the values it stored (type and feedback as combo indexes).
+            If IO.File.Exists(AppFolder & "UserDefine.xml") Then
+                Dim myXml As New Xml.XmlDocument
+                myXml.Load(AppFolder & "UserDefine.xml")
+                For Each node As Xml.XmlNode In myXml.DocumentElement.SelectNodes("ListElement")
+                    .Rows.Add(node("Name").InnerText, node.SelectSingleNode("Parame[Name='MotorType']/Value").InnerText,
+                              node.SelectSingleNode("Parame[Name='PolePitch']/Value").InnerText, node.SelectSingleNode("Parame[Name='FeedbackSelection']/Value").InnerText)
+                Next
+            End If
         End With
 
     End Sub

@@ -43,7 +43,7 @@ Public Class SettingPC
         txtCompLvlHighArray = {txtCompLvlHigh, txtCompLvlHigh_1, txtCompLvlHigh_2}
         cbbCompareModeArray = {cbbCompareMode, cbbCompareMode_1, cbbCompareMode_2}
 
-        For i As Integer = 0 To 2 Step 1
+        For Each i As Integer In {0, 1, 2}
             ' Each comparator's objects sit &H100 above the previous one's. For example, the third
             ' comparator (i = 2) writes Modulo at ODList.Modulo + &H200. Convert throws on text
             ' that is not a number or is out of range.

@@ -67,10 +67,10 @@ Partial Public Class TuneCurrent
 #Region "부속루틴"
 
     ''' <summary>
-    ''' Fields declared with Dim at class level are Private to this form. Each starts as Nothing,
-    ''' zero or False, so agent holds no serial link object until one is assigned to it.
+    ''' Fields declared with Dim at class level are Private to this form. agent is the one serial
+    ''' link every page shares; the others start as Nothing, zero or False.
     ''' </summary>
-    Dim agent                               As ComLib.RS232Agent
+    Dim agent                               As ComLib.RS232Agent = ComLib.RS232Agent.Instance
     ''' <summary>
     ''' UInt16 keeps the value unsigned, from 0 to 65535. With the default integer overflow checks,
     ''' a result below 0 or above 65535 raises an OverflowException instead of wrapping.

@@ -48,6 +48,9 @@ Partial Public Class WizardForValueChange
             ' meant for other forms.
             RemoveHandler agent.WriteOK, AddressOf agent_WriteOK
             RemoveHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
+            ' Ends ShowDialog as hiding a dialog does in .NET; under Mono a hidden dialog would
+            ' keep every other window disabled.
+            DialogResult = DialogResult.Cancel
             Main.ReActivateForm()
 
         End If

@@ -25,7 +25,8 @@ Public Module DriveTasks
     Private motorOn As Boolean = False
 
     ''' <summary>
-    ''' Revisions at the minima ValidateRevisions accepts, the revision count, a device name, small
+    ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
+    ''' with its compressed source), the revision count, the VM flash origin, a device name, small
     ''' table counts with a name for each entry, and the fault code given on the command line.
     ''' </summary>
     Public Sub Seed(fault As UShort)
@@ -34,15 +35,23 @@ Public Module DriveTasks
                 {ODList.REVProtothread, 1}, {ODList.REVControlFunction, 5}, {ODList.REVControlLoop, 3},
                 {ODList.REVCommutation, 2}, {ODList.REVPowerStage, 5}, {ODList.REVAutotuner, 1}, {ODList.REVFrontPanel, 0},
                 {ODList.REVDigitalInput, 2}, {ODList.REVDigitalOutput, 2}, {ODList.REVEncoderFeedback, 3},
-                {ODList.REVAuxiliaryCommand, 2}, {ODList.REVLogger, 1}, {ODList.REVVirtualMachine, 4},
+                {ODList.REVAuxiliaryCommand, 2}, {ODList.REVLogger, 1}, {ODList.REVVirtualMachine, 5},
                 {ODList.REVErrorMapping, 2}, {ODList.REVEncoderEmulation, 0}, {ODList.REVCoggingCompensator, 0},
-                {ODList.REVPositionComparator, 1}, {ODList.APIVersion, 21},
+                {ODList.REVPositionComparator, 1}, {ODList.APIVersion, 21}, {ODList.VMFlash_Address, &H3E8000},
                 {ODList.DInFuncCnt, 4}, {ODList.DOutFuncCnt, 4}, {ODList.HMErrCodeCnt, 2}, {ODList.ATErrCodeCnt, 2},
                 {ODList.DInPinCnt, 4}, {ODList.DInNoLimitPinCnt, 2}, {ODList.DInLimitActivePinCnt, 2},
                 {ODList.DOutPinCnt, 2}, {ODList.DOutNoMotorOnPinCnt, 1}, {ODList.DOutMotorOnPinCnt, 1}}
             Put(kv.Key, kv.Value)
         Next
         Put(ODList.DeviceName, "Stand-in drive")
+        ' A DC bus voltage for the live readings (SettingMP's Power Stage).
+        Put(ODList.VDC_Result, 48)
+        ' A 20 kHz power stage and a 1000 nm encoder, so the tuning pages' sample counts and unit
+        ' conversions are finite.
+        Put(ODList.PWMFrequency, 20000)
+        Put(ODList.FmFdbkRes, 1000)
+        ' The EDS file SettingFieldbus downloads, longer than one 64-byte segment.
+        Put(ODList.fieldbus_EDS_Segment, Text.Encoding.ASCII.GetBytes("[FileInfo]" & vbCrLf & "FileName=stand-in.eds" & vbCrLf & "Description=Stand-in drive" & vbCrLf & "[DeviceInfo]" & vbCrLf & "ProductName=Stand-in drive" & vbCrLf))
         For i = 0 To 3
             Put(ODList.REVDInFuncName0 + i, "Input function " & i)
             Put(ODList.REVDOutFuncName0 + i, "Output function " & i)
@@ -52,6 +61,8 @@ Public Module DriveTasks
             Put(ODList.REVATErrCode0 + i, "Tuning error " & i)
         Next
         Put(ODList.ErrorState, fault)
+        ' A fault given at start is also the one record of the fault history.
+        If fault <> 0 Then Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, fault)
     End Sub
 
 #Region "Status word"

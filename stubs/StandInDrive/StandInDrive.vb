@@ -216,14 +216,15 @@ Public Module StandInDrive
 
     ''' <summary>
     ''' STW u32; the VM word (pause bit 15, step number) only while the VM runs (STW bit 8); Delay
-    ''' u16 (0); then each of the eight slots' source value in the width ModuleHeartBeat's ChTable
-    ''' gives it: a sine, one period per second, shifted by slot.
+    ''' u16, the heartbeat periods since the last frame (1: Scope steps its time axis by it); then
+    ''' each of the eight slots' source value in the width ModuleHeartBeat's ChTable gives it: a
+    ''' sine, one period per second, shifted by slot.
     ''' </summary>
     Private Function HeartbeatData() As Byte()
         Dim stw = DriveTasks.StatusWord()
         Dim data As New List(Of Byte)(BitConverter.GetBytes(stw))
         If (stw And (1UI << 8)) <> 0 Then data.AddRange(BitConverter.GetBytes(DriveTasks.VmWord()))
-        data.AddRange(BitConverter.GetBytes(0US))
+        data.AddRange(BitConverter.GetBytes(1US))
         Dim t = (DateTime.Now - started).TotalSeconds
         For i = 0 To 7
             Dim src = CInt(Value(ODList.HbChsIndex + i))

@@ -1,0 +1,284 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ComLib
+
+''' <summary>
+''' Scope, opened from Main's tool strip against the stand-in drive: recording (Normal from the drive
+''' log, Rolling from the heartbeat), presets and plot windows, the plot's views and exports, the quick
+''' controls, and the Debugger opened from its status strip.
+''' </summary>
+Public Class ScopeTests
+
+#Region "Helpers"
+    ''' <summary>HbDataSource indexes of the channels the tests record.</summary>
+    Private Const IqRef As Integer = 24, VDCFdb As Integer = 6, DigitalInput As Integer = 51
+
+    ''' <summary>
+    ''' Scope as a user opens it, connected, from Main's tool strip: Main hides. The program's own
+    ''' start shows Main again when My.Application enters its message loop, so that comes first.
+    ''' </summary>
+    Private Shared Function OpenScope() As Scope
+        WaitUntil(Function() Run(Function() Application.MessageLoop), 30)
+        Connect()
+        Run(Sub() MainWindow.tsbScope.PerformClick())
+        Assert.False(Run(Function() MainWindow.Visible), "Main hidden")
+        Return Run(Function() GUI_TC1_ver_0_5.My.MyProject.Forms.Scope)
+    End Function
+
+    ''' <summary>Closes Scope as its close box does.</summary>
+    Private Shared Sub CloseScope(scope As Scope)
+        Run(Sub() scope.Close())
+    End Sub
+
+    ''' <summary>Chooses item index of a box as a user does, which commits the selection.</summary>
+    Private Shared Sub Pick(box As ComboBox, index As Integer)
+        box.SelectedIndex = index
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Sets the eight channel boxes to sources, ChOff (0) past its end.</summary>
+    Private Shared Sub Choose(scope As Scope, sources As Integer())
+        Dim boxes = {scope.cbbCh1, scope.cbbCh2, scope.cbbCh3, scope.cbbCh4, scope.cbbCh5, scope.cbbCh6, scope.cbbCh7, scope.cbbCh8}
+        For i = 0 To 7
+            Pick(boxes(i), If(i < sources.Length, sources(i), 0))
+        Next
+    End Sub
+
+    ''' <summary>A new plot window of scope, Normal at 1000 Hz, the most samples, with the sources given.</summary>
+    Private Shared Function NewPlot(scope As Scope, ParamArray sources As Integer()) As Scope_Chart
+        Return Run(Function()
+                       scope.cbbScopeType.SelectedIndex = 0
+                       scope.cbbTriggerType.SelectedIndex = 0
+                       Choose(scope, sources)
+                       scope.cbbSampleRate.SelectedIndex = 9
+                       scope.cbbSampleCount.SelectedIndex = 0
+                       scope.NewPlotToolStripMenuItem1.PerformClick()
+                       Return scope.MdiChildren.OfType(Of Scope_Chart).Last()
+                   End Function)
+    End Function
+
+    ''' <summary>Clicks a plot's save item and answers its Save As dialog with file.</summary>
+    Private Shared Sub SaveAs(chart As Scope_Chart, item As ToolStripMenuItem, file As String)
+        Run(Sub() chart.BeginInvoke(New Action(AddressOf item.PerformClick)))
+        Dim dialog As Form = Nothing
+        Assert.True(WaitUntil(Function()
+                                  dialog = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Save As" AndAlso f.Visible))
+                                  Return dialog IsNot Nothing
+                              End Function), "Save As")
+        Run(Sub()
+                Dim label = dialog.Controls.OfType(Of Label).First(Function(l) l.Text = "File name:")
+                dialog.Controls.OfType(Of ComboBox).First(Function(c) Math.Abs(c.Top - label.Top) < c.Height).Text = file
+                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+            End Sub)
+        ' The save item finishes before a Run sees its dialog closed.
+        Assert.True(WaitUntil(Function() Run(Function() Not dialog.Visible)), "saved")
+        Assert.True(IO.File.Exists(file), file)
+    End Sub
+
+    ''' <summary>The stand-in's logger sample k of recorded channel c: a sine of amplitude c + 1, 64 samples a period.</summary>
+    Private Shared Function Logged(c As Integer, k As Integer) As Single
+        Return CSng((c + 1) * Math.Sin(2 * Math.PI * k / 64))
+    End Function
+#End Region
+
+#Region "Record"
+    ''' <summary>
+    ''' Rolling: the heartbeat streams the chosen sources (slots 2 and 5) at 50 Hz; the plot keeps the
+    ''' last 125 samples, 20 ms apart, each row one beat: the stand-in's sine of the slot, the
+    ''' second source a radian ahead of the first.
+    ''' </summary>
+    <Fact>
+    Public Sub RollingRecordingStreamsTheHeartbeat()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, 0, IqRef, 0, 0, VDCFdb)
+            Run(Sub()
+                    scope.cbbScopeType.SelectedIndex = 1
+                    scope.cbbSampleRate.SelectedIndex = 5
+                    scope.cbbSampleCount.SelectedIndex = 8
+                    scope.btnStartRecord.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Val(Run(Function() chart.txtXMin.Text)) > 0, 30), "streamed")
+            Run(Sub() scope.btnStopRecord.PerformClick())
+            Threading.Thread.Sleep(500)
+
+            Dim file = Path.Combine(Dir, "rolling.txt")
+            SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
+            Dim rows = IO.File.ReadAllLines(file)
+            Assert.Equal("No.;Time(ms);IqRef(A);VDCFdb(mV);", rows(0))
+            Assert.Equal(1 + 125, rows.Length)
+            For k = 1 To 125
+                Dim cells = rows(k).Split(";"c).Take(4).Select(Function(v) CDbl(v)).ToArray()
+                If k > 1 Then Assert.Equal(20.0, cells(1) - CDbl(rows(k - 1).Split(";"c)(1)), 3)
+                Dim next1 = {cells(2) * Math.Cos(1) + Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1), cells(2) * Math.Cos(1) - Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1)}
+                Assert.InRange(next1.Min(Function(v) Math.Abs(v - cells(3))), 0, 0.00001)
+            Next
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Analyse"
+    ''' <summary>
+    ''' The FFT view of a signal the test gives the plot, 1.5 at 125 Hz over an offset, sampled at
+    ''' 1000 Hz: its peak stands at 125 Hz with the signal's amplitude.
+    ''' </summary>
+    <Fact>
+    Public Sub FftViewPeaksAtTheGivenSignalsFrequency()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, IqRef)
+            Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1},
+                .Y = {Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray()}}
+            Run(Sub() chart.PlotXY(signal))
+            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
+            Run(Sub() chart.tsmiFFT.PerformClick())
+            Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+            Dim peak = Run(Function() chart.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First())
+            Assert.Equal(125.0, peak.XValue, 6)
+            Assert.Equal(1.5, peak.YValues(0), 3)
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A given signal filling the two-channel plot, 2048 samples at 1 ms: on CH1 a sine of amplitude
+    ''' 2, 64 samples a period; on CH8 a count 0 to 7.
+    ''' </summary>
+    Private Shared Function GivenSignal(chart As Scope_Chart) As Double()
+        Dim sine = Enumerable.Range(0, 2048).Select(Function(k) 2 * Math.Sin(2 * Math.PI * k / 64)).ToArray()
+        Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 2048).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1, Scope_Chart.Ch_List.Ch8},
+            .Y = {sine, Enumerable.Range(0, 2048).Select(Function(k) CDbl(k Mod 8)).ToArray()}}
+        Run(Sub()
+                chart.btnClip.PerformClick()
+                chart.PlotXY(signal)
+            End Sub)
+        Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "2048"), "drawn")
+        Return sine
+    End Function
+
+    ''' <summary>Presses the left button at (x, y) of the plot, drags to (x2, y2) and lets go.</summary>
+    Private Shared Sub Drag(chart As Scope_Chart, x As Integer, y As Integer, Optional x2 As Integer = -1, Optional y2 As Integer = -1)
+        For Each e In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+            Dim p = If(e = "OnMouseDown" OrElse x2 < 0, New Drawing.Point(x, y), New Drawing.Point(x2, y2))
+            GetType(Control).GetMethod(e, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(chart.pnlNormal, {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' On a given signal: markers A and B read the time and each channel's value under them; a zoom
+    ''' rectangle narrows both axes and Reset Zoom restores them; Statistics shows the sine's
+    ''' minimum, maximum, mean and RMS.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkersZoomAndStatisticsReadTheGivenSignal()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, IqRef, 0, 0, 0, 0, 0, 0, DigitalInput)
+            Dim sine = GivenSignal(chart)
+
+            Run(Sub() chart.tsbMarkA.PerformClick())
+            Run(Sub() Drag(chart, 200, 100))
+            Run(Sub() chart.tsbMarkB.PerformClick())
+            Run(Sub() Drag(chart, 300, 100))
+            Assert.True(WaitUntil(Function() Run(Function() chart.lblBX.Text) <> ""), "markers")
+            Run(Sub()
+                    Dim a = CInt(chart.lblAX.Text), b = CInt(chart.lblBX.Text)
+                    Assert.True(a < b, "A left of B")
+                    Assert.Equal(sine(a - 1).ToString("N5"), chart.lblCH1A.Text)
+                    Assert.Equal(sine(b - 1).ToString("N5"), chart.lblCH1B.Text)
+                    Assert.Equal(CStr(a - b), chart.lblDeltaX.Text)
+                End Sub)
+
+            Run(Sub()
+                    chart.tsbClearMark.PerformClick()
+                    chart.tsbZoom.PerformClick()
+                    Drag(chart, 200, 50, 400, 150)
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() Not chart.chkXAutoScale.Checked)), "zoomed")
+            Run(Sub()
+                    Assert.InRange(CDbl(chart.txtXMin.Text), 2, CDbl(chart.txtXMax.Text) - 1)
+                    Assert.InRange(CDbl(chart.txtXMax.Text), 3, 1023)
+                    Assert.InRange(CDbl(chart.txtYMin.Text), -2.999, CDbl(chart.txtYMax.Text) - 0.001)
+                    Assert.InRange(CDbl(chart.txtYMax.Text), -2.999, 7.999)
+                    chart.tsbResetZoom.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMin.Text = "1" AndAlso chart.txtXMax.Text = "2048")), "reset")
+
+            Run(Sub() chart.tsmiStatistics.PerformClick())
+            Dim statistics = Run(Function() GUI_TC1_ver_0_5.My.MyProject.Forms.Statistics)
+            Run(Sub() chart.Invalidate())
+            Assert.True(WaitUntil(Function() Run(Function() statistics.dgvStatistics.Rows(0).Cells(2).Value) IsNot "N/A"), "statistics")
+            Assert.Equal({"IqRef", "-2", "2", "0", "1.414"}, Run(Function() {0, 2, 3, 4, 7}.Select(Function(c) CStr(statistics.dgvStatistics.Rows(0).Cells(c).Value))))
+            Run(Sub() statistics.Close())
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Quick control"
+    ''' <summary>An entry's value on the drive, read as the program reads it.</summary>
+    Private Shared Function Drive(index As ODList) As Double
+        Return CDbl(ModuleDataReader.GetValueAsync(index).Result)
+    End Function
+
+    ''' <summary>Switches the motor with the Trial Run tab's button and waits for the heartbeat to tell.</summary>
+    Private Shared Sub MotorButton(scope As Scope, status As String)
+        Run(Sub() scope.btnMotorON.PerformClick())
+        Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = status, 20), status)
+    End Sub
+
+    ''' <summary>
+    ''' With a script in the drive's flash, the Script tab runs, pauses, resumes and stops it; the Gain
+    ''' tab copies the gains shown into the third set, and choosing that set shows them.
+    ''' </summary>
+    <Fact>
+    Public Sub ScriptControlAndGainSetsFromScope()
+        Dim scope = OpenScope()
+        Try
+            ModuleProtoThread.ExecuteTask(ModuleProtoThread.PT_Func_List.Save_VMCode)
+            Assert.True(WaitUntil(Function() Drive(ODList.haveStxCode) = 1), "script saved")
+            Run(Sub() scope.tceScope.SelectedIndex = 3)
+            Assert.True(WaitUntil(Function() Run(Function() scope.btnScriptRun.Enabled)), "code present")
+            ' The buttons follow the VM's state in the heartbeat: Run while idle or paused, Pause
+            ' while running, Stop while running or paused.
+            For Each [step] In {(scope.btnScriptRun, "running"), (scope.btnScriptPause, "paused"), (scope.btnScriptRun, "running"), (scope.btnScriptStop, "idle")}
+                Run(Sub() [step].Item1.PerformClick())
+                Assert.True(WaitUntil(Function() Run(Function() {scope.btnScriptRun.Enabled, scope.btnScriptPause.Enabled, scope.btnScriptStop.Enabled}).SequenceEqual(
+                    If([step].Item2 = "running", {False, True, True}, If([step].Item2 = "paused", {True, False, True}, {True, False, False})))), [step].Item2)
+            Next
+            Assert.Equal(0.0, Drive(ODList.Script_Control))
+
+            Dim gains = Run(Function() {scope.txtPosKp, scope.txtPosKi, scope.txtPosIKp, scope.txtPosIKi, scope.txtPosIKd, scope.txtVelKp, scope.txtVelKi})
+            Run(Sub() scope.tceScope.SelectedIndex = 2)
+            Assert.True(WaitUntil(Function() Run(Function() scope.rb1st.Checked)), "gains read")
+            Run(Sub()
+                    For i = 0 To 6
+                        gains(i).Text = CStr(i + 1)
+                    Next
+                    scope.Copyto3.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Enumerable.Range(0, 7).All(Function(i) Drive(ODList.MCP1_Lp_VelPosPISet2_PosKp + i) = i + 1)), "set 3 written")
+            Run(Sub()
+                    For Each box In gains
+                        box.Clear()
+                    Next
+                    scope.rb3rd.Checked = True
+                End Sub)
+            Assert.Equal({"1", "2", "3", "4", "5", "6", "7"}, Run(Function() gains.Select(Function(b) b.Text).ToArray()))
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+#End Region
+
+#Region "Debugger"
+#End Region
+
+End Class

@@ -1,0 +1,359 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+Imports ComLib
+
+''' <summary>
+''' The setting pages SettingMotorData, SettingMT, SettingMP, SettingFeedback and SettingFieldbus,
+''' opened from Main's tree and run through their own handlers, against the stand-in drive.
+''' </summary>
+Public Class SettingPagesTests
+
+#Region "Helpers"
+    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after 10 s).</summary>
+    Private Shared Function Shown(typeName As String) As Form
+        Dim found As Form = Nothing
+        WaitUntil(Function()
+                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
+                      Return found IsNot Nothing
+                  End Function)
+        Return found
+    End Function
+
+    ''' <summary>Clicks, without waiting, what opens Mono's file dialog (a form); answers it with file.</summary>
+    Private Shared Sub ChooseFile(click As Action, file As String)
+        MainWindow.BeginInvoke(click)
+        Dim form = Shown("DialogForm")
+        Assert.NotNull(form)
+        Run(Sub()
+                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+                Dim control = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                CType(control("fileNameComboBox"), ComboBox).Text = file
+                CType(control("openSaveButton"), Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Waits until box shows expected, as the page's asynchronous reads fill it.</summary>
+    Private Shared Sub Shows(expected As String, box As Control)
+        WaitUntil(Function() Run(Function() box.Text) = expected)
+        Assert.Equal(expected, Run(Function() box.Text))
+    End Sub
+
+    ''' <summary>Waits until the page's reads have filled box, before a user would type in it.</summary>
+    Private Shared Sub Filled(box As Control)
+        Assert.True(WaitUntil(Function() Run(Function() box.Text) <> ""), "filled")
+    End Sub
+
+    ''' <summary>
+    ''' An entry's value as SaveToFile writes it: float entries as the hex of the double's bits.
+    ''' </summary>
+    Private Shared Function Saved(index As ODList, value As Double) As String
+        If ODTable.Instance.Index_LUT(index >> 8).DataType(index And &HFF) <> ODTable.DType.Datatype_float Then Return $"<Value>{value}</Value>"
+        Return $"<Value>{value}</Value><HexValue>{BitConverter.DoubleToInt64Bits(value):X}</HexValue>"
+    End Function
+
+    ''' <summary>
+    ''' Browses, with no drive connected, a .cfg holding entries at the feature revisions the
+    ''' stand-in drive reports, runs act while the pages show it, then leaves preview.
+    ''' </summary>
+    Private Shared Sub Browsing(entries As (Index As ODList, Value As Double)(), act As Action)
+        Dim form = Page(Of Communication)("Communication")
+        If Run(Function() RS232Agent.Instance.IsConnected) Then Run(Sub() form.btnDisconnect.PerformClick())
+        Assert.True(WaitUntil(Function() Not Run(Function() RS232Agent.Instance.IsConnected)))
+        Run(Sub() form.tceCommunication.SelectedTab = form.tpPreview)
+        Dim file = Path.Combine(Dir, "browse.cfg")
+        IO.File.WriteAllText(file, "<ODLists><FileVersion><Value>2</Value></FileVersion>" &
+            "<FeatureVersion><Value>ControlFunction=5,PowerStage=5,EncoderFeedback=3,Fieldbus=0</Value></FeatureVersion>" &
+            String.Concat(entries.Select(Function(e) $"<ODList><Index>{CUInt(e.Index)}</Index>{Saved(e.Index, e.Value)}<Feature>ControlFunction</Feature><Version>0</Version></ODList>")) & "</ODLists>")
+        Try
+            ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), file)
+            Assert.True(WaitUntil(Function() Run(Function() MainWindow.IsPreview)), "browse")
+            act()
+        Finally
+            Run(Sub()
+                    form.chkPreviewEnable.Checked = False
+                    MainWindow.chkPreview.Checked = False
+                    form.tceCommunication.SelectedTab = form.tpRS232
+                End Sub)
+            ModuleOfflineReader.clearOfflineDic()
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Types text into a bound box as a user does: the first key press lets ModuleTextBoxValidator
+    ''' keep the text before the edit, the text changes while the box has the focus, Enter commits.
+    ''' </summary>
+    Private Shared Sub Type(box As TextBox, text As String)
+        Run(Sub() box.Focus())
+        Assert.True(WaitUntil(Function() Run(Function() box.Focused)), "focus")
+        Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(key)})
+        Run(Sub()
+                press(text(0))
+                box.Text = text
+                press(ChrW(Keys.Enter))
+            End Sub)
+    End Sub
+
+    ''' <summary>Picks item in a combo box and commits it, as a user's choice does.</summary>
+    Private Shared Sub Choose(box As ComboBox, item As String)
+        Run(Sub()
+                box.SelectedIndex = box.FindStringExact(item)
+                GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+            End Sub)
+    End Sub
+
+    ''' <summary>The value the stand-in drive holds at index, read as the pages read it.</summary>
+    Private Shared Function Drive(index As ODList) As Object
+        Return ModuleDataReader.GetValueAsync(index).Result
+    End Function
+
+    ''' <summary>Waits until the drive holds expected at index, as the agent's writes arrive.</summary>
+    Private Shared Sub Holds(expected As Double, index As ODList)
+        WaitUntil(Function() CDbl(Drive(index)) = expected)
+        Assert.Equal(expected, CDbl(Drive(index)), 6)
+    End Sub
+
+    ''' <summary>Leaves page T for Communication and comes back, so the page reads the drive again.</summary>
+    Private Shared Function Revisit(Of T As Form)(name As String) As T
+        Page(Of Communication)("Communication")
+        Return Page(Of T)(name)
+    End Function
+#End Region
+
+    ''' <summary>
+    ''' New Motor on the motor list opens SettingMotorData_DefineNewMotor; its two pages filled and
+    ''' Finish save the motor to UserDefine.xml, and the list shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub NewMotorIsSavedToUserDefineXmlAndShownInTheList()
+        Dim file = ModuleFileIO.AppFolder & "UserDefine.xml"
+        Dim before As String = If(IO.File.Exists(file), IO.File.ReadAllText(file), Nothing)
+        Try
+            Dim list = Page(Of SettingMotorData)("SettingMotorData")
+            Run(Sub() list.btnNewMotor.PerformClick())
+            Dim define = Run(Function() Application.OpenForms.OfType(Of SettingMotorData_DefineNewMotor).Single())
+            Run(Sub()
+                    define.txtMotorName.Text = "Test motor"
+                    define.cbbMotorType.SelectedIndex = 1
+                    define.txtPeakCurrent.Text = "6"
+                    define.txtConCurrent.Text = "2"
+                    define.txtPolePitch.Text = "4"
+                    define.btnNext.PerformClick()
+                    define.txtABEncRes.Text = "10000"
+                    define.btnNext.PerformClick()
+                End Sub)
+
+            Assert.False(Run(Function() define.Visible))
+            Dim saved = XDocument.Load(file).Root.Elements("ListElement").Last()
+            Assert.Equal("Test motor", saved.Element("Name").Value)
+            Dim param = Function(name As String) saved.Elements("Parame").Single(Function(p) p.Element("Name").Value = name)
+            Assert.Equal("10000", param("EncoderResolution").Element("Value").Value)
+            Assert.Equal("counts per revolution", param("EncoderResolution").Element("unit").Value)
+            Assert.Equal("pair", param("PolePitch").Element("unit").Value)
+            Dim row = Run(Function() list.dgvMotor.Rows(list.dgvMotor.Rows.Count - 1).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)).ToArray())
+            Assert.Equal({"Test motor", "1", "4", "0"}, row)
+        Finally
+            If before Is Nothing Then IO.File.Delete(file) Else IO.File.WriteAllText(file, before)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Motor resistance typed on SettingMT reaches the drive halved, and the page shows the drive's
+    ''' value doubled again when it reads it back.
+    ''' </summary>
+    <Fact>
+    Public Sub MotorResistanceReachesTheDriveHalvedAndShowsAgain()
+        Connect()
+        Dim motor = Page(Of SettingMT)("SettingMT")
+        Filled(motor.txtMotorResistance)
+        Type(motor.txtMotorResistance, "12")
+        Holds(6, ODList.MCP1_MS_Resistance)
+        Run(Sub() motor.txtMotorResistance.Text = "")
+        motor = Revisit(Of SettingMT)("SettingMT")
+        Shows("12", motor.txtMotorResistance)
+    End Sub
+
+    ''' <summary>
+    ''' Rotation mode Optimized on SettingMT sets both mode bits of the control word and opens the
+    ''' range; Change opens WizardForValueChange's motor page, whose Apply with Normal clears them,
+    ''' opens the soft limits and writes the encoder type shown.
+    ''' </summary>
+    <Fact>
+    Public Sub RotationModeAndTheMotorPageOfTheWizardWriteTheControlWord()
+        Connect()
+        Dim motor = Page(Of SettingMT)("SettingMT")
+        Choose(motor.cbbRotMode, "Optimized")
+        Holds(&HC0, ODList.ControlWord)
+        Holds(Integer.MaxValue, ODList.PositiveSoftLimit)
+        Holds(Integer.MinValue, ODList.NegativeSoftLimit)
+
+        Run(Sub() motor.btnChange.PerformClick())
+        Dim wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
+        Assert.True(WaitUntil(Function() Run(Function() wizard.txt_MT_CurrentEncoderType.Text) = "Incremental A/B"))
+        Run(Sub() wizard.cbb_MT_NewRotaryMode.SelectedIndex = wizard.cbb_MT_NewRotaryMode.FindStringExact("Normal"))
+        Run(Sub() wizard.btn_MT_Apply.PerformClick())
+        Holds(0, ODList.ControlWord)
+        Holds(&H7FFFFFFF, ODList.PositiveSoftLimitLatch)
+        Holds(0, ODList.EncoderRegister)
+        Assert.False(Run(Function() wizard.Visible))
+        Dim guide = Shown("Wizard")
+        If guide IsNot Nothing Then Run(Sub() guide.Close())
+    End Sub
+
+    ''' <summary>
+    ''' The rated speed typed on SettingMP's Velocity tab in user units reaches the drive in counts
+    ''' (UnitToCnt_V, truncated) and shows again in user units.
+    ''' </summary>
+    <Fact>
+    Public Sub RatedSpeedReachesTheDriveInCountsAndShowsInUserUnits()
+        Connect()
+        RS232Agent.Instance.Write(ODList.FmFdbkRes, 1000)
+        Holds(1000, ODList.FmFdbkRes)
+        ModuleUnit.InitUnit()
+        Assert.True(WaitUntil(Function() ModuleUnit.UnitToCnt_V = 1000))
+        Dim limits = Page(Of SettingMP)("SettingMP")
+        Run(Sub() limits.tabControl.SelectedTab = limits.tpVelocity)
+        Filled(limits.txtMotorRatedSpeed)
+        Type(limits.txtMotorRatedSpeed, "12.5")
+        Holds(12500, ODList.MotorMaxRPM)
+        Run(Sub() limits.txtMotorRatedSpeed.Text = "")
+        limits = Revisit(Of SettingMP)("SettingMP")
+        Run(Sub() limits.tabControl.SelectedTab = limits.tpVelocity)
+        Shows("12.500", limits.txtMotorRatedSpeed)
+    End Sub
+
+    ''' <summary>
+    ''' SettingMP's Power Stage tab writes the high trip voltage and polls the drive while it is
+    ''' open: the bus voltage the drive reports shows in the VDC box.
+    ''' </summary>
+    <Fact>
+    Public Sub PowerStageWritesTheTripVoltageAndShowsLiveReadings()
+        Connect()
+        Dim limits = Page(Of SettingMP)("SettingMP")
+        Run(Sub() limits.tabControl.SelectedTab = limits.tpPowerStage)
+        Assert.True(WaitUntil(Function() Run(Function() limits.Timer1.Enabled)))
+        Filled(limits.txtTripVoltageLow)
+        Type(limits.txtTripVoltageHigh, "300")
+        Holds(300, ODList.S_VOLT_HIGH)
+        Shows("48.000", limits.txtVDC)
+    End Sub
+
+    ''' <summary>
+    ''' On SettingFeedback's A/B page the pulse width filter and the index inversion reach the
+    ''' drive (its value and bit 1 of the configuration register) and show again.
+    ''' </summary>
+    <Fact>
+    Public Sub EncoderSetUpReachesTheDriveAndShowsAgain()
+        Connect()
+        Dim feedback = Page(Of SettingFeedback)("SettingFeedback")
+        Shows("Incremental A/B", feedback.txtEncoderType)
+        Filled(feedback.txtIPEFF)
+        Type(feedback.txtIPEFF, "12")
+        Holds(12, ODList.IPEFF)
+        Run(Sub() GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(feedback.chkInvertIndex_AB, {EventArgs.Empty}))
+        Holds(2, ODList.U_CONFIG_DIAGNOSE_CFG_REGISTERS)
+        Run(Sub() feedback.txtIPEFF.Text = "")
+        feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+        Shows("12", feedback.txtIPEFF)
+        Assert.True(Run(Function() feedback.chkInvertIndex_AB.Checked))
+    End Sub
+
+    ''' <summary>
+    ''' SettingFieldbus's CANopen page: the persistent node ID and baud code reach the drive (the
+    ''' baud as its position in the list), Save Node ID writes the store command, and Refresh shows
+    ''' the drive's values.
+    ''' </summary>
+    <Fact>
+    Public Sub CanOpenNodeIdAndBaudReachTheDriveAndShowOnRefresh()
+        Connect()
+        Dim fieldbus = Page(Of SettingFieldbus)("SettingFieldbus")
+        Filled(fieldbus.txtPersistentNodeID)
+        Type(fieldbus.txtPersistentNodeID, "5")
+        Holds(5, ODList.fieldbus_PersistentNodeID)
+        Choose(fieldbus.cbbPersistentBaudCode, "250000")
+        Holds(3, ODList.fieldbus_PersistentBaudCode)
+        Run(Sub() fieldbus.btnSaveNodeID.PerformClick())
+        Holds(&H65766173, ODList.fieldbus_CurrentASCIINodeID)
+        Run(Sub()
+                fieldbus.txtPersistentNodeID.Text = ""
+                fieldbus.cbbPersistentBaudCode.SelectedIndex = -1
+                fieldbus.btnRefresh.PerformClick()
+            End Sub)
+        Shows("5", fieldbus.txtPersistentNodeID)
+        Shows("250000", fieldbus.cbbPersistentBaudCode)
+    End Sub
+
+    ''' <summary>
+    ''' A node ID outside 1 to 127 is refused by the page's validator: the box turns red, Enter puts
+    ''' the old text back and nothing is written.
+    ''' </summary>
+    <Fact>
+    Public Sub NodeIdOutsideItsLimitsIsRefused()
+        Connect()
+        Dim fieldbus = Page(Of SettingFieldbus)("SettingFieldbus")
+        Filled(fieldbus.txtPersistentNodeID)
+        Type(fieldbus.txtPersistentNodeID, "9")
+        Holds(9, ODList.fieldbus_PersistentNodeID)
+        Run(Sub() fieldbus.txtPersistentNodeID.Focus())
+        Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fieldbus.txtPersistentNodeID, {New KeyPressEventArgs(key)})
+        Run(Sub()
+                press("1"c)
+                fieldbus.txtPersistentNodeID.Text = "128"
+            End Sub)
+        Assert.Equal(Drawing.Color.Red, Run(Function() fieldbus.txtPersistentNodeID.BackColor))
+        Run(Sub() press(ChrW(Keys.Enter)))
+        Assert.Equal("9", Run(Function() fieldbus.txtPersistentNodeID.Text))
+        Threading.Thread.Sleep(500)
+        Assert.Equal(9, CInt(Drive(ODList.fieldbus_PersistentNodeID)))
+    End Sub
+
+    ''' <summary>
+    ''' Change Type on SettingFeedback opens WizardForValueChange's feedback page with the drive's
+    ''' values; a new resolution, Next, Rescale and Apply write the resolution (times 1000 on this
+    ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangeOfResolutionThroughTheWizardIsAppliedToTheDrive()
+        Connect()
+        RS232Agent.Instance.Write(ODList.P03_01_Linear_Encoder_Resolution, 1000)
+        RS232Agent.Instance.Write(ODList.P03_02_Module_Quick_Shift, 32000)
+        RS232Agent.Instance.Write(ODList.P13_60_Over_velocity_Threshold, 300000)
+        Holds(300000, ODList.P13_60_Over_velocity_Threshold)
+        ModuleUnit.InitUnit()
+        Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+        Shows("1", feedback.txtMotorEncoderResolution)
+
+        Run(Sub() feedback.btnChangeType.PerformClick())
+        Dim wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
+        Shows("300", wizard.txt_FB_CurrentOverVelocityProtect)
+        Shows("1", wizard.txt_FB_NewResolution)
+        Run(Sub() wizard.btn_FB_Next.PerformClick())
+        Run(Sub() wizard.txt_FB_NewResolution.Text = "2")
+        Run(Sub() wizard.btn_FB_Rescale.PerformClick())
+        Run(Sub() wizard.btn_FB_Apply.PerformClick())
+        Holds(2000, ODList.P03_01_Linear_Encoder_Resolution)
+        Holds(16000, ODList.P03_02_Module_Quick_Shift)
+        Holds(300000, ODList.P13_60_Over_velocity_Threshold)
+        Holds(0, ODList.EncoderRegister)
+        Assert.False(Run(Function() wizard.Visible))
+        Dim guide = Shown("Wizard")
+        If guide IsNot Nothing Then Run(Sub() guide.Close())
+    End Sub
+
+    ''' <summary>
+    ''' Download EDS saves, to the file chosen, the drive's EDS text as its segments arrive.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadEdsSavesTheDrivesEdsText()
+        Connect()
+        Dim fieldbus = Page(Of SettingFieldbus)("SettingFieldbus")
+        Dim file = Path.Combine(Dir, "drive.eds")
+        ChooseFile(Sub() fieldbus.btnDownloadEDS.PerformClick(), file)
+        Assert.True(WaitUntil(Function() IO.File.Exists(file)), "saved")
+        Assert.True(WaitUntil(Function() Not Run(Function() Application.OpenForms.OfType(Of MyWaiting).Any(Function(f) f.Visible))), "waiting closed")
+        Dim eds = IO.File.ReadAllText(file)
+        Assert.StartsWith("[FileInfo]", eds)
+        Assert.True(eds.Length > 64, "more than one segment")
+    End Sub
+
+End Class

@@ -1,0 +1,183 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ComLib
+
+''' <summary>
+''' TrialRun (modes, motor on, run, reverse, zero, repetitive A/B moves, the error-map shift move),
+''' ErrorLog, ShowIOStatus, the set-up Wizard and the firmware update (BLClient), opened from Main
+''' and run through their own handlers against the stand-in drive.
+''' </summary>
+Public Class TrialRunTests
+
+#Region "Helpers"
+    ''' <summary>An entry's value on the drive, read as the program reads it.</summary>
+    Private Shared Function Drive(index As ODList) As Double
+        Return CDbl(ModuleDataReader.GetValueAsync(index).Result)
+    End Function
+
+    ''' <summary>The open form of type T, once it shows (Nothing after 10 s).</summary>
+    Private Shared Function Shown(Of T As Form)() As T
+        Dim found As T = Nothing
+        WaitUntil(Function()
+                      found = Run(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible))
+                      Return found IsNot Nothing
+                  End Function)
+        Return found
+    End Function
+
+    ''' <summary>Main's motor state, from the heartbeat.</summary>
+    Private Shared Function MotorIsOn() As Boolean
+        Return ModuleMotorControl.motorOperationFlag()
+    End Function
+
+    ''' <summary>TrialRun, connected, with mode chosen and the motor switched on by its own button.</summary>
+    Private Shared Function MotorOnIn(mode As Integer) As TrialRun
+        Connect()
+        Dim form = Page(Of TrialRun)("TrialRun")
+        Assert.True(WaitUntil(Function() Run(Function() form.cbbControlMode.SelectedIndex) <> -1), "activated")
+        Run(Sub()
+                form.cbbControlMode.SelectedIndex = mode
+                form.btnMotorOn.PerformClick()
+            End Sub)
+        Assert.True(WaitUntil(AddressOf MotorIsOn), "motor on")
+        Return form
+    End Function
+
+    ''' <summary>Switches the motor off from Main's tool strip and waits for the heartbeat to tell.</summary>
+    Private Shared Sub MotorOffFromMain()
+        Run(Sub() MainWindow.tsbMotorOff.PerformClick())
+        Assert.True(WaitUntil(Function() Not MotorIsOn()), "motor off")
+    End Sub
+#End Region
+
+#Region "TrialRun"
+    <Fact>
+    Public Sub ShiftMoveCalibratesFromSettingEMAndLinksBack()
+        Connect()
+        Dim em = Page(Of SettingEM)("SettingEM")
+        Run(Sub() em.btnCalibrate.PerformClick())
+        Assert.Equal("TrialRun", Run(Function() MainWindow.currentForm))
+        Dim form = Run(Function() Application.OpenForms.OfType(Of TrialRun).First())
+        Assert.True(Run(Function() form.gbCalibr.Visible), "calibration shown")
+        Run(Sub() form.chkFillErrMapData.Checked = True)
+        Assert.Equal(Run(Function() CStr(form.calbr_Parti)), Run(Function() form.txtShiftTimes.Text))
+        Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.llabBackErrM, {New LinkLabelLinkClickedEventArgs(form.llabBackErrM.Links(0))}))
+        Assert.Equal("SettingEM", Run(Function() MainWindow.currentForm))
+        Assert.False(Run(Function() form.gbCalibr.Visible))
+    End Sub
+#End Region
+
+#Region "ErrorLog, ShowIOStatus"
+    ''' <summary>
+    ''' A second stand-in started with a fault: the log lists its record, Clear Fault clears it.
+    ''' </summary>
+    <Fact>
+    Public Sub ErrorLogListsTheFaultAndClearFaultClearsIt()
+        Run(Sub() ComLib.RS232Agent.Instance.Close(True))
+        Dim host = Process.GetCurrentProcess().Id
+        Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInDrive.exe")
+        Process.Start("sh", $"-c ""socat pty,raw,echo=0,link={Dir}/ttyFAULT pty,raw,echo=0,link={Dir}/fault.pty & s=$!; sleep 1; mono {exe} {Dir}/fault.pty 3210 & d=$!; while kill -0 {host} 2>/dev/null; do sleep 1; done; kill $d $s""")
+        Assert.True(WaitUntil(Function() File.Exists(Path.Combine(Dir, "fault.pty"))))
+        Threading.Thread.Sleep(1500)
+        Dim com = Page(Of Communication)("Communication")
+        Run(Sub()
+                com.btnSearchPort.PerformClick()
+                com.cbbPort.SelectedIndex = com.cbbPort.FindStringExact(Path.Combine(Dir, "ttyFAULT"))
+                com.btnConnect.PerformClick()
+            End Sub)
+        Try
+            Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
+            Dim form = Page(Of ErrorLog)("ErrorLog")
+            Assert.True(WaitUntil(Function() Run(Function() form.dgvError.RowCount) = 1), "history")
+            Assert.Equal("0x3210", Run(Function() CStr(form.dgvError.Rows(0).Cells(1).Value)))
+            Assert.True(WaitUntil(Function() Run(Function() form.btnClearFault.Enabled)), "fault seen")
+            Run(Sub() form.btnClearFault.PerformClick())
+            Assert.True(WaitUntil(Function() Drive(ODList.ErrorState) = 0), "cleared")
+        Finally
+            Run(Sub() com.btnDisconnect.PerformClick())
+            WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IOStatusShowsTheDrivesPins()
+        Connect()
+        Dim form = Page(Of ShowIOStatus)("ShowIOStatus")
+        Dim pins = ModuleReadOnlyData.DInPinCnt.Sum()
+        Assert.True(WaitUntil(Function() Run(Function() form.dgvInput.RowCount = pins AndAlso CStr(form.dgvInput.Rows(pins - 1).Cells("InputFunctions").Value) = "Input function 0")), "inputs")
+        Assert.True(WaitUntil(Function() Run(Function() form.dgvOutput.RowCount) = ModuleReadOnlyData.DOutPinCnt.Sum()), "outputs")
+        Assert.True(WaitUntil(Function() Run(Function() form.dgvInput.Rows(0).Cells(1).Style.ForeColor) = Drawing.Color.Red), "input off")
+    End Sub
+#End Region
+
+#Region "Wizard"
+    ''' <summary>
+    ''' Opened as WizardForValueChange's Apply opens it: each step shows its page and highlights its
+    ''' control; a link change closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub WizardWalksTheStepsAndClosesOnALinkChange()
+        Connect()
+        Page(Of SettingMT)("SettingMT")
+        Run(Sub()
+                MainWindow.SelectForm("Wizard", False)
+                Application.OpenForms.OfType(Of Wizard).First().SetProcessAndNextBtnEnable(True, "1,2,3,4,7,8,9,10")
+            End Sub)
+        Dim wiz = Shown(Of Wizard)()
+        Assert.NotNull(wiz)
+        For Each shows In {"SettingMP", "SettingMP", "SettingFeedback", "TuneCurrent", "TunePhase", "TuneVelocity"}
+            Run(Sub() wiz.btnNext.PerformClick())
+            Assert.Equal(shows, Run(Function() MainWindow.currentForm))
+        Next
+        Run(Sub() wiz.btnPrevious.PerformClick())
+        Run(Sub() wiz.btnPrevious.PerformClick())
+        Run(Sub() wiz.btnPrevious.PerformClick())
+        Assert.Equal("SettingFeedback", Run(Function() MainWindow.currentForm))
+        Dim hl = Run(Function() Application.OpenForms.OfType(Of WizardHighlight).First())
+        Assert.True(Run(Function() hl.Visible), "highlight")
+        Dim cell = Run(Function() Application.OpenForms.OfType(Of SettingFeedback).First().tlpMULDIV.GetControlFromPosition(0, 0).PointToScreen(Drawing.Point.Empty))
+        Assert.Equal(cell + New Drawing.Size(-3, -1), Run(Function() hl.Location))
+        Run(Sub() ComLib.RS232Agent.Instance.Close(True))
+        Assert.True(WaitUntil(Function() Run(Function() Not Application.OpenForms.OfType(Of Wizard).Any())), "closed")
+    End Sub
+#End Region
+
+#Region "Firmware update"
+    ''' <summary>
+    ''' From Main's tool strip: the ports are listed, the firmware file read; the port, a
+    ''' pseudo-terminal Mono's SerialPort cannot open, fails with the program's own message.
+    ''' </summary>
+    <Fact>
+    Public Sub FirmwareUpdateReadsTheFileThenReportsThePort()
+        Connect()
+        Dim fw = Path.Combine(Dir, "fw.xml")
+        File.WriteAllText(fw, "<Firmware><TargetPlatform>Stand-in drive</TargetPlatform><HardwareVersion>3</HardwareVersion>" &
+                          "<BootloaderVersion>1</BootloaderVersion><WTBCnt>1</WTBCnt><WriteTaskBlock><Data>0102A0B0</Data></WriteTaskBlock></Firmware>")
+        Run(Sub() MainWindow.tsbBLClient.PerformClick())
+        Dim form = Shown(Of BLClient)()
+        Assert.False(Run(Function() MainWindow.Visible))
+        Assert.False(Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+        Run(Sub()
+                form.FWFilePath.Text = fw
+                form.COMList.DataSource = {Path.Combine(Dir, "ttyHOST")}
+                MainWindow.BeginInvoke(New Action(Sub() form.btnStart.PerformClick()))
+            End Sub)
+        Dim box As Form = Nothing
+        Assert.True(WaitUntil(Function()
+                                  box = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm"))
+                                  Return box IsNot Nothing
+                              End Function), "message")
+        ' Mono's message box keeps its text in a field of its own.
+        Assert.Equal("Error: Unable to use specified serial port", Run(Function() CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))))
+        Run(Sub() box.Close())
+        Dim console = Run(Function() form.TBconsole.Text)
+        Assert.Contains("Taget Device: Stand-in drive", console)
+        Assert.Contains("Target Hardware Version: 3", console)
+        Assert.Contains("WTBCnt: 1", console)
+        Run(Sub() form.Close())
+        Assert.True(WaitUntil(Function() Run(Function() MainWindow.Visible)), "Main back")
+        Assert.Equal("Communication", Run(Function() MainWindow.currentForm))
+    End Sub
+#End Region
+
+End Class
