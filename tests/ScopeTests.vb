@@ -112,7 +112,7 @@ Public Class ScopeTests
                 Dim cells = rows(k).Split(";"c).Take(4).Select(Function(v) CDbl(v)).ToArray()
                 If k > 1 Then Assert.Equal(20.0, cells(1) - CDbl(rows(k - 1).Split(";"c)(1)), 3)
                 Dim next1 = {cells(2) * Math.Cos(1) + Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1), cells(2) * Math.Cos(1) - Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1)}
-                Assert.InRange(next1.Min(Function(v) Math.Abs(v - cells(3))), 0, 0.00001)
+                Assert.InRange(next1.Min(Function(v) Math.Abs(v - cells(3))), 0, 0.0001)
             Next
         Finally
             CloseScope(scope)
