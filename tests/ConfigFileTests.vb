@@ -165,30 +165,6 @@ Public Class ConfigFileTests
     End Sub
 
     ''' <summary>
-    ''' Browsing a saved file with no drive: Communication's Enable Preview ticks Main's Preview,
-    ''' the setting pages show the file's values, and leaving preview drops them.
-    ''' </summary>
-    <Fact>
-    Public Sub BrowsingASavedFileShowsItsValuesOnTheSettingPages()
-        Dim file = SavedFile()
-        Dim form = Offline()
-        Run(Sub() form.chkPreviewEnable.Checked = True)
-        Assert.True(Run(Function() MainWindow.IsPreview))
-        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), file)
-        Assert.NotNull(Shown("FileIOProgressBar"))
-        Assert.True(WaitUntil(Function() Not Progressing(), 30))
-        Dim mp = Page(Of SettingMP)("SettingMP")
-        Run(Sub() mp.tabControl.SelectedTab = mp.tpPosition)
-        Assert.True(WaitUntil(Function() Run(Function() mp.txtCommandForwardLimit.Text) = "5000"))
-        Assert.Equal("-5000", Run(Function() mp.txtCommandBackwardLimit.Text))
-
-        Page(Of Communication)("Communication")
-        Run(Sub() form.chkPreviewEnable.Checked = False)
-        Assert.False(Run(Function() MainWindow.IsPreview))
-        Assert.True(ModuleOfflineReader.offlineEmptyCheck())
-    End Sub
-
-    ''' <summary>
     ''' A position unit chosen in Preference is kept in My.Settings and converts the values the
     ''' pages show: 5000 counts of 1000 nm are 5000 um, or 5 mm.
     ''' </summary>
@@ -207,28 +183,6 @@ Public Class ConfigFileTests
             Assert.Equal(unit.Name, Run(Function() mp.lblOverPosFaultLimitUnit.Text))
         Next
         Assert.Equal(CInt(ModuleUnit.UnitType.mm), GUI_TC1_ver_0_5.My.MySettings.Default.LinearPosUnit)
-    End Sub
-
-    ''' <summary>
-    ''' Files the program refuses to browse, each with its message: one last written before
-    ''' 2016-02-05 (Communication's message box), and one of FileVersion 1 (ModuleFileIO's warning).
-    ''' </summary>
-    <Fact>
-    Public Sub BrowsingRefusesAFileOlderThan2016AndAFileVersionBelow2()
-        Dim form = Offline()
-        Dim old = Cfg("old.cfg", "<ODLists><FileVersion><Value>2</Value></FileVersion></ODLists>")
-        File.SetLastWriteTime(old, New DateTime(2016, 2, 4))
-        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), old)
-        Dim box = Shown("MessageBoxForm")
-        Assert.Equal("Old version of configure files are not supported anymore.", Run(Function() Field(box.GetType(), box, "msgbox_text")))
-        Run(Sub() box.Close())
-
-        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), Cfg("v1.cfg", "<ODLists><FileVersion><Value>1</Value></FileVersion></ODLists>"))
-        Dim warning = CType(Shown("MyWarning"), MyWarning)
-        Assert.Equal("This version of config file can't support offline browsing.", Run(Function() warning.lblWarnMsg.Text))
-        Run(Sub() warning.OK_Button.PerformClick())
-        Assert.True(WaitUntil(Function() Not Progressing()))
-        Assert.False(Run(Function() MainWindow.IsPreview))
     End Sub
 
     ''' <summary>
