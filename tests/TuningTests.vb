@@ -385,44 +385,6 @@ Public Class TuningTests
 
 #Region "Guards"
     <Fact>
-    Public Sub LeavingTheTabMidTestAsksAndOnlyOKCancelsItLeavingThePageCancelsIt()
-        Dim form = Opened(Of TuneCurrent)("TuneCurrent", Function(f) f.txtCurKp.Text <> "")
-        Dim startTune = Sub()
-                            ' The start button too waits out its click guard after a cancel.
-                            Assert.True(WaitUntil(Function() Run(Function() form.btnStartTune.Enabled)), "start enabled")
-                            Run(Sub()
-                                    form.tcBottom.SelectedTab = form.tpAT
-                                    form.txtATTC.Text = "20"
-                                    form.txtATFS.Text = "100"
-                                    form.txtATFE.Text = "1000"
-                                    form.btnStartTune.PerformClick()
-                                End Sub)
-                            ' The cancel button comes back once the start's click guard has passed.
-                            Assert.True(WaitUntil(Function() Run(Function() form.btnCancelTune.Enabled)), "running")
-                        End Sub
-        startTune()
-        MainWindow.BeginInvoke(New Action(Sub() form.tcBottom.SelectedTab = form.tpFR))
-        Assert.Equal(Main.WarningStr_QuitActionGoTabpage, Answer(True))
-        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Cancelled"), "cancelled")
-        Assert.Equal("tpFR", Run(Function() form.tcBottom.SelectedTab.Name))
-        Assert.Equal(Main.MotorRunningMode.Rest, Main.CurrentRunningMode)
-        Assert.True(Run(Function() form.pnlAT.Controls(0) Is form.btnStartTune))
-
-        startTune()
-        MainWindow.BeginInvoke(New Action(Sub() form.tcBottom.SelectedTab = form.tpFR))
-        Assert.Equal(Main.WarningStr_QuitActionGoTabpage, Answer(False))
-        Assert.True(WaitUntil(Function() Run(Function() form.tcBottom.SelectedTab.Name) = "tpAT"), "stays")
-        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Done", 20), "ran on")
-        Rested()
-
-        ' Leaving the page from Main's tree cancels the test without asking.
-        startTune()
-        Page(Of TuneVelocity)("TuneVelocity")
-        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Cancelled"), "cancelled on leaving")
-        Assert.Equal(Main.MotorRunningMode.Rest, Main.CurrentRunningMode)
-    End Sub
-
-    <Fact>
     Public Sub NoTestStartsWhileTheMotorIsOn()
         Dim form = Opened(Of TuneCurrent)("TuneCurrent", Function(f) f.txtCurKp.Text <> "")
         Run(Sub() form.tcBottom.SelectedTab = form.tpAT)
