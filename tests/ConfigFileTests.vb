@@ -42,11 +42,26 @@ Public Class ConfigFileTests
             End Sub)
     End Sub
 
+    ''' <summary>Connects, and waits until the connect's reads are done: the heartbeat then runs.</summary>
+    Private Shared Sub Connected()
+        Connect()
+        Dim beats As Integer = 0
+        Dim onBeat As ModuleHeartBeat.HeartBeatEventHandler = Sub(d) Threading.Interlocked.Increment(beats)
+        AddHandler ModuleHeartBeat.HeartBeat, onBeat
+        Assert.True(WaitUntil(Function() beats > 0 AndAlso Run(Function() MainWindow.Enabled), 20), "heartbeat")
+        RemoveHandler ModuleHeartBeat.HeartBeat, onBeat
+    End Sub
+
     ''' <summary>Communication's Preview tab with no drive connected.</summary>
     Private Shared Function Offline() As Communication
         Dim form = Page(Of Communication)("Communication")
-        If Run(Function() RS232Agent.Instance.IsConnected) Then Run(Sub() form.btnDisconnect.PerformClick())
-        Assert.True(WaitUntil(Function() Not Run(Function() RS232Agent.Instance.IsConnected)))
+        If Run(Function() RS232Agent.Instance.IsConnected) Then
+            Run(Sub() form.btnDisconnect.PerformClick())
+            Assert.True(WaitUntil(Function() Not Run(Function() RS232Agent.Instance.IsConnected)))
+            ' COM_SerialPort's reading thread may still read once from the descriptor the link
+            ' closed, which the next file opened reuses; a second lets it end first.
+            Threading.Thread.Sleep(1000)
+        End If
         Run(Sub() form.tceCommunication.SelectedTab = form.tpPreview)
         Return form
     End Function
@@ -87,7 +102,7 @@ Public Class ConfigFileTests
     ''' </summary>
     Private Shared Function SavedFile() As String
         If saved IsNot Nothing Then Return saved
-        Connect()
+        Connected()
         Put(ODList.OD_607D_02, 5000)
         Put(ODList.OD_607D_01, -5000)
         Put(ODList.OD_329D_02, 5000)
@@ -127,13 +142,13 @@ Public Class ConfigFileTests
     End Sub
 
     ''' <summary>
-    ''' Cancel on FileIOProgressBar stops a save: the bar closes, the drive gets back what the save
-    ''' changed, and no file is written.
+    ''' Cancel on FileIOProgressBar stops a save: the bar closes leaving Main usable, the save's task
+    ''' ends giving the drive back the password it changed, and no file is written.
     ''' </summary>
     <Fact>
     Public Sub CancelOnTheProgressBarStopsTheSave()
-        Connect()
-        Dim before = GetValueAsync(ODList.FOE_Support).Result
+        Connected()
+        Put(ODList.NewPassword, 7)
         Dim file = Path.Combine(Files, "cancelled.cfg")
         Directory.CreateDirectory(Files)
         ChooseFile(Sub() MainWindow.tsmiSaveToFile.PerformClick(), file)
@@ -141,7 +156,8 @@ Public Class ConfigFileTests
         Assert.True(WaitUntil(Function() Run(Function() bar.pbFileIO.Position) > 0))
         Run(Sub() bar.Button1.PerformClick())
         Assert.True(WaitUntil(Function() Not Progressing()))
-        Assert.True(WaitUntil(Function() GetValueAsync(ODList.FOE_Support).Result = before, 30))
+        Assert.True(Run(Function() MainWindow.Enabled))
+        Assert.True(WaitUntil(Function() CInt(GetValueAsync(ODList.NewPassword).Result) = 7, 30))
         Assert.False(IO.File.Exists(file))
     End Sub
 
@@ -151,7 +167,7 @@ Public Class ConfigFileTests
     ''' </summary>
     <Fact>
     Public Sub LoadFromFileWritesTheFilesValuesIntoTheDrive()
-        Connect()
+        Connected()
         Put(ODList.OD_607D_01, -100)
         Dim file = Cfg("load.cfg", $"<ODLists>{vbLf}  <FileVersion><Value>2</Value></FileVersion>{vbLf}" &
                        Entry(ODList.OD_607D_02, 4321) & Entry(ODList.VelocityLoop_Kp, 1.5, hex:=True) &
@@ -165,12 +181,36 @@ Public Class ConfigFileTests
     End Sub
 
     ''' <summary>
+    ''' Browsing a saved file with no drive: Communication's Enable Preview ticks Main's Preview,
+    ''' the setting pages show the file's values, and leaving preview drops them.
+    ''' </summary>
+    <Fact>
+    Public Sub BrowsingASavedFileShowsItsValuesOnTheSettingPages()
+        Dim file = SavedFile()
+        Dim form = Offline()
+        Run(Sub() form.chkPreviewEnable.Checked = True)
+        Assert.True(Run(Function() MainWindow.IsPreview))
+        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), file)
+        Assert.NotNull(Shown("FileIOProgressBar"))
+        Assert.True(WaitUntil(Function() Not Progressing(), 30))
+        Dim mp = Page(Of SettingMP)("SettingMP")
+        Run(Sub() mp.tabControl.SelectedTab = mp.tpPosition)
+        Assert.True(WaitUntil(Function() Run(Function() mp.txtCommandForwardLimit.Text) = "5000"))
+        Assert.Equal("-5000", Run(Function() mp.txtCommandBackwardLimit.Text))
+
+        Page(Of Communication)("Communication")
+        Run(Sub() form.chkPreviewEnable.Checked = False)
+        Assert.False(Run(Function() MainWindow.IsPreview))
+        Assert.True(ModuleOfflineReader.offlineEmptyCheck())
+    End Sub
+
+    ''' <summary>
     ''' A position unit chosen in Preference is kept in My.Settings and converts the values the
     ''' pages show: 5000 counts of 1000 nm are 5000 um, or 5 mm.
     ''' </summary>
     <Fact>
     Public Sub AUnitChosenInPreferenceConvertsTheShownValues()
-        Connect()
+        Connected()
         Put(ODList.FmFdbkRes, 1000)
         Put(ODList.OD_329D_02, 5000)
         For Each unit In {(Name:="um", Shown:="5000.000"), (Name:="mm", Shown:="5.000")}
@@ -183,6 +223,30 @@ Public Class ConfigFileTests
             Assert.Equal(unit.Name, Run(Function() mp.lblOverPosFaultLimitUnit.Text))
         Next
         Assert.Equal(CInt(ModuleUnit.UnitType.mm), GUI_TC1_ver_0_5.My.MySettings.Default.LinearPosUnit)
+    End Sub
+
+    ''' <summary>
+    ''' Files the program refuses to browse, each with its message: one last written before
+    ''' 2016-02-05 (Communication's message box), and one of FileVersion 1 (ModuleFileIO's warning,
+    ''' over Main).
+    ''' </summary>
+    <Fact>
+    Public Sub BrowsingRefusesAFileOlderThan2016AndAFileVersionBelow2()
+        Dim form = Offline()
+        Dim old = Cfg("old.cfg", "<ODLists><FileVersion><Value>2</Value></FileVersion></ODLists>")
+        File.SetLastWriteTime(old, New DateTime(2016, 2, 4))
+        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), old)
+        Dim box = Shown("MessageBoxForm")
+        Assert.Equal("Old version of configure files are not supported anymore.", Run(Function() Field(box.GetType(), box, "msgbox_text")))
+        Run(Sub() box.Close())
+
+        ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), Cfg("v1.cfg", "<ODLists><FileVersion><Value>1</Value></FileVersion></ODLists>"))
+        Dim warning = CType(Shown("MyWarning"), MyWarning)
+        Assert.Equal("This version of config file can't support offline browsing.", Run(Function() warning.lblWarnMsg.Text))
+        Assert.Same(MainWindow, Run(Function() warning.Owner))
+        Run(Sub() warning.OK_Button.PerformClick())
+        Assert.True(WaitUntil(Function() Not Progressing()))
+        Assert.False(Run(Function() MainWindow.IsPreview))
     End Sub
 
     ''' <summary>

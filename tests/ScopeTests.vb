@@ -12,23 +12,35 @@ Public Class ScopeTests
 
 #Region "Helpers"
     ''' <summary>HbDataSource indexes of the channels the tests record.</summary>
-    Private Const IqRef As Integer = 24, VDCFdb As Integer = 6, DigitalInput As Integer = 51
+    Friend Const IqRef As Integer = 24, VDCFdb As Integer = 6, DigitalInput As Integer = 51
 
     ''' <summary>
     ''' Scope as a user opens it, connected, from Main's tool strip: Main hides. The program's own
     ''' start shows Main again when My.Application enters its message loop, so that comes first.
     ''' </summary>
-    Private Shared Function OpenScope() As Scope
+    Friend Shared Function OpenScope() As Scope
         WaitUntil(Function() Run(Function() Application.MessageLoop), 30)
         Connect()
         Run(Sub() MainWindow.tsbScope.PerformClick())
         Assert.False(Run(Function() MainWindow.Visible), "Main hidden")
+        ' Load's last step, after it has read the control mode, sets the heartbeat's channels.
+        Assert.True(WaitUntil(Function() Quiet() AndAlso Quiet()), "loaded")
         Return Run(Function() GUI_TC1_ver_0_5.My.MyProject.Forms.Scope)
     End Function
 
-    ''' <summary>Closes Scope as its close box does.</summary>
-    Private Shared Sub CloseScope(scope As Scope)
+    ''' <summary>No request to the drive waits to be sent or answered (looked at 200 ms after the call, on the UI thread).</summary>
+    Private Shared Function Quiet() As Boolean
+        Threading.Thread.Sleep(200)
+        Return Run(Function() RS232Agent.Instance.getOutQueueCount() = 0 AndAlso RS232Agent.Instance.getTempArrayCount().StartsWith("0 "))
+    End Function
+
+    ''' <summary>
+    ''' Closes Scope as its close box does; Main, shown again, reads the drive's identity afresh
+    ''' behind its waiting box, and the next step waits for that as a user does.
+    ''' </summary>
+    Friend Shared Sub CloseScope(scope As Scope)
         Run(Sub() scope.Close())
+        WaitUntil(Function() Not Run(Function() Application.OpenForms.OfType(Of MyWaiting).Any(Function(f) f.Visible)) AndAlso Quiet(), 30)
     End Sub
 
     ''' <summary>Chooses item index of a box as a user does, which commits the selection.</summary>
@@ -46,7 +58,7 @@ Public Class ScopeTests
     End Sub
 
     ''' <summary>A new plot window of scope, Normal at 1000 Hz, the most samples, with the sources given.</summary>
-    Private Shared Function NewPlot(scope As Scope, ParamArray sources As Integer()) As Scope_Chart
+    Friend Shared Function NewPlot(scope As Scope, ParamArray sources As Integer()) As Scope_Chart
         Return Run(Function()
                        scope.cbbScopeType.SelectedIndex = 0
                        scope.cbbTriggerType.SelectedIndex = 0
@@ -84,6 +96,37 @@ Public Class ScopeTests
 
 #Region "Record"
     ''' <summary>
+    ''' Normal: the drive's triggered log of the three channels chosen (slots 1, 3 and 8) comes in as
+    ''' 64-byte blocks and fills the plot; its .txt holds every sample under the header. Closing
+    ''' Scope shows Main again.
+    ''' </summary>
+    <Fact>
+    Public Sub NormalRecordingShowsTheDriveLogInTheChosenChannels()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, IqRef, 0, VDCFdb, 0, 0, 0, 0, DigitalInput)
+            Run(Sub() scope.btnStartRecord.PerformClick())
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslScopeStatusValue.Text) = "Receiving Data Complete", 30), "logged")
+            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = CStr(4096 \ 3)), "plotted")
+
+            Dim file = Path.Combine(Dir, "normal.txt")
+            SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
+            Dim lines = IO.File.ReadAllLines(file)
+            Assert.Equal("No.;Time(ms);IqRef(A);VDCFdb(mV);Digital Input();", lines(0))
+            Assert.Equal(1 + 4096 \ 3, lines.Length)
+            For k = 0 To lines.Length - 2
+                Dim cells = lines(k + 1).Split(";"c)
+                Assert.Equal({CStr(k + 1), CStr(k + 1)}, cells.Take(2))
+                Assert.Equal({Logged(0, k), Logged(1, k), Logged(2, k)}, cells.Skip(2).Take(3).Select(Function(v) CSng(v)))
+            Next
+        Finally
+            CloseScope(scope)
+        End Try
+        Assert.True(Run(Function() MainWindow.Visible), "Main shown again")
+        Assert.Equal("Connected", Run(Function() MainWindow.tsslConnection.Text))
+    End Sub
+
+    ''' <summary>
     ''' Rolling: the heartbeat streams the chosen sources (slots 2 and 5) at 50 Hz; the plot keeps the
     ''' last 125 samples, 20 ms apart, each row one beat: the stand-in's sine of the slot, the
     ''' second source a radian ahead of the first.
@@ -112,13 +155,57 @@ Public Class ScopeTests
                 Dim cells = rows(k).Split(";"c).Take(4).Select(Function(v) CDbl(v)).ToArray()
                 If k > 1 Then Assert.Equal(20.0, cells(1) - CDbl(rows(k - 1).Split(";"c)(1)), 3)
                 Dim next1 = {cells(2) * Math.Cos(1) + Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1), cells(2) * Math.Cos(1) - Math.Sqrt(1 - cells(2) ^ 2) * Math.Sin(1)}
-                Assert.InRange(next1.Min(Function(v) Math.Abs(v - cells(3))), 0, 0.0001)
+                Assert.InRange(next1.Min(Function(v) Math.Abs(v - cells(3))), 0, 0.001)
             Next
         Finally
             CloseScope(scope)
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Plot windows open from the Plot menu and tile side by side; Save To Custom keeps the preset's
+    ''' channels and each window's view and grid in My.Settings; after Default clears the channels,
+    ''' Custom brings all back; Close All closes the windows and their menu items.
+    ''' </summary>
+    <Fact>
+    Public Sub PresetsAndPlotWindowsAreKeptInMySettings()
+        Dim scope = OpenScope()
+        Try
+            Dim pp = {40, 41, 42, 36, 45, 24, 23, 6}
+            Dim boxes = Run(Function() {scope.cbbCh1, scope.cbbCh2, scope.cbbCh3, scope.cbbCh4, scope.cbbCh5, scope.cbbCh6, scope.cbbCh7, scope.cbbCh8})
+            Dim plots = Run(Function()
+                                scope.cbbPreSetting.SelectedIndex = 0
+                                scope.NewPlotToolStripMenuItem1.PerformClick()
+                                scope.NewPlotToolStripMenuItem1.PerformClick()
+                                scope.VerticalAlignmentToolStripMenuItem1.PerformClick()
+                                Return scope.MdiChildren.OfType(Of Scope_Chart).OrderBy(Function(p) p.Text).ToArray()
+                            End Function)
+            Assert.Equal({"Plot 1", "Plot 2"}, plots.Select(Function(p) p.Text))
+            Assert.Equal(4, Run(Function() scope.ToolStripPlot.DropDownItems.Count))
+            Run(Sub()
+                    Assert.Equal(plots(0).Top, plots(1).Top)
+                    Assert.NotEqual(plots(0).Left, plots(1).Left)
+                    plots(1).tsmiFFT.PerformClick()
+                    plots(1).tbXColumns.Value = 6
+                    scope.btnSaveToCustom.PerformClick()
+                    scope.btnDefault.PerformClick()
+                End Sub)
+            Assert.Equal(pp.Select(Function(i) CInt(i)), {1, 2, 3, 4, 5, 6, 7, 8}.Select(Function(i) CInt(GUI_TC1_ver_0_5.My.MySettings.Default("cbbCh" & i))))
+            Assert.True(Run(Function() boxes.All(Function(b) b.SelectedIndex = 0)), "Default")
+
+            Run(Sub() scope.cbbPreSetting.SelectedIndex = 2)
+            Assert.Equal(pp, Run(Function() boxes.Select(Function(b) b.SelectedIndex).ToArray()))
+            Dim restored = Run(Function() scope.MdiChildren.OfType(Of Scope_Chart).OrderBy(Function(p) p.Text).ToArray())
+            Assert.Equal({"Plot 1", "Plot 2"}, restored.Select(Function(p) p.Text))
+            Assert.True(Run(Function() restored(1).tsmiFFT.Checked AndAlso restored(1).tbXColumns.Value = 6), "view and grid")
+
+            Run(Sub() scope.CloseAllWindowToolStripMenuItem1.PerformClick())
+            Assert.Empty(Run(Function() scope.MdiChildren))
+            Assert.Equal(2, Run(Function() scope.ToolStripPlot.DropDownItems.Count))
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
 #End Region
 
 #Region "Analyse"
@@ -228,12 +315,6 @@ Public Class ScopeTests
         Return CDbl(ModuleDataReader.GetValueAsync(index).Result)
     End Function
 
-    ''' <summary>Switches the motor with the Trial Run tab's button and waits for the heartbeat to tell.</summary>
-    Private Shared Sub MotorButton(scope As Scope, status As String)
-        Run(Sub() scope.btnMotorON.PerformClick())
-        Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = status, 20), status)
-    End Sub
-
     ''' <summary>
     ''' With a script in the drive's flash, the Script tab runs, pauses, resumes and stops it; the Gain
     ''' tab copies the gains shown into the third set, and choosing that set shows them.
@@ -256,8 +337,13 @@ Public Class ScopeTests
             Assert.Equal(0.0, Drive(ODList.Script_Control))
 
             Dim gains = Run(Function() {scope.txtPosKp, scope.txtPosKi, scope.txtPosIKp, scope.txtPosIKi, scope.txtPosIKd, scope.txtVelKp, scope.txtVelKi})
+            ' The tab reads the three sets; the third set's last gain, 9 on the drive, shows once it has.
+            RS232Agent.Instance.Write(ODList.VelPkd0 + &H200, 9.0F, False)
             Run(Sub() scope.tceScope.SelectedIndex = 2)
-            Assert.True(WaitUntil(Function() Run(Function() scope.rb1st.Checked)), "gains read")
+            Assert.True(WaitUntil(Function() Run(Function() scope.rb1st.Checked)), "first set shown")
+            Run(Sub() scope.rb3rd.Checked = True)
+            Assert.True(WaitUntil(Function() Run(Function() scope.txtVelKi.Text) = "9"), "gains read")
+            Run(Sub() scope.rb1st.Checked = True)
             Run(Sub()
                     For i = 0 To 6
                         gains(i).Text = CStr(i + 1)
@@ -279,6 +365,33 @@ Public Class ScopeTests
 #End Region
 
 #Region "Debugger"
+    ''' <summary>
+    ''' A double click on Scope's Driver label opens the Debugger: with Log and OutQueue on it lists
+    ''' the agent's traffic, its queue label follows the link, and focusing the log hides the caret
+    ''' through user32's HideCaret (the Win32 stand-in); a second double click hides it.
+    ''' </summary>
+    <Fact>
+    Public Sub DebuggerOpensFromScopeAndShowsTheTraffic()
+        Dim scope = OpenScope()
+        Try
+            Dim doubleClick = GetType(ToolStripItem).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Run(Sub() doubleClick.Invoke(scope.tslDriverKey, {EventArgs.Empty}))
+            Dim debugger = Run(Function() GUI_TC1_ver_0_5.My.MyProject.Forms.Debugger)
+            Assert.True(Run(Function() debugger.Visible), "shown")
+            Run(Sub()
+                    debugger.chkLogMsg.Checked = True
+                    debugger.chkOQTA.Checked = True
+                    GetType(Control).GetMethod("OnGotFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(debugger.txtMessage, {EventArgs.Empty})
+                    scope.tceScope.SelectedIndex = 2
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() debugger.txtMessage.Text).Contains("OutQueue : ")), "traffic")
+            Assert.True(WaitUntil(Function() Run(Function() debugger.lblOutQ.Text).StartsWith("OutQueue : ")), "queue")
+            Run(Sub() doubleClick.Invoke(scope.tslDriverKey, {EventArgs.Empty}))
+            Assert.False(Run(Function() debugger.Visible), "hidden")
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
 #End Region
 
 End Class

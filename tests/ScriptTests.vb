@@ -10,6 +10,12 @@ Imports ComLib
 ''' breakpoint and loaded back; and a step the page's variable rights refuse.
 ''' </summary>
 Public Class ScriptTests
+    Implements IDisposable
+
+    ''' <summary>Leaves Communication as the current page, as the other tests expect.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Page(Of Communication)("Communication")
+    End Sub
 
 #Region "Helpers"
     Private Shared ReadOnly Files As String = Directory.CreateDirectory(Path.Combine(Dir, "script")).FullName
@@ -119,13 +125,14 @@ Public Class ScriptTests
 
     ''' <summary>
     ''' Writes the page's script to the drive with Save To ROM, saving its .txt as file, and waits
-    ''' until the drive reports code and Run is offered.
+    ''' until its progress window closes, once the drive has saved the code; Run is then offered.
     ''' </summary>
     Private Shared Sub SaveToRom(form As Script, file As String)
         ClickLater(AddressOf form.tsbSaveToRom.PerformClick)
         ChooseFile(file)
-        Assert.True(WaitUntil(Function() Run(Function() form.tsbRun.Enabled), 30), "saved to ROM")
-        Assert.Equal(1.0, CDbl(ModuleDataReader.GetValueAsync(ODList.haveStxCode).Result))
+        Assert.NotNull(Shown("Script_SendProgress"))
+        Assert.True(WaitUntil(Function() Shown("Script_SendProgress", 0) Is Nothing, 30), "saved to ROM")
+        Assert.True(Run(Function() form.tsbRun.Enabled))
     End Sub
 
     Private Shared Function VmState() As Integer
@@ -193,6 +200,40 @@ Public Class ScriptTests
     End Sub
 
     <Fact>
+    Public Sub AScriptWrittenToTheDriveReadsBackEqual()
+        Dim form = ConnectedScript()
+        AddMoveAndWait(form)
+        Dim file = Path.Combine(Files, "written.txt")
+        SaveToRom(form, file)
+        Assert.StartsWith("Script Memory usage: ", Run(Function() form.StatusLabel_Mem.Text))
+
+        Dim readBack = Path.Combine(Files, "read.txt")
+        ClickLater(AddressOf form.tsbHelp.PerformClick)
+        Assert.Equal("Code in FLASH, load and save to file ?", Answer())
+        ChooseFile(readBack, 60)
+        Assert.True(WaitUntil(Function() IO.File.Exists(readBack)))
+        Assert.Equal(IO.File.ReadAllText(file), IO.File.ReadAllText(readBack))
+    End Sub
+
+    <Fact>
+    Public Sub RunPauseStepAndStopCommandTheDrivesScript()
+        Dim form = ConnectedScript()
+        AddMoveAndWait(form)
+        SaveToRom(form, Path.Combine(Files, "run.txt"))
+
+        Run(Sub() form.tsbRun.PerformClick())
+        Assert.True(WaitUntil(Function() VmState() = 3), "run")
+        Assert.False(Run(Function() form.tsbRun.Enabled Or form.btnFunctionAdd.Enabled))
+        Run(Sub() form.tsbPause.PerformClick())
+        Assert.True(WaitUntil(Function() VmState() = 19), "pause")
+        Run(Sub() form.tsbStep.PerformClick())
+        Assert.True(WaitUntil(Function() VmState() = 23), "step")
+        Run(Sub() form.tsbStop.PerformClick())
+        Assert.True(WaitUntil(Function() VmState() = 0), "stop")
+        Assert.True(Run(Function() form.tsbRun.Enabled And form.btnFunctionAdd.Enabled And Not form.tsbStop.Enabled))
+    End Sub
+
+    <Fact>
     Public Sub AnILProgramCompiledGoesToTheDriveWithItsBreakpointAndLoadsBack()
         Connect()
         Dim form = Page(Of Script_IL_Editor)("Script_IL_Editor")
@@ -207,9 +248,10 @@ Public Class ScriptTests
         ChooseFile(Path.Combine(Files, "il.txt"))
         Assert.True(WaitUntil(Function() Run(Function() form.tbLogM.Text).Contains("3 instruction(s)")))
 
+        ' The progress window closes once the drive has saved the code.
         Run(Sub() form.tsbSaveToFLASH.PerformClick())
-        Assert.True(WaitUntil(Function() CDbl(ModuleDataReader.GetValueAsync(ODList.Virtual_Machine_Control00).Result) = 1, 30), "breakpoint")
-        Assert.True(WaitUntil(Function() CDbl(ModuleDataReader.GetValueAsync(ODList.haveStxCode).Result) = 1, 30), "code")
+        Assert.True(WaitUntil(Function() Shown("Script_SendProgress", 0) Is Nothing, 30), "saved")
+        Assert.Equal(1.0, CDbl(ModuleDataReader.GetValueAsync(ODList.Virtual_Machine_Control00).Result))
 
         Run(Sub()
                 form.tsbAddScript.PerformClick()

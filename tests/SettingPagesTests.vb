@@ -158,6 +158,27 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
+    ''' A browsed .cfg shows on SettingMT and SettingMP in the units their reads apply: the motor
+    ''' resistance doubled, the peak current to three decimals, the rated speed from counts per
+    ''' second to user units.
+    ''' </summary>
+    <Fact>
+    Public Sub BrowsedConfigurationShowsOnTheMotorAndLimitPages()
+        Browsing({(ODList.FmFdbkRes, 1000), (ODList.OD_60F2_00, 0), (CType(&H321100, ODList), 1), (ODList.MCP1_MS_Resistance, 5), (CType(&H321300, ODList), 0.0005), (CType(&H321400, ODList), 2),
+                  (ODList.CurrentPeak, 3.5), (ODList.CurrentContinuos, 1), (ODList.CurrentPeakTimeout, 0.5), (ODList.CurrentWindow, 0.1), (ODList.CurrentTimeout, 10),
+                  (ODList.MotorMaxRPM, 250000), (ODList.VelQstopDecel, 1000000), (ODList.VelocityReachWindow, 10), (ODList.VelocityReachTimeout, 10),
+                  (ODList.VelocityZeroThreshold, 10), (ODList.VelocityThresholdTimeout, 10), (ODList.VelOverVelocity, 300000)},
+                 Sub()
+                     Dim motor = Page(Of SettingMT)("SettingMT")
+                     Shows("10", motor.txtMotorResistance)
+                     Dim limits = Page(Of SettingMP)("SettingMP")
+                     Shows("3.500", limits.txtMotorPeakCurrent)
+                     Run(Sub() limits.tabControl.SelectedTab = limits.tpVelocity)
+                     Shows((250000 * ModuleUnit.CntToUnit_V).ToString("F3"), limits.txtMotorRatedSpeed)
+                 End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Motor resistance typed on SettingMT reaches the drive halved, and the page shows the drive's
     ''' value doubled again when it reads it back.
     ''' </summary>

@@ -159,7 +159,7 @@ Public Class TuningTests
             Dim expected = {ModuleWaveGen.WaveType.Wave_Square, ModuleWaveGen.WaveType.Wave_Triangular, ModuleWaveGen.WaveType.Wave_Sine}(Array.IndexOf({"Square", "Triangle", "Sine"}, wave))
             Assert.True(WaitUntil(Function() Drive(ODList.WaveGen_Type) = expected, 20), wave)
             Rested()
-            ' One period of 50 Hz at the 20 kHz PWM: 400 samples of demand, feedback and Vd.
+            ' One period of 50 Hz at the 20 kHz PWM: 400 samples of demand and feedback.
             Assert.Equal(400, Points(form.Chart3, "CurFdb"))
             Assert.Equal(400, Points(form.Chart3, "CurDmd"))
         Next
@@ -208,9 +208,9 @@ Public Class TuningTests
         Assert.True(WaitUntil(Function() Run(Function() form.txtVelKp.Text) = "1"), "gains shown")
         Rested()
         Assert.Equal(2.0, Drive(ODList.At_LoopSelection))
-        ' Limits in mm, mm/s and mm/s² go to the drive in counts of the 1000 nm encoder.
-        Assert.Equal(10000.0, Drive(ODList.DP_Lim))
-        Assert.Equal(20000.0, Drive(ODList.VL_vLim))
+        ' Limits in user units go to the drive in counts.
+        Assert.Equal(Fix(10 * ModuleUnit.UnitToCnt_P), Drive(ODList.DP_Lim))
+        Assert.Equal(Fix(20 * ModuleUnit.UnitToCnt_V), Drive(ODList.VL_vLim))
     End Sub
 
     <Fact>
@@ -227,7 +227,7 @@ Public Class TuningTests
         Assert.True(WaitUntil(Function() Run(Function() form.pbBodePlot.Text) = "Complete", 20), "complete")
         Assert.True(WaitUntil(Function() Points(form.Chart1, "Gain") = 20), "drawn")
         Assert.Equal(20, Points(form.Chart2, "Phase"))
-        Assert.Equal(10000.0, Drive(ODList.SetPoint_Var))
+        Assert.Equal(Fix(10 * ModuleUnit.UnitToCnt_V), Drive(ODList.SetPoint_Var))
 
         Dim lines = Save(form.btnSaveBodePlot, "Velocity_BodePlot.txt")
         Assert.Equal("Freq;Gain;Phase", lines(0))
@@ -246,7 +246,7 @@ Public Class TuningTests
             End Sub)
         Assert.Equal(Main.MotorRunningMode.VelocityTrace, Main.CurrentRunningMode)
         ' The trace sets the velocity target, then ramps the wave up before the logger starts.
-        DriveHolds(ODList.vel_target, 100000)
+        DriveHolds(ODList.vel_target, Fix(100 * ModuleUnit.UnitToCnt_V))
         Rested()
         Assert.Equal(400, Points(form.Chart3, "VelFdb"))
         Assert.Equal(400, Points(form.Chart3, "VelDmd"))
@@ -338,8 +338,8 @@ Public Class TuningTests
                 form.btnStartTrace.PerformClick()
             End Sub)
         Assert.True(WaitUntil(Function() Main.CurrentRunningMode = Main.MotorRunningMode.PositionTrace), "running")
-        ' A relative move of 10 mm, 10000 counts of the 1000 nm encoder.
-        DriveHolds(ODList.pp_target, 10000)
+        ' A relative move of the distance, in counts.
+        DriveHolds(ODList.pp_target, Fix(10 * ModuleUnit.UnitToCnt_P))
         Rested()
         ' 4096 samples of three channels fit 1365 to a channel.
         Assert.Equal(1365, Points(form.Chart1, "PosFdb"))
@@ -385,9 +385,50 @@ Public Class TuningTests
 
 #Region "Guards"
     <Fact>
+    Public Sub LeavingTheTabMidTestAsksAndOnlyOKCancelsItLeavingThePageCancelsIt()
+        Dim form = Opened(Of TuneCurrent)("TuneCurrent", Function(f) f.txtCurKp.Text <> "")
+        Dim startTune = Sub()
+                            ' The start button too waits out its click guard after a cancel.
+                            Assert.True(WaitUntil(Function() Run(Function() form.btnStartTune.Enabled)), "start enabled")
+                            Run(Sub()
+                                    form.tcBottom.SelectedTab = form.tpAT
+                                    form.txtATTC.Text = "20"
+                                    form.txtATFS.Text = "100"
+                                    form.txtATFE.Text = "1000"
+                                    form.btnStartTune.PerformClick()
+                                End Sub)
+                            ' The cancel button comes back once the start's click guard has passed.
+                            Assert.True(WaitUntil(Function() Run(Function() form.btnCancelTune.Enabled)), "running")
+                        End Sub
+        ' Cancel keeps the tab and the test runs on to its end.
+        startTune()
+        MainWindow.BeginInvoke(New Action(Sub() form.tcBottom.SelectedTab = form.tpFR))
+        Assert.Equal(Main.WarningStr_QuitActionGoTabpage, Answer(False))
+        Assert.True(WaitUntil(Function() Run(Function() form.tcBottom.SelectedTab.Name) = "tpAT"), "stays")
+        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Done", 20), "ran on")
+        Rested()
+
+        ' OK leaves the tab and cancels the test.
+        startTune()
+        MainWindow.BeginInvoke(New Action(Sub() form.tcBottom.SelectedTab = form.tpFR))
+        Assert.Equal(Main.WarningStr_QuitActionGoTabpage, Answer(True))
+        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Cancelled"), "cancelled")
+        Assert.Equal("tpFR", Run(Function() form.tcBottom.SelectedTab.Name))
+        Assert.Equal(Main.MotorRunningMode.Rest, Main.CurrentRunningMode)
+        Assert.True(Run(Function() form.pnlAT.Controls(0) Is form.btnStartTune))
+
+        ' Leaving the page from Main's tree cancels the test without asking.
+        startTune()
+        Page(Of TuneVelocity)("TuneVelocity")
+        Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Cancelled"), "cancelled on leaving")
+        Assert.Equal(Main.MotorRunningMode.Rest, Main.CurrentRunningMode)
+    End Sub
+
+    <Fact>
     Public Sub NoTestStartsWhileTheMotorIsOn()
         Dim form = Opened(Of TuneCurrent)("TuneCurrent", Function(f) f.txtCurKp.Text <> "")
         Run(Sub() form.tcBottom.SelectedTab = form.tpAT)
+        ' The motor switched on at the drive, as another page or the drive's own enable does.
         RS232Agent.Instance.Write(ODList.pwm_control_disable, 1, False)
         Try
             Assert.True(WaitUntil(Function() ModuleMotorControl.motorOperationFlag()), "motor on")

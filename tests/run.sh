@@ -5,6 +5,8 @@ dotnet build GUITC1.sln || exit 1
 export MONO_IOMAP=all
 failed=0
 for c in $(grep -ho '^Public Class [A-Za-z0-9]*Tests' tests/*.vb | cut -d' ' -f3); do
-    xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$c." || failed=1
+    # A home of its own: Mono's file dialogs open in the last folder kept in ~/.mono, and closing one on a
+    # folder that holds images can deadlock with its thumbnail thread.
+    HOME=$(mktemp -d) xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$c." || failed=1
 done
 exit $failed

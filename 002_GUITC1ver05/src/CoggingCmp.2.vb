@@ -53,21 +53,21 @@ Partial Public Class CoggingCmp
         TextBoxBinder(txtPosPer, Sub() agent.Write(ComLib.ODList._3305475, CShort(txtPosPer.Text)), False, False, ComLib.ODList._3305475, Nothing, "NaN", False)
 
 
-        TextBoxBinder(txtOrder_1, Sub() agent.Write(ComLib.ODList._3305985, CShort(txtOrder_1.Text)), True, False, ComLib.ODList._3305985, Nothing, "NaN", False)
+        TextBoxBinder(txtOrder_1, AddressOf txtOrder_1_LostFocus, True, False, ComLib.ODList._3305985, Nothing, "NaN", False)
         ' Amplitude is entered in current but sent as a fraction of continuousCurrent. Example:
         ' 1.5 entered with continuousCurrent 3 sends 0.5.
         TextBoxBinder(txtAmp_1, Sub() agent.Write(ComLib.ODList._3305986, CSng(txtAmp_1.Text / continuousCurrent)), False, True, 0, continuousCurrent, Nothing, "NaN", False)
-        TextBoxBinder(txtPhase_1, Sub() agent.Write(ComLib.ODList._3305987, CShort(txtPhase_1.Text)), True, True, ComLib.ODList._3305987, Nothing, "NaN", False)
+        TextBoxBinder(txtPhase_1, AddressOf txtPhase_1_LostFocus, True, True, ComLib.ODList._3305987, Nothing, "NaN", False)
         TextBoxBinder(txtShiftFactor_1, Sub() agent.Write(ComLib.ODList._3305988, CSng(txtShiftFactor_1.Text)), True, True, ComLib.ODList._3305988, Nothing, "NaN", False)
 
-        TextBoxBinder(txtOrder_2, Sub() agent.Write(ComLib.ODList._3305989, CShort(txtOrder_2.Text)), True, False, ComLib.ODList._3305989, Nothing, "NaN", False)
+        TextBoxBinder(txtOrder_2, AddressOf txtOrder_2_LostFocus, True, False, ComLib.ODList._3305989, Nothing, "NaN", False)
         TextBoxBinder(txtAmp_2, Sub() agent.Write(ComLib.ODList._3305990, CSng(txtAmp_2.Text / continuousCurrent)), False, True, 0, continuousCurrent, Nothing, "NaN", False)
-        TextBoxBinder(txtPhase_2, Sub() agent.Write(ComLib.ODList._3305991, CShort(txtPhase_2.Text)), True, True, ComLib.ODList._3305991, Nothing, "NaN", False)
+        TextBoxBinder(txtPhase_2, AddressOf txtPhase_2_LostFocus, True, True, ComLib.ODList._3305991, Nothing, "NaN", False)
         TextBoxBinder(txtShiftFactor_2, Sub() agent.Write(ComLib.ODList._3305992, CSng(txtShiftFactor_2.Text)), True, True, ComLib.ODList._3305992, Nothing, "NaN", False)
 
-        TextBoxBinder(txtOrder_3, Sub() agent.Write(ComLib.ODList._3305993, CShort(txtOrder_3.Text)), True, False, ComLib.ODList._3305993, Nothing, "NaN", False)
+        TextBoxBinder(txtOrder_3, AddressOf txtOrder_3_LostFocus, True, False, ComLib.ODList._3305993, Nothing, "NaN", False)
         TextBoxBinder(txtAmp_3, Sub() agent.Write(ComLib.ODList._3305994, CSng(txtAmp_3.Text / continuousCurrent)), False, True, 0, continuousCurrent, Nothing, "NaN", False)
-        TextBoxBinder(txtPhase_3, Sub() agent.Write(ComLib.ODList._3305995, CShort(txtPhase_3.Text)), True, True, ComLib.ODList._3305995, Nothing, "NaN", False)
+        TextBoxBinder(txtPhase_3, AddressOf txtPhase_3_LostFocus, True, True, ComLib.ODList._3305995, Nothing, "NaN", False)
         TextBoxBinder(txtShiftFactor_3, Sub() agent.Write(ComLib.ODList._3305996, CSng(txtShiftFactor_3.Text)), True, True, ComLib.ODList._3305996, Nothing, "NaN", False)
 
         ' Length, velocity and acceleration are entered in user units and written in counts.

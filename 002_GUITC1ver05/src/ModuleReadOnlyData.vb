@@ -294,6 +294,9 @@ Module ModuleReadOnlyData
 
     Public Async Sub RequestData(ByVal parent As System.Windows.Forms.Form, ByVal [callback] As Threading.WaitCallback)
 
+        ' A request while connected (Main_CheckStatus after Scope) reads every key again, so the
+        ' values of the last request are dropped: agent_NewData counts only keys still Nothing.
+        dic.Clear()
         Interlocked.Exchange(progress, 0)
         target = parent
         ModuleCrossThreads.ShowWaiting(target)

@@ -81,6 +81,10 @@ Partial Public Class Script
                 End If
             Else
                 UnitLabel(1)
+                ' This firmware reports no counts per meter (CntPerMeter stays 0); its counts per
+                ' mm are unitToCount, taken from EncRes above.
+                Unit2Cnt_P = unitToCount : Unit2Cnt_V = unitToCount : Unit2Cnt_A = unitToCount
+                Cnt2Unit_P = 1 / unitToCount : Cnt2Unit_V = Cnt2Unit_P : Cnt2Unit_A = Cnt2Unit_P
                 unit_VM = "mm"
             End If
         End If

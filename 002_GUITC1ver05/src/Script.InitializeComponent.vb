@@ -513,6 +513,9 @@ Partial Class Script
         Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Text = "Function"
+        ' Dark like the form: a node click paints every node this colour and the chosen one blue.
+        Me.TreeView_FunctionTree.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.TreeView_FunctionTree.ForeColor = System.Drawing.Color.White
         Me.TreeView_FunctionTree.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TreeView_FunctionTree.HideSelection = False
         Me.TreeView_FunctionTree.ImageList = Me.ImageList_FunctionTree

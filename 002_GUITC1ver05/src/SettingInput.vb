@@ -109,7 +109,8 @@ Public Class SettingInput
             Return
         End If
         timerDone = True
-        Timer1.Start()
+        ' The reads above can outlast the page: one left meanwhile stays stopped.
+        If Main.currentForm = Name Then Timer1.Start()
     End Sub
 
 

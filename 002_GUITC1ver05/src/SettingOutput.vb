@@ -156,7 +156,8 @@ Public Class SettingOutput
                 ' The flag is reset here because a tick still awaiting at Deactivate would
                 ' otherwise leave it False and block every later tick.
                 timerDone = True
-                Timer1.Start()
+                ' The reads above can outlast the page: one left meanwhile stays stopped.
+                If Main.currentForm = Name Then Timer1.Start()
             End If
 
         End If

@@ -22,7 +22,12 @@ Public Module DriveTasks
     Private Const LOG_INIT As Integer = 1, LOG_COMPLETE As Integer = 4
     Private Const AP_WAIT_PUSH As Integer = 1, AP_CONFIRM_MOVE As Integer = 3, AP_DONE As Integer = 7
 
-    Private motorOn As Boolean = False
+    Private motorOn As Boolean = False, pushTicks As Integer
+    ''' <summary>
+    ''' The profile move under way: from moveFrom to moveTo at VelPrfl counts a second, since
+    ''' moveStart.
+    ''' </summary>
+    Private moveFrom, moveTo As Double, moveStart As DateTime, lastCtw As Integer
 
     ''' <summary>
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
@@ -50,6 +55,9 @@ Public Module DriveTasks
         ' conversions are finite.
         Put(ODList.PWMFrequency, 20000)
         Put(ODList.FmFdbkRes, 1000)
+        ' A motor of 2 A continuous current and 1000 counts an electrical cycle (TunePhase, CoggingCmp).
+        Put(ODList.CurContF32, 2)
+        Put(ODList.MCP1_Comm_PolePitch, 1000)
         ' The EDS file SettingFieldbus downloads, longer than one 64-byte segment.
         Put(ODList.fieldbus_EDS_Segment, Text.Encoding.ASCII.GetBytes("[FileInfo]" & vbCrLf & "FileName=stand-in.eds" & vbCrLf & "Description=Stand-in drive" & vbCrLf & "[DeviceInfo]" & vbCrLf & "ProductName=Stand-in drive" & vbCrLf))
         For i = 0 To 3
@@ -64,6 +72,60 @@ Public Module DriveTasks
         ' A fault given at start is also the one record of the fault history.
         If fault <> 0 Then Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, fault)
     End Sub
+
+#Region "Motion"
+    ''' <summary>
+    ''' Where the move has got to: VelPrfl counts a second (1 while unwritten) from moveFrom.
+    ''' </summary>
+    Private Function Position() As Double
+        Dim travelled = Math.Max(Math.Abs(Value(ODList.VelPrfl)), 1) * (DateTime.Now - moveStart).TotalSeconds
+        Return moveFrom + Math.Sign(moveTo - moveFrom) * Math.Min(travelled, Math.Abs(moveTo - moveFrom))
+    End Function
+
+    ''' <summary>
+    ''' Starts a move from the present position to target (target itself stops the motor there).
+    ''' </summary>
+    Private Sub Move(target As Double)
+        moveFrom = Position()
+        moveTo = target
+        moveStart = DateTime.Now
+    End Sub
+
+    ''' <summary>
+    ''' The cogging compensator's angle: the position within a CoggingCompensation_CycleWidth, in
+    ''' radians (0 while the width is unset).
+    ''' </summary>
+    Private Function CoggingTheta() As Single
+        Dim width = Value(ODList.MCP1_CoggingCompensation_CycleWidth)
+        If width <= 0 Then Return 0
+        Dim p = Position() / width
+        Return CSng(2 * Math.PI * (p - Math.Floor(p)))
+    End Function
+
+    ''' <summary>
+    ''' The current the motor on draws against cogging, in thousandths of the continuous current:
+    ''' harmonics 6, 12 and 18 of the angle, 200, 150 and 100 at phases 0.5, 1 and 2 radians.
+    ''' </summary>
+    Private Function CoggingTorque(theta As Double) As Short
+        Return CShort(200 * Math.Sin(6 * theta + 0.5) + 150 * Math.Sin(12 * theta + 1) + 100 * Math.Sin(18 * theta + 2))
+    End Function
+
+    ''' <summary>
+    ''' The rotor's electrical angle at t seconds, turned by hand at 0.382 turns a second.
+    ''' </summary>
+    Public Function ThetaElec(t As Double) As Single
+        Return CSng(2 * Math.PI * (0.382 * t - Math.Floor(0.382 * t)))
+    End Function
+
+    ''' <summary>
+    ''' The Hall code at an electrical angle: 1, 3, 2, 6, 4, 5, each over 60 degrees, the first
+    ''' from 0.3 radians.
+    ''' </summary>
+    Public Function HallCode(theta As Double) As UShort
+        Dim sector = CInt(Math.Floor((theta - 0.3 + 2 * Math.PI) / (Math.PI / 3))) Mod 6
+        Return {1US, 3US, 2US, 6US, 4US, 5US}(sector)
+    End Function
+#End Region
 
 #Region "Status word"
     ''' <summary>
@@ -87,32 +149,47 @@ Public Module DriveTasks
     End Function
 
     ''' <summary>
-    ''' Entries that report the drive's state are set just before they are read.
+    ''' Entries that report the drive's state are set just before they are read. The inputs are all
+    ''' low, so the inverted ones read set; an output is on while the test forces it, unless inverted.
     ''' </summary>
     Public Sub BeforeRead(index As UInteger)
         Select Case index
             Case ODList.status_register : Put(index, StatusWord())
+            Case ODList.PosFdb, ODList.PosFdbUser : Put(index, CInt(Position()))
+            Case ODList.MCD1_CoggingCompensation_Theta : Put(index, CoggingTheta())
+            Case ODList.CurFdb : Put(index, If(motorOn, CoggingTorque(CoggingTheta()), 0S))
             Case ODList.pwm_control_status : Put(index, If(motorOn, 1, 0))
+            Case ODList.DINSTATUS : Put(index, Value(ODList.DIINVERT))
+            Case ODList.OD_DOut_status : Put(index, CUInt(Value(ODList.OD_DOut_set)) Xor CUInt(Value(ODList.OD_DOut_get)))
         End Select
     End Sub
 #End Region
 
     ''' <summary>
     ''' What a write sets going: the motor from pwm_control_disable (non-zero on) or from the
-    ''' controlword (bits 0-3 all set on, bit 7 clears the fault); a protothread command; the
-    ''' auto-phasing confirmation.
+    ''' controlword (bits 0-3 all set on, bit 7 clears the fault, a rising bit 4 starts a profile
+    ''' move); a protothread command; the auto-phasing confirmation (a kill ends the wait for it).
     ''' </summary>
     Public Sub Written(index As UInteger)
         Select Case index
             Case ODList.pwm_control_disable
                 motorOn = Value(index) <> 0 AndAlso Value(ODList.ErrorState) = 0
+                If Not motorOn Then Move(Position())
             Case ODList.CTW
                 Dim ctw = CInt(Value(index))
                 If (ctw And &H80) <> 0 Then Put(ODList.ErrorState, 0)
                 motorOn = (ctw And &HF) = &HF AndAlso Value(ODList.ErrorState) = 0
+                ' A rising bit 4 starts a move to PosRefSoft, relative to where it is with bit 6.
+                If motorOn AndAlso (ctw And &H10) <> 0 AndAlso (lastCtw And &H10) = 0 Then
+                    Move(Value(ODList.PosRefSoft) + If((ctw And &H40) <> 0, Position(), 0))
+                ElseIf Not motorOn Then
+                    Move(Position())
+                End If
+                lastCtw = ctw
             Case ODList.PT_Cmd
                 If Value(index) = PT_INIT Then StartTask(CInt(Value(ODList.PT_Func)))
                 If Value(index) = PT_KILL Then Put(ODList.PT_Status, 0)
+                If Value(index) = PT_KILL AndAlso Value(ODList.PT_Func) = PtFunc.AutoPhase Then Put(ODList.AutoPhase_FSM, 0)
             Case ODList.StartCalibrate
                 Put(ODList.AutoPhase_FSM, Value(index))
         End Select
@@ -139,6 +216,7 @@ Public Module DriveTasks
                 Put(ODList.At_Progress, 0)
                 Put(ODList.Velocity_Err_Var, 0)
                 If func = PtFunc.AutoPhase Then Put(ODList.AutoPhase_FSM, AP_WAIT_PUSH)
+                If func = PtFunc.Theta_Init Then Put(ODList.Fault, 0)
                 Put(ODList.PT_Status, PT_RUN)
         End Select
     End Sub
@@ -146,8 +224,8 @@ Public Module DriveTasks
     ''' <summary>
     ''' One step of each running task. Logger: 1 Init, 2 Armed, 3 Recording, 4 Complete, with the
     ''' ring filled on Complete. Phase find: Fault bit 1 (finding), then bit 0 (found). Auto-tune and
-    ''' Bode: see Advance. Auto-phasing: WaitPush to WaitConfirm, then after the confirmation
-    ''' ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
+    ''' Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
+    ''' the confirmation ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
     ''' </summary>
     Public Sub Tick()
         Dim logFsm = CInt(Value(ODList.tc_odch_oscp_sts))
@@ -167,6 +245,9 @@ Public Module DriveTasks
                 Advance(ODList.Velocity_Sts_Var, ODList.Velocity_Err_Var, Sub() FillRing(BodeSamples()))
             Case PtFunc.AutoPhase
                 Dim fsm = CInt(Value(ODList.AutoPhase_FSM))
+                ' The rotor is pushed for a second (five ticks) before the drive asks for confirmation.
+                pushTicks = If(fsm = AP_WAIT_PUSH, pushTicks + 1, 0)
+                If fsm = AP_WAIT_PUSH AndAlso pushTicks < 5 Then Return
                 If fsm = AP_WAIT_PUSH OrElse (fsm >= AP_CONFIRM_MOVE AndAlso fsm < AP_DONE) Then
                     Put(ODList.AutoPhase_Theta, fsm * 60)
                     If fsm + 1 = AP_DONE Then

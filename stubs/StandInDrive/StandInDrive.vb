@@ -230,6 +230,8 @@ Public Module StandInDrive
             Dim src = CInt(Value(ODList.HbChsIndex + i))
             Dim wave = Math.Sin(2 * Math.PI * t + i)
             Select Case src
+                Case 14 : data.AddRange(BitConverter.GetBytes(DriveTasks.ThetaElec(t)))
+                Case 99 : data.AddRange(BitConverter.GetBytes(DriveTasks.HallCode(DriveTasks.ThetaElec(t))))
                 Case 1 To 35 : data.AddRange(BitConverter.GetBytes(CSng(wave)))
                 Case 40 To 59 : data.AddRange(BitConverter.GetBytes(CInt(wave * 1000)))
                 Case 68, 69 : data.AddRange(BitConverter.GetBytes(CUInt(Math.Abs(wave) * 1000)))
