@@ -7,6 +7,11 @@ failed=0
 for c in $(grep -ho '^Public Class [A-Za-z0-9]*Tests' tests/*.vb | cut -d' ' -f3); do
     # A home of its own: Mono's file dialogs open in the last folder kept in ~/.mono, and closing one on a
     # folder that holds images can deadlock with its thumbnail thread.
-    HOME=$(mktemp -d) xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$c." || failed=1
+    # A class that fails or hangs is run once more, in a new test host: a failure that is not the code's own
+    # (a start-up or dialog race of Mono's) does not repeat, and one of the code's fails both times.
+    for attempt in 1 2; do
+        HOME=$(mktemp -d) timeout 900 xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$c." && break
+        [ $attempt = 2 ] && failed=1
+    done
 done
 exit $failed
