@@ -18,6 +18,8 @@ Public Module TheProgram
     Private mainForm As Main
     ''' <summary>Made on the UI thread before the program starts; Run marshals through it.</summary>
     Private ui As Control
+    ''' <summary>The program's UI thread, which runs My.Application.</summary>
+    Private uiThread As Thread
 
     ''' <summary>The main window, once the program has started (on the first call).</summary>
     Public ReadOnly Property MainWindow As Main
@@ -43,7 +45,7 @@ Public Module TheProgram
 
         ' Mono's Control.Invoke runs inline on a thread it takes for the creator, so Run marshals through
         ' a control of its own, made on the UI thread.
-        Dim uiThread As New Thread(Sub()
+        uiThread = New Thread(Sub()
                                        ui = New Control()
                                        ui.CreateControl()
                                        Dim app = GetType(Main).Assembly.GetType("GUI_TC1_ver_0_5.My.MyApplication")
@@ -52,9 +54,11 @@ Public Module TheProgram
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
         uiThread.Start()
-        WaitUntil(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.Visible), 30)
-        mainForm = Application.OpenForms.OfType(Of Main).First()
-        WaitUntil(Function() CStr(ui.Invoke(Function() mainForm.currentForm)) <> "", 30)
+        ' Forms are looked at on the UI thread only: read from this one while the splash hands over to
+        ' Main, the start was seen to hang.
+        WaitUntil(Function() ui IsNot Nothing AndAlso ui.IsHandleCreated AndAlso CBool(OnUiThread(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.Visible))), 30)
+        mainForm = CType(OnUiThread(Function() Application.OpenForms.OfType(Of Main).First()), Main)
+        WaitUntil(Function() CStr(OnUiThread(Function() mainForm.currentForm)) <> "", 30)
     End Sub
 
     ''' <summary>Starts command, which ends when the test host does (it exits without ProcessExit).</summary>
@@ -63,13 +67,23 @@ Public Module TheProgram
         Process.Start("sh", $"-c ""{command} & c=$!; while kill -0 {host} 2>/dev/null; do sleep 1; done; kill $c""")
     End Sub
 
+    ''' <summary>Runs act on the UI thread as Invoke does, but fails at once if that thread has ended (the program quit).</summary>
+    Private Function OnUiThread(act As [Delegate]) As Object
+        If Not ui.InvokeRequired Then Return act.DynamicInvoke()
+        Dim result = ui.BeginInvoke(act)
+        While Not result.AsyncWaitHandle.WaitOne(100)
+            If Not uiThread.IsAlive Then Throw New InvalidOperationException("The program has ended.")
+        End While
+        Return ui.EndInvoke(result)
+    End Function
+
     ''' <summary>Runs act on the program's UI thread and returns its result.</summary>
     Public Function Run(Of T)(act As Func(Of T)) As T
-        Return If(MainWindow Is Nothing, Nothing, CType(ui.Invoke(act), T))
+        Return If(MainWindow Is Nothing, Nothing, CType(OnUiThread(act), T))
     End Function
 
     Public Sub Run(act As Action)
-        If MainWindow IsNot Nothing Then ui.Invoke(act)
+        If MainWindow IsNot Nothing Then OnUiThread(act)
     End Sub
 
     ''' <summary>Polls done (on the test's thread) until it holds or seconds pass.</summary>
