@@ -58,6 +58,9 @@ Public Module TheProgram
         ' Main, the start was seen to hang.
         WaitUntil(Function() ui IsNot Nothing AndAlso ui.IsHandleCreated AndAlso CBool(OnUiThread(Function() Application.OpenForms.OfType(Of Main).Any(Function(f) f.Visible))), 30)
         mainForm = CType(OnUiThread(Function() Application.OpenForms.OfType(Of Main).First()), Main)
+        ' My.Application closes the splash at the end of Main's Load, pumping messages until then; the tests
+        ' act once it has gone, as a user does. Acting earlier, inside that Load, the program was seen to end.
+        WaitUntil(Function() Not CBool(OnUiThread(Function() Application.OpenForms.OfType(Of SplashScreen).Any())), 30)
         WaitUntil(Function() CStr(OnUiThread(Function() mainForm.currentForm)) <> "", 30)
     End Sub
 
