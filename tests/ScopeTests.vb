@@ -307,6 +307,51 @@ Public Class ScopeTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' On the given signal: Plot X-Y spans X over the channel chosen for it; the digital bus lists
+    ''' the bits a mask picks from a channel; Save as image writes the time view and the FFT view as
+    ''' PNG files of the size shown.
+    ''' </summary>
+    <Fact>
+    Public Sub XYBusBitsAndImageExport()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, IqRef, 0, 0, 0, 0, 0, 0, DigitalInput)
+            GivenSignal(chart)
+            Run(Sub()
+                    chart.tsmiPlotXY.PerformClick()
+                    chart.tscXAxis.SelectedItem = "Digital Input"
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMinPlotXY.Text = "0" AndAlso chart.txtXMaxPlotXY.Text = "7")), "X-Y")
+
+            Run(Sub()
+                    chart.tsmiNormal.PerformClick()
+                    chart.btnClip.PerformClick()
+                    chart.TabControlEx1.SelectedTab = chart.tpDB
+                    chart.cbbBusChannel.SelectedItem = "Digital Input"
+                    chart.txtMask.Text = "0b101"
+                    chart.btnAddBits.PerformClick()
+                End Sub)
+            Assert.Equal({"0 Digital Input 0", "1 Digital Input 2"}, Run(Function() chart.dgvDigitalBus.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToArray()))
+
+            For Each view In {chart.tsmiNormal, chart.tsmiFFT}
+                Dim file = Path.Combine(Dir, view.Text & ".png")
+                Run(Sub() view.PerformClick())
+                Assert.True(WaitUntil(Function() view Is chart.tsmiNormal OrElse Run(Function() chart.chartDFT.Series(0).Points.Count) > 0, 30), "spectrum")
+                SaveAs(chart, chart.SavejpgToolStripMenuItem, file)
+                Using image = Drawing.Image.FromFile(file)
+                    Assert.Equal(Drawing.Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid)
+                    Assert.Equal(Run(Function() If(view Is chart.tsmiNormal, chart.pnlNormal.ClientSize, chart.chartDFT.Size)), image.Size)
+                End Using
+                ' Mono's file dialog, opening next in this folder, makes thumbnails of its images and can deadlock
+                ' with that on closing, so the checked image goes.
+                IO.File.Delete(file)
+            Next
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
 #End Region
 
 #Region "Quick control"
