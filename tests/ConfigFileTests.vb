@@ -20,28 +20,6 @@ Public Class ConfigFileTests
         Return type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
     End Function
 
-    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after 10 s).</summary>
-    Private Shared Function Shown(typeName As String) As Form
-        Dim found As Form = Nothing
-        WaitUntil(Function()
-                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
-                      Return found IsNot Nothing
-                  End Function)
-        Return found
-    End Function
-
-    ''' <summary>Clicks, without waiting, what opens a file dialog; answers the dialog with file.</summary>
-    Private Shared Sub ChooseFile(click As Action, file As String)
-        Run(Sub() MainWindow.BeginInvoke(click))
-        Dim form = Shown("DialogForm")
-        Assert.NotNull(form)
-        Run(Sub()
-                Dim dialog = Field(form.GetType(), form, "owner")
-                CType(Field(GetType(FileDialog), dialog, "fileNameComboBox"), ComboBox).Text = file
-                CType(Field(GetType(FileDialog), dialog, "openSaveButton"), Button).PerformClick()
-            End Sub)
-    End Sub
-
     ''' <summary>Connects, and waits until the connect's reads are done: the heartbeat then runs.</summary>
     Private Shared Sub Connected()
         Connect()

@@ -53,28 +53,6 @@ Public Class PhaseCoggingTests
         Return Opened(Of TunePhase)("TunePhase", Function(f) f.cbbPhasingMode.SelectedIndex >= 0)
     End Function
 
-    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after 10 s).</summary>
-    Private Shared Function Shown(typeName As String) As Form
-        Dim found As Form = Nothing
-        WaitUntil(Function()
-                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
-                      Return found IsNot Nothing
-                  End Function)
-        Return found
-    End Function
-
-    ''' <summary>Clicks, without waiting, what opens Mono's file dialog (a form); answers it with file.</summary>
-    Private Shared Sub ChooseFile(click As Action, file As String)
-        MainWindow.BeginInvoke(click)
-        Dim form = Shown("DialogForm")
-        Assert.NotNull(form)
-        Run(Sub()
-                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-                Dim control = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
-                CType(control("fileNameComboBox"), ComboBox).Text = file
-                CType(control("openSaveButton"), Button).PerformClick()
-            End Sub)
-    End Sub
 #End Region
 
     ''' <summary>

@@ -20,27 +20,6 @@ Public Class ScriptTests
 #Region "Helpers"
     Private Shared ReadOnly Files As String = Directory.CreateDirectory(Path.Combine(Dir, "script")).FullName
 
-    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after seconds).</summary>
-    Private Shared Function Shown(typeName As String, Optional seconds As Integer = 10) As Form
-        Dim found As Form = Nothing
-        WaitUntil(Function()
-                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
-                      Return found IsNot Nothing
-                  End Function, seconds)
-        Return found
-    End Function
-
-    ''' <summary>Answers Mono's file dialog (a form), once it shows, with file.</summary>
-    Private Shared Sub ChooseFile(file As String, Optional seconds As Integer = 10)
-        Dim form = Shown("DialogForm", seconds)
-        Assert.NotNull(form)
-        Run(Sub()
-                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = file
-                CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button).PerformClick()
-            End Sub)
-    End Sub
-
     ''' <summary>Answers the program's warning, once it shows, with OK or Cancel; returns its text.</summary>
     Private Shared Function Answer(Optional ok As Boolean = True) As String
         Dim warning = CType(Shown("MyWarning"), MyWarning)

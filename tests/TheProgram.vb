@@ -98,6 +98,34 @@ Public Module TheProgram
         Return done()
     End Function
 
+    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after seconds).</summary>
+    Public Function Shown(typeName As String, Optional seconds As Integer = 10) As Form
+        Dim found As Form = Nothing
+        WaitUntil(Function()
+                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
+                      Return found IsNot Nothing
+                  End Function, seconds)
+        Return found
+    End Function
+
+    ''' <summary>Answers Mono's file dialog (a form), once it shows, with file.</summary>
+    Public Sub ChooseFile(file As String, Optional seconds As Integer = 10)
+        Dim form = Shown("DialogForm", seconds)
+        Assert.NotNull(form)
+        Run(Sub()
+                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+                Dim control = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                CType(control("fileNameComboBox"), ComboBox).Text = file
+                CType(control("openSaveButton"), Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Clicks, without waiting, what opens Mono's file dialog; answers it with file.</summary>
+    Public Sub ChooseFile(click As Action, file As String)
+        MainWindow.BeginInvoke(click)
+        ChooseFile(file)
+    End Sub
+
     ''' <summary>Opens the page named as Main's tree does, and returns it.</summary>
     Public Function Page(Of T As Form)(name As String) As T
         Return Run(Function()

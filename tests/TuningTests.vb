@@ -39,16 +39,6 @@ Public Class TuningTests
         Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
     End Sub
 
-    ''' <summary>The open form whose type is named typeName, once it shows (Nothing after 10 s).</summary>
-    Private Shared Function Shown(typeName As String) As Form
-        Dim found As Form = Nothing
-        WaitUntil(Function()
-                      found = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible))
-                      Return found IsNot Nothing
-                  End Function)
-        Return found
-    End Function
-
     ''' <summary>Clicks a Save button and answers Mono's file dialog with a new file; returns its lines.</summary>
     Private Shared Function Save(button As Button, name As String) As String()
         Dim file = Path.Combine(Dir, name)
