@@ -30,11 +30,28 @@ Public Class TrialRunTests
         Return ModuleMotorControl.motorOperationFlag()
     End Function
 
+    ''' <summary>
+    ''' TrialRun opened afresh from Main's tree, once its activation has shown the drive's mode (a
+    ''' mode chosen before that would be overwritten).
+    ''' </summary>
+    Private Shared Function Opened() As TrialRun
+        Connect()
+        Page(Of Communication)("Communication")
+        Dim shown As New Threading.ManualResetEventSlim()
+        Dim handler As EventHandler = Sub(s, e) If CType(s, ComboBox).SelectedIndex <> -1 Then shown.Set()
+        Dim form = Run(Function()
+                           Dim f = Page(Of TrialRun)("TrialRun")
+                           AddHandler f.cbbControlMode.SelectedIndexChanged, handler
+                           Return f
+                       End Function)
+        Assert.True(shown.Wait(10000), "activated")
+        Run(Sub() RemoveHandler form.cbbControlMode.SelectedIndexChanged, handler)
+        Return form
+    End Function
+
     ''' <summary>TrialRun, connected, with mode chosen and the motor switched on by its own button.</summary>
     Private Shared Function MotorOnIn(mode As Integer) As TrialRun
-        Connect()
-        Dim form = Page(Of TrialRun)("TrialRun")
-        Assert.True(WaitUntil(Function() Run(Function() form.cbbControlMode.SelectedIndex) <> -1), "activated")
+        Dim form = Opened()
         Run(Sub()
                 form.cbbControlMode.SelectedIndex = mode
                 form.btnMotorOn.PerformClick()
@@ -51,6 +68,62 @@ Public Class TrialRunTests
 #End Region
 
 #Region "TrialRun"
+    ''' <summary>
+    ''' Each mode shows its tab (the voltage modes share the last) and allows Motor ON up to
+    ''' Profile Torque; in Direct Velocity, Run and Reverse send the typed speed in counts, and Zero
+    ''' clears the following error.
+    ''' </summary>
+    <Fact>
+    Public Sub ModesRunReverseAndZeroReachTheDrive()
+        Dim form = Opened()
+        For mode = 0 To 8
+            Run(Sub() form.cbbControlMode.SelectedIndex = mode)
+            Assert.Equal(Math.Min(mode, 6), Run(Function() form.tcMode.SelectedIndex))
+            Assert.Equal(mode <= 5, Run(Function() form.btnMotorOn.Enabled))
+        Next
+        MotorOnIn(1)
+        Dim counts = Fix(5 * ModuleUnit.UnitToCnt_V)
+        Run(Sub()
+                form.txtDVTV.Text = "5"
+                form.btnRun.PerformClick()
+            End Sub)
+        Assert.True(WaitUntil(Function() Drive(ODList.vel_target) = counts), "run")
+        Run(Sub() form.btnReverse.PerformClick())
+        Assert.True(WaitUntil(Function() Drive(ODList.vel_target) = -counts), "reverse")
+        Assert.Equal("-5", Run(Function() form.txtDVTV.Text))
+        Run(Sub() form.btnMotorOn.PerformClick())
+        Assert.True(WaitUntil(Function() Not MotorIsOn()), "motor off")
+        ComLib.RS232Agent.Instance.Write(ODList.CmdFollowingError, 7, False)
+        Assert.True(WaitUntil(Function() Drive(ODList.CmdFollowingError) = 7))
+        Run(Sub() form.btnZero.PerformClick())
+        Assert.True(WaitUntil(Function() Drive(ODList.CmdFollowingError) = 0), "zero")
+        Assert.Equal("0", Run(Function() form.txtDPTP.Text))
+        Assert.True(Run(Function() ComLib.RS232Agent.Instance.IsConnected), "link kept")
+    End Sub
+
+    ''' <summary>
+    ''' Profile Position with repetition: A, then B once A is reached, until Main switches the
+    ''' motor off (Main.MotorOffEvent ends the repetition).
+    ''' </summary>
+    <Fact>
+    Public Sub RepeatedABMovesStopWhenMainSwitchesTheMotorOff()
+        Dim form = MotorOnIn(3)
+        Dim a = Fix(1 * ModuleUnit.UnitToCnt_P), b = Fix(2 * ModuleUnit.UnitToCnt_P)
+        Run(Sub()
+                form.txtPP_AbsPosA.Text = "1"
+                form.txtPP_AbsPosB.Text = "2"
+                form.txtPPDwellTime.Text = "0"
+                form.chkPPAbsoluteRepetitive.Checked = True
+                form.btnPP_AbsMoveToPosA.PerformClick()
+            End Sub)
+        Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = a), "A")
+        Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = b), "B")
+        Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = a), "A again")
+        Assert.Equal(Main.MotorRunningMode.TrialRunRepeating, Main.CurrentRunningMode)
+        MotorOffFromMain()
+        Assert.True(WaitUntil(Function() Main.CurrentRunningMode = Main.MotorRunningMode.Rest), "stopped")
+        Assert.False(Run(Function() form.timerPPmodeDwellTime.Enabled))
+    End Sub
     <Fact>
     Public Sub ShiftMoveCalibratesFromSettingEMAndLinksBack()
         Connect()

@@ -91,7 +91,9 @@ Partial Public Class TrialRun
 
                     If isFloat Then
 
-                        rtnVal = Math.Round(data.ChData(i), 3).ToString("F3")
+                        ' Made a Double first: on the Object that Round returns for an Object, ToString("F3")
+                        ' binds to Object.ToString and reads character "F3", which ended the decoding thread.
+                        rtnVal = Math.Round(CDbl(data.ChData(i)), 3).ToString("F3")
                     Else
                         Dim rawRtnVal As Double = data.ChData(i)
                         Select Case unit

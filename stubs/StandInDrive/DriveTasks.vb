@@ -149,12 +149,14 @@ Public Module DriveTasks
     End Function
 
     ''' <summary>
-    ''' Entries that report the drive's state are set just before they are read. The inputs are all
-    ''' low, so the inverted ones read set; an output is on while the test forces it, unless inverted.
+    ''' Entries that report the drive's state are set just before they are read; the mode shown is
+    ''' the mode last written. The inputs are all low, so the inverted ones read set; an output is on
+    ''' while the test forces it, unless inverted.
     ''' </summary>
     Public Sub BeforeRead(index As UInteger)
         Select Case index
             Case ODList.status_register : Put(index, StatusWord())
+            Case ODList.MotorModeDisplay : Put(index, Value(ODList.MotorMode))
             Case ODList.PosFdb, ODList.PosFdbUser : Put(index, CInt(Position()))
             Case ODList.MCD1_CoggingCompensation_Theta : Put(index, CoggingTheta())
             Case ODList.CurFdb : Put(index, If(motorOn, CoggingTorque(CoggingTheta()), 0S))
