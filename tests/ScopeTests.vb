@@ -163,6 +163,41 @@ Public Class ScopeTests
     End Sub
 
     ''' <summary>
+    ''' Scroll: the heartbeat streams as in Rolling, the plot showing the latest 125 samples, with no
+    ''' FFT view offered; the saved .txt ends at the last sample shown.
+    ''' </summary>
+    <Fact>
+    Public Sub ScrollRecordingShowsTheLatestSamplesAndOffersNoFft()
+        Dim scope = OpenScope()
+        Try
+            Dim chart = NewPlot(scope, IqRef)
+            Run(Sub()
+                    scope.cbbScopeType.SelectedIndex = 2
+                    scope.cbbSampleRate.SelectedIndex = 5
+                    scope.cbbSampleCount.SelectedIndex = 8
+                    scope.btnStartRecord.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Val(Run(Function() chart.txtXMax.Text)) > 2500, 30), "streamed")
+            ' 125 samples 20 ms apart, the latest last.
+            Assert.Equal(2480.0, Run(Function() Val(chart.txtXMax.Text) - Val(chart.txtXMin.Text)))
+            Assert.False(Run(Function() chart.tsmiFFT.Enabled), "no FFT while scrolling")
+            Run(Sub() scope.btnStopRecord.PerformClick())
+            Threading.Thread.Sleep(500)
+
+            Dim file = Path.Combine(Dir, "scroll.txt")
+            SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
+            Dim rows = IO.File.ReadAllLines(file)
+            Assert.Equal("No.;Time(ms);IqRef(A);", rows(0))
+            Assert.Equal(Run(Function() chart.txtXMax.Text), rows.Last().Split(";"c)(1))
+            For k = 2 To rows.Length - 1
+                Assert.Equal(20.0, CDbl(rows(k).Split(";"c)(1)) - CDbl(rows(k - 1).Split(";"c)(1)), 3)
+            Next
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Plot windows open from the Plot menu and tile side by side; Save To Custom keeps the preset's
     ''' channels and each window's view and grid in My.Settings; after Default clears the channels,
     ''' Custom brings all back; Close All closes the windows and their menu items.
@@ -403,6 +438,47 @@ Public Class ScopeTests
                     scope.rb3rd.Checked = True
                 End Sub)
             Assert.Equal({"1", "2", "3", "4", "5", "6", "7"}, Run(Function() gains.Select(Function(b) b.Text).ToArray()))
+        Finally
+            CloseScope(scope)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The Trial Run tab: Motor ON in Direct Velocity, Run and Reverse send the target in counts;
+    ''' in Profile Position, Move to B sends B; Motor OFF switches the motor off.
+    ''' </summary>
+    <Fact>
+    Public Sub MotorRunReverseAndPPMoveFromScope()
+        Dim scope = OpenScope()
+        Try
+            ' The tab reads the drive's mode and shows it, once its reads are done.
+            Run(Sub() scope.tceScope.SelectedIndex = 1)
+            Assert.True(WaitUntil(Function() Quiet() AndAlso Quiet()), "loaded")
+            Run(Sub()
+                    Pick(scope.cbbControlMode, 1)
+                    scope.txtDVTV.Text = "5"
+                    scope.btnMotorON.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Operation Enabled"), "motor on")
+            Dim counts = Fix(5 * ModuleUnit.UnitToCnt_V)
+            Run(Sub() scope.btnRun.PerformClick())
+            Assert.True(WaitUntil(Function() Drive(ODList.vel_target) = counts), "run")
+            Run(Sub() scope.btnReverse.PerformClick())
+            Assert.True(WaitUntil(Function() Drive(ODList.vel_target) = -counts), "reverse")
+            Run(Sub() scope.btnMotorON.PerformClick())
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Not Ready To Switch On"), "motor off")
+
+            Run(Sub()
+                    Pick(scope.cbbControlMode, 3)
+                    scope.txtPP_AbsPosA.Text = "1"
+                    scope.txtPP_AbsPosB.Text = "2"
+                    scope.btnMotorON.PerformClick()
+                End Sub)
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Operation Enabled"), "motor on in PP")
+            Run(Sub() scope.btnPP_AbsMoveToPosB.PerformClick())
+            Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = Fix(2 * ModuleUnit.UnitToCnt_P)), "to B")
+            Run(Sub() scope.btnMotorON.PerformClick())
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Not Ready To Switch On"), "motor off in PP")
         Finally
             CloseScope(scope)
         End Try

@@ -69,16 +69,16 @@ Public Class TrialRunTests
 
 #Region "TrialRun"
     ''' <summary>
-    ''' Each mode shows its tab (the voltage modes share the last) and allows Motor ON up to
+    ''' Each mode shows its page alone (the voltage modes share the last) and allows Motor ON up to
     ''' Profile Torque; in Direct Velocity, Run and Reverse send the typed speed in counts, and Zero
     ''' clears the following error.
     ''' </summary>
     <Fact>
     Public Sub ModesRunReverseAndZeroReachTheDrive()
         Dim form = Opened()
-        For mode = 0 To 8
+        For mode = 8 To 0 Step -1
             Run(Sub() form.cbbControlMode.SelectedIndex = mode)
-            Assert.Equal(Math.Min(mode, 6), Run(Function() form.tcMode.SelectedIndex))
+            Assert.Equal({Math.Min(mode, 6)}, Run(Function() Enumerable.Range(0, 7).Where(Function(i) form.tcMode.TabPages(i).Visible).ToArray()))
             Assert.Equal(mode <= 5, Run(Function() form.btnMotorOn.Enabled))
         Next
         MotorOnIn(1)

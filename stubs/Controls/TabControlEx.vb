@@ -57,6 +57,17 @@ Namespace CSharpWin
             End Set
         End Property
 
+        ''' <summary>
+        ''' Only the selected page shows: Mono's TabControl leaves the page selected before a
+        ''' SelectedIndex of -1 visible, over the one chosen after it (TrialRun's modes).
+        ''' </summary>
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            For Each page As Control In TabPages
+                page.Visible = page Is SelectedTab
+            Next
+            MyBase.OnSelectedIndexChanged(e)
+        End Sub
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Dim g As Graphics = e.Graphics
             g.Clear(_backColor)
