@@ -28,12 +28,6 @@ Public Class ScopeTests
         Return Run(Function() GUI_TC1_ver_0_5.My.MyProject.Forms.Scope)
     End Function
 
-    ''' <summary>No request to the drive waits to be sent or answered (looked at 200 ms after the call, on the UI thread).</summary>
-    Private Shared Function Quiet() As Boolean
-        Threading.Thread.Sleep(200)
-        Return Run(Function() RS232Agent.Instance.getOutQueueCount() = 0 AndAlso RS232Agent.Instance.getTempArrayCount().StartsWith("0 "))
-    End Function
-
     ''' <summary>
     ''' Closes Scope as its close box does; Main, shown again, reads the drive's identity afresh
     ''' behind its waiting box, and the next step waits for that as a user does.
@@ -459,7 +453,7 @@ Public Class ScopeTests
                     scope.txtDVTV.Text = "5"
                     scope.btnMotorON.PerformClick()
                 End Sub)
-            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Operation Enabled"), "motor on")
+            Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text = "Operation Enabled" AndAlso scope.btnRun.Enabled)), "motor on")
             Dim counts = Fix(5 * ModuleUnit.UnitToCnt_V)
             Run(Sub() scope.btnRun.PerformClick())
             Assert.True(WaitUntil(Function() Drive(ODList.vel_target) = counts), "run")

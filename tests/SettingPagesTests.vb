@@ -41,7 +41,7 @@ Public Class SettingPagesTests
         Run(Sub() form.tceCommunication.SelectedTab = form.tpPreview)
         Dim file = Path.Combine(Dir, "browse.cfg")
         IO.File.WriteAllText(file, "<ODLists><FileVersion><Value>2</Value></FileVersion>" &
-            "<FeatureVersion><Value>ControlFunction=5,PowerStage=5,EncoderFeedback=3,Fieldbus=0</Value></FeatureVersion>" &
+            "<FeatureVersion><Value>ControlFunction=5,PowerStage=5,EncoderFeedback=5,Fieldbus=0</Value></FeatureVersion>" &
             String.Concat(entries.Select(Function(e) $"<ODList><Index>{CUInt(e.Index)}</Index>{Saved(e.Index, e.Value)}<Feature>ControlFunction</Feature><Version>0</Version></ODList>")) & "</ODLists>")
         Try
             ChooseFile(Sub() form.btnPreviewLoadFile.PerformClick(), file)
@@ -257,6 +257,73 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
+    ''' On the A/B page the encoder status polls the drive: the encoder position follows a
+    ''' profile move made by the program's own motor control.
+    ''' </summary>
+    <Fact>
+    Public Sub EncoderStatusFollowsTheDrivesPosition()
+        Connect()
+        RS232Agent.Instance.Write(ODList.VelPrfl, 100000)
+        Holds(100000, ODList.VelPrfl)
+        Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+        Shows("Incremental A/B", feedback.txtEncoderType)
+        Run(Sub() ModuleMotorControl.MotorOn(ModuleMotorControl.ModeOfOperation.ProfilePosition))
+        Assert.True(WaitUntil(AddressOf ModuleMotorControl.motorOperationFlag), "motor on")
+        Try
+            Dim target = CInt(Drive(ODList.PosFdb)) + 250
+            ModuleMotorControl.RunPos(target, False)
+            Shows(CStr(target), feedback.txtPositionOrSingle)
+        Finally
+            Run(Sub() ModuleMotorControl.MotorOff())
+            WaitUntil(Function() Not ModuleMotorControl.motorOperationFlag())
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' With a sin/cos encoder, the calibration records the raw cosine and sine from the heartbeat
+    ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
+    ''' error of pi/2 - 1), Calculate writes the fitted compensation to the drive, and the raw points
+    ''' are saved to the .txt chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub SinCosCalibrationFitsTheRecordedEllipseAndSavesThePoints()
+        Connect()
+        RS232Agent.Instance.Write(ODList.EncoderType, 1)
+        Holds(1, ODList.EncoderType)
+        Try
+            Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+            Shows(SettingFeedback.EncSinCos, feedback.txtEncoderType)
+            ' The page loads twice as it opens (its Activated event and Main's ReActivate), and the
+            ' later load shows the first sub-tab again, which stops a recording; so the
+            ' calibration tab is chosen and started again until the recording holds.
+            Assert.True(WaitUntil(Function()
+                                      Run(Sub()
+                                              If feedback.tbcSinCos.SelectedIndex = 1 Then Return
+                                              feedback.tbcSinCos.SelectedIndex = 1
+                                              feedback.btnSinCosStartRecord.PerformClick()
+                                          End Sub)
+                                      Return Run(Function() feedback.btnSinCosCalculate.Enabled)
+                                  End Function, 30), "100 points")
+            Run(Sub() feedback.btnSinCosCalculate.PerformClick())
+            WaitUntil(Function() CDbl(Drive(ODList.resolverGainCompensation)) <> 0)
+            Assert.InRange(CDbl(Drive(ODList.resolverGainCompensation)), 0.95, 1.05)
+            Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), Math.PI / 2 - 1 - 0.05, Math.PI / 2 - 1 + 0.05)
+            Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
+            Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
+
+            Dim file = Path.Combine(Dir, "SinCos_output.txt")
+            ChooseFile(Sub() feedback.btnSinCosSaveFile.PerformClick(), file)
+            Assert.True(WaitUntil(Function() IO.File.Exists(file)), "saved")
+            Dim rows = IO.File.ReadAllLines(file)
+            Assert.Equal("No.;RawSine;RawCosine", rows(0))
+            Assert.True(rows.Length > 100, "points")
+        Finally
+            RS232Agent.Instance.Write(ODList.EncoderType, 0)
+            Holds(0, ODList.EncoderType)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' SettingFieldbus's CANopen page: the persistent node ID and baud code reach the drive (the
     ''' baud as its position in the list), Save Node ID writes the store command, and Refresh shows
     ''' the drive's values.
@@ -325,6 +392,8 @@ Public Class SettingPagesTests
         Dim wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
         Shows("300", wizard.txt_FB_CurrentOverVelocityProtect)
         Shows("1", wizard.txt_FB_NewResolution)
+        ' The wizard sets its panels up 100 ms after it opens; a Next before that is undone.
+        Assert.True(WaitUntil(Function() Not Run(Function() wizard.pnl_FB_mid.Enabled)), "set up")
         Run(Sub() wizard.btn_FB_Next.PerformClick())
         Run(Sub() wizard.txt_FB_NewResolution.Text = "2")
         Run(Sub() wizard.btn_FB_Rescale.PerformClick())

@@ -143,5 +143,14 @@ Public Module TheProgram
                 form.btnConnect.PerformClick()
             End Sub)
         Assert.True(WaitUntil(Function() Run(Function() form.btnDisconnect.Enabled), 30), "connect")
+        ' The drive's identity and then the units are read once the link is up; a page opened
+        ' before they are in cancels the unit reads (ModuleDataReader.clearRequestAndReceive).
+        WaitUntil(Function() Quiet() AndAlso Quiet())
     End Sub
+
+    ''' <summary>No request to the drive waits to be sent or answered (looked at 200 ms after the call, on the UI thread).</summary>
+    Public Function Quiet() As Boolean
+        Thread.Sleep(200)
+        Return Run(Function() ComLib.RS232Agent.Instance.getOutQueueCount() = 0 AndAlso ComLib.RS232Agent.Instance.getTempArrayCount().StartsWith("0 "))
+    End Function
 End Module

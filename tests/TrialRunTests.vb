@@ -82,6 +82,8 @@ Public Class TrialRunTests
             Assert.Equal(mode <= 5, Run(Function() form.btnMotorOn.Enabled))
         Next
         MotorOnIn(1)
+        ' Run is enabled by the page's own heartbeat handler, after the motor-on flag.
+        Assert.True(WaitUntil(Function() Run(Function() form.btnRun.Enabled)), "run enabled")
         Dim counts = Fix(5 * ModuleUnit.UnitToCnt_V)
         Run(Sub()
                 form.txtDVTV.Text = "5"

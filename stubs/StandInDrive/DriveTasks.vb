@@ -31,21 +31,25 @@ Public Module DriveTasks
 
     ''' <summary>
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
-    ''' with its compressed source), the revision count, the VM flash origin, a device name, small
-    ''' table counts with a name for each entry, and the fault code given on the command line.
+    ''' with its compressed source; EncoderFeedback at 5, the encoder status and sin/cos calibration,
+    ''' with A/B, sin/cos, BiSS-C and Tamagawa supported), the revision count, the VM flash origin, a
+    ''' device name, small table counts with a name for each entry, and the fault code given on the
+    ''' command line.
     ''' </summary>
     Public Sub Seed(fault As UShort)
         For Each kv In New Dictionary(Of ODList, Integer) From {
                 {ODList.REVBootloader, 1}, {ODList.REVRS232, 3}, {ODList.REVFieldbus, 0}, {ODList.REVNVMService, 1},
                 {ODList.REVProtothread, 1}, {ODList.REVControlFunction, 5}, {ODList.REVControlLoop, 3},
                 {ODList.REVCommutation, 2}, {ODList.REVPowerStage, 5}, {ODList.REVAutotuner, 1}, {ODList.REVFrontPanel, 0},
-                {ODList.REVDigitalInput, 2}, {ODList.REVDigitalOutput, 2}, {ODList.REVEncoderFeedback, 3},
+                {ODList.REVDigitalInput, 2}, {ODList.REVDigitalOutput, 2}, {ODList.REVEncoderFeedback, 5},
                 {ODList.REVAuxiliaryCommand, 2}, {ODList.REVLogger, 1}, {ODList.REVVirtualMachine, 5},
                 {ODList.REVErrorMapping, 2}, {ODList.REVEncoderEmulation, 0}, {ODList.REVCoggingCompensator, 0},
                 {ODList.REVPositionComparator, 1}, {ODList.APIVersion, 21}, {ODList.VMFlash_Address, &H3E8000},
                 {ODList.DInFuncCnt, 4}, {ODList.DOutFuncCnt, 4}, {ODList.HMErrCodeCnt, 2}, {ODList.ATErrCodeCnt, 2},
                 {ODList.DInPinCnt, 4}, {ODList.DInNoLimitPinCnt, 2}, {ODList.DInLimitActivePinCnt, 2},
-                {ODList.DOutPinCnt, 2}, {ODList.DOutNoMotorOnPinCnt, 1}, {ODList.DOutMotorOnPinCnt, 1}}
+                {ODList.DOutPinCnt, 2}, {ODList.DOutNoMotorOnPinCnt, 1}, {ODList.DOutMotorOnPinCnt, 1},
+                {ODList.SupportedEncoderCnt, 4}, {ODList.SupportedEncoder0, 0}, {ODList.SupportedEncoder0 + 1, 1},
+                {ODList.SupportedEncoder0 + 2, 2}, {ODList.SupportedEncoder0 + 3, 3}}
             Put(kv.Key, kv.Value)
         Next
         Put(ODList.DeviceName, "Stand-in drive")
@@ -157,7 +161,7 @@ Public Module DriveTasks
         Select Case index
             Case ODList.status_register : Put(index, StatusWord())
             Case ODList.MotorModeDisplay : Put(index, Value(ODList.MotorMode))
-            Case ODList.PosFdb, ODList.PosFdbUser : Put(index, CInt(Position()))
+            Case ODList.PosFdb, ODList.PosFdbUser, ODList.ABEncoderFdb_PosQEP : Put(index, CInt(Position()))
             Case ODList.MCD1_CoggingCompensation_Theta : Put(index, CoggingTheta())
             Case ODList.CurFdb : Put(index, If(motorOn, CoggingTorque(CoggingTheta()), 0S))
             Case ODList.pwm_control_status : Put(index, If(motorOn, 1, 0))
