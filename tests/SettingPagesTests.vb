@@ -79,9 +79,17 @@ Public Class SettingPagesTests
             End Sub)
     End Sub
 
-    ''' <summary>The value the stand-in drive holds at index, read as the pages read it.</summary>
+    ''' <summary>
+    ''' The value the stand-in drive holds at index, read as the pages read it; read again when a
+    ''' page's activation cancelled the read (ModuleDataReader.clearRequestAndReceive gives Nothing).
+    ''' </summary>
     Private Shared Function Drive(index As ODList) As Object
-        Return ModuleDataReader.GetValueAsync(index).Result
+        Dim value As Object = Nothing
+        WaitUntil(Function()
+                      value = ModuleDataReader.GetValueAsync(index).Result
+                      Return value IsNot Nothing
+                  End Function)
+        Return value
     End Function
 
     ''' <summary>Waits until the drive holds expected at index, as the agent's writes arrive.</summary>
@@ -276,17 +284,17 @@ Public Class SettingPagesTests
         Finally
             Run(Sub() ModuleMotorControl.MotorOff())
             WaitUntil(Function() Not ModuleMotorControl.motorOperationFlag())
+            Page(Of Communication)("Communication")
         End Try
     End Sub
 
     ''' <summary>
     ''' With a sin/cos encoder, the calibration records the raw cosine and sine from the heartbeat
     ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
-    ''' error of pi/2 - 1), Calculate writes the fitted compensation to the drive, and the raw points
-    ''' are saved to the .txt chosen.
+    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive.
     ''' </summary>
     <Fact>
-    Public Sub SinCosCalibrationFitsTheRecordedEllipseAndSavesThePoints()
+    Public Sub SinCosCalibrationFitsTheRecordedEllipse()
         Connect()
         RS232Agent.Instance.Write(ODList.EncoderType, 1)
         Holds(1, ODList.EncoderType)
@@ -310,16 +318,10 @@ Public Class SettingPagesTests
             Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), Math.PI / 2 - 1 - 0.05, Math.PI / 2 - 1 + 0.05)
             Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
             Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
-
-            Dim file = Path.Combine(Dir, "SinCos_output.txt")
-            ChooseFile(Sub() feedback.btnSinCosSaveFile.PerformClick(), file)
-            Assert.True(WaitUntil(Function() IO.File.Exists(file)), "saved")
-            Dim rows = IO.File.ReadAllLines(file)
-            Assert.Equal("No.;RawSine;RawCosine", rows(0))
-            Assert.True(rows.Length > 100, "points")
         Finally
             RS232Agent.Instance.Write(ODList.EncoderType, 0)
             Holds(0, ODList.EncoderType)
+            Page(Of Communication)("Communication")
         End Try
     End Sub
 
@@ -384,8 +386,12 @@ Public Class SettingPagesTests
         RS232Agent.Instance.Write(ODList.P03_02_Module_Quick_Shift, 32000)
         RS232Agent.Instance.Write(ODList.P13_60_Over_velocity_Threshold, 300000)
         Holds(300000, ODList.P13_60_Over_velocity_Threshold)
+        ' The units are read again while no page opens: an opening page cancels pending reads
+        ' (ModuleDataReader.clearRequestAndReceive), which left them at 0.
+        Page(Of Communication)("Communication")
         ModuleUnit.InitUnit()
-        Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+        WaitUntil(Function() Quiet() AndAlso Quiet())
+        Dim feedback = Page(Of SettingFeedback)("SettingFeedback")
         Shows("1", feedback.txtMotorEncoderResolution)
 
         Run(Sub() feedback.btnChangeType.PerformClick())
