@@ -16,12 +16,7 @@ Public Class ChartTests
         Dim scope = ScopeTests.OpenScope()
         Try
             Dim chart = ScopeTests.NewPlot(scope, ScopeTests.IqRef)
-            Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1},
-                .Y = {Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray()}}
-            Run(Sub() chart.PlotXY(signal))
-            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
-            Run(Sub() chart.tsmiFFT.PerformClick())
-            Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+            ScopeTests.FftOfGivenSine(chart)
 
             Dim file = Path.Combine(Dir, "FFT.png")
             Run(Sub() chart.chartDFT.SaveImage(file, Drawing.Imaging.ImageFormat.Png))

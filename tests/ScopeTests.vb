@@ -82,6 +82,38 @@ Public Class ScopeTests
         Assert.True(IO.File.Exists(file), file)
     End Sub
 
+    ''' <summary>Starts recording the heartbeat stream, Rolling (1) or Scroll (2), at 50 Hz, 125 samples.</summary>
+    Private Shared Sub Stream(scope As Scope, type As Integer)
+        Run(Sub()
+                scope.cbbScopeType.SelectedIndex = type
+                scope.cbbSampleRate.SelectedIndex = 5
+                scope.cbbSampleCount.SelectedIndex = 8
+                scope.btnStartRecord.PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Stops the recording, saves chart's .txt as name through its menu and returns its lines.</summary>
+    Private Shared Function StoppedAndSaved(scope As Scope, chart As Scope_Chart, name As String) As String()
+        Run(Sub() scope.btnStopRecord.PerformClick())
+        Threading.Thread.Sleep(500)
+        Dim file = Path.Combine(Dir, name)
+        SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
+        Return IO.File.ReadAllLines(file)
+    End Function
+
+    ''' <summary>
+    ''' Plots on chart 4096 samples at 1 ms of 0.5 + 1.5·sin(2π·125 Hz·t) on CH1 and switches it to the FFT
+    ''' view, once its spectrum is drawn.
+    ''' </summary>
+    Friend Shared Sub FftOfGivenSine(chart As Scope_Chart)
+        Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1},
+            .Y = {Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray()}}
+        Run(Sub() chart.PlotXY(signal))
+        Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
+        Run(Sub() chart.tsmiFFT.PerformClick())
+        Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+    End Sub
+
     ''' <summary>The stand-in's logger sample k of recorded channel c: a sine of amplitude c + 1, 64 samples a period.</summary>
     Private Shared Function Logged(c As Integer, k As Integer) As Single
         Return CSng((c + 1) * Math.Sin(2 * Math.PI * k / 64))
@@ -130,19 +162,9 @@ Public Class ScopeTests
         Dim scope = OpenScope()
         Try
             Dim chart = NewPlot(scope, 0, IqRef, 0, 0, VDCFdb)
-            Run(Sub()
-                    scope.cbbScopeType.SelectedIndex = 1
-                    scope.cbbSampleRate.SelectedIndex = 5
-                    scope.cbbSampleCount.SelectedIndex = 8
-                    scope.btnStartRecord.PerformClick()
-                End Sub)
+            Stream(scope, 1)
             Assert.True(WaitUntil(Function() Val(Run(Function() chart.txtXMin.Text)) > 0, 30), "streamed")
-            Run(Sub() scope.btnStopRecord.PerformClick())
-            Threading.Thread.Sleep(500)
-
-            Dim file = Path.Combine(Dir, "rolling.txt")
-            SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
-            Dim rows = IO.File.ReadAllLines(file)
+            Dim rows = StoppedAndSaved(scope, chart, "rolling.txt")
             Assert.Equal("No.;Time(ms);IqRef(A);VDCFdb(mV);", rows(0))
             Assert.Equal(1 + 125, rows.Length)
             For k = 1 To 125
@@ -165,22 +187,12 @@ Public Class ScopeTests
         Dim scope = OpenScope()
         Try
             Dim chart = NewPlot(scope, IqRef)
-            Run(Sub()
-                    scope.cbbScopeType.SelectedIndex = 2
-                    scope.cbbSampleRate.SelectedIndex = 5
-                    scope.cbbSampleCount.SelectedIndex = 8
-                    scope.btnStartRecord.PerformClick()
-                End Sub)
+            Stream(scope, 2)
             Assert.True(WaitUntil(Function() Val(Run(Function() chart.txtXMax.Text)) > 2500, 30), "streamed")
             ' 125 samples 20 ms apart, the latest last.
             Assert.Equal(2480.0, Run(Function() Val(chart.txtXMax.Text) - Val(chart.txtXMin.Text)))
             Assert.False(Run(Function() chart.tsmiFFT.Enabled), "no FFT while scrolling")
-            Run(Sub() scope.btnStopRecord.PerformClick())
-            Threading.Thread.Sleep(500)
-
-            Dim file = Path.Combine(Dir, "scroll.txt")
-            SaveAs(chart, chart.SavetxtToolStripMenuItem, file)
-            Dim rows = IO.File.ReadAllLines(file)
+            Dim rows = StoppedAndSaved(scope, chart, "scroll.txt")
             Assert.Equal("No.;Time(ms);IqRef(A);", rows(0))
             Assert.Equal(Run(Function() chart.txtXMax.Text), rows.Last().Split(";"c)(1))
             For k = 2 To rows.Length - 1
@@ -247,12 +259,7 @@ Public Class ScopeTests
         Dim scope = OpenScope()
         Try
             Dim chart = NewPlot(scope, IqRef)
-            Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1},
-                .Y = {Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray()}}
-            Run(Sub() chart.PlotXY(signal))
-            Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
-            Run(Sub() chart.tsmiFFT.PerformClick())
-            Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+            FftOfGivenSine(chart)
             Dim peak = Run(Function() chart.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First())
             Assert.Equal(125.0, peak.XValue, 6)
             Assert.Equal(1.5, peak.YValues(0), 3)

@@ -39,18 +39,21 @@ Public Class TuningTests
         Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
     End Sub
 
+    ''' <summary>Starts TuneCurrent's auto-tune from its tab, with 20 in ATTC and 100 to 1000 Hz.</summary>
+    Private Shared Sub StartAutoTune(form As TuneCurrent)
+        Run(Sub()
+                form.tcBottom.SelectedTab = form.tpAT
+                form.txtATTC.Text = "20"
+                form.txtATFS.Text = "100"
+                form.txtATFE.Text = "1000"
+                form.btnStartTune.PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>Clicks a Save button and answers Mono's file dialog with a new file; returns its lines.</summary>
     Private Shared Function Save(button As Button, name As String) As String()
         Dim file = Path.Combine(Dir, name)
-        MainWindow.BeginInvoke(New Action(AddressOf button.PerformClick))
-        Dim form = Shown("DialogForm")
-        Assert.NotNull(form)
-        Run(Sub()
-                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-                Dim control = Function(field As String) GetType(FileDialog).GetField(field, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
-                CType(control("fileNameComboBox"), ComboBox).Text = file
-                CType(control("openSaveButton"), Button).PerformClick()
-            End Sub)
+        ChooseFile(AddressOf button.PerformClick, file)
         Assert.True(WaitUntil(Function() IO.File.Exists(file)), "saved")
         Threading.Thread.Sleep(200)
         Return IO.File.ReadAllLines(file)
@@ -91,14 +94,8 @@ Public Class TuningTests
     <Fact>
     Public Sub CurrentAutoTuneWritesItsParametersAndShowsTheGainsTheDriveComputed()
         Dim form = Opened(Of TuneCurrent)("TuneCurrent", Function(f) f.txtCurKp.Text <> "")
-        Run(Sub()
-                form.tcTop.SelectedTab = form.tpCurrentLoop
-                form.tcBottom.SelectedTab = form.tpAT
-                form.txtATTC.Text = "20"
-                form.txtATFS.Text = "100"
-                form.txtATFE.Text = "1000"
-                form.btnStartTune.PerformClick()
-            End Sub)
+        Run(Sub() form.tcTop.SelectedTab = form.tpCurrentLoop)
+        StartAutoTune(form)
         Assert.Equal(Main.MotorRunningMode.CurrentTune, Main.CurrentRunningMode)
         Assert.True(WaitUntil(Function() Run(Function() form.pbAT.Text) = "Done", 20), "done")
         Assert.True(WaitUntil(Function() Run(Function() form.txtCurKp.Text) = "1"), "gains shown")
@@ -380,13 +377,7 @@ Public Class TuningTests
         Dim startTune = Sub()
                             ' The start button too waits out its click guard after a cancel.
                             Assert.True(WaitUntil(Function() Run(Function() form.btnStartTune.Enabled)), "start enabled")
-                            Run(Sub()
-                                    form.tcBottom.SelectedTab = form.tpAT
-                                    form.txtATTC.Text = "20"
-                                    form.txtATFS.Text = "100"
-                                    form.txtATFE.Text = "1000"
-                                    form.btnStartTune.PerformClick()
-                                End Sub)
+                            StartAutoTune(form)
                             ' The cancel button comes back once the start's click guard has passed.
                             Assert.True(WaitUntil(Function() Run(Function() form.btnCancelTune.Enabled)), "running")
                         End Sub
