@@ -476,6 +476,9 @@ Public Class ScopeTests
                     scope.btnMotorON.PerformClick()
                 End Sub)
             Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Operation Enabled"), "motor on in PP")
+            ' Motor ON writes the mode once its phase find is done, then switches the power stage on; a
+            ' Motor OFF before that is undone by it.
+            Assert.True(WaitUntil(Function() Drive(ODList.MotorMode) = ModuleMotorControl.ModeOfOperation.ProfilePosition), "mode")
             Run(Sub() scope.btnPP_AbsMoveToPosB.PerformClick())
             Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = Fix(2 * ModuleUnit.UnitToCnt_P)), "to B")
             Run(Sub() scope.btnMotorON.PerformClick())
