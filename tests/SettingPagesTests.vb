@@ -229,8 +229,9 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
-    ''' SettingMP's Power Stage tab writes the high trip voltage and polls the drive while it is
-    ''' open: the bus voltage the drive reports shows in the VDC box.
+    ''' SettingMP's Power Stage tab writes the high trip voltage, and an OVP level within the
+    ''' drive's DC bus limits but refuses one beyond them; it polls the drive while it is open: the
+    ''' bus voltage the drive reports shows in the VDC box.
     ''' </summary>
     <Fact>
     Public Sub PowerStageWritesTheTripVoltageAndShowsLiveReadings()
@@ -241,6 +242,10 @@ Public Class SettingPagesTests
         Filled(limits.txtTripVoltageLow)
         Type(limits.txtTripVoltageHigh, "300")
         Holds(300, ODList.S_VOLT_HIGH)
+        Type(limits.txtOVPLim, "50")
+        Holds(50, ODList.S_VOLT_MAXLIM)
+        Type(limits.txtOVPLim, "100")
+        Assert.Equal("50", Run(Function() limits.txtOVPLim.Text))
         Shows("48.000", limits.txtVDC)
     End Sub
 

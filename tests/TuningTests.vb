@@ -185,19 +185,24 @@ Public Class TuningTests
                 form.tcTop.SelectedTab = form.tpVelocityLoopGain
                 form.cbbGainSet.SelectedIndex = 0
                 form.tcBottom.SelectedTab = form.tpAutoTune
-                form.txtDistanceLimit.Text = "10"
-                form.txtATVelocityLimit.Text = "20"
-                form.txtAccelerationLimit.Text = "30"
-                form.btnATStart.PerformClick()
             End Sub)
+        ' The limits shown come from the drive's maximum velocity and quick-stop deceleration.
+        Assert.True(WaitUntil(Function() Run(Function() form.txtDistanceLimit.Text <> "" AndAlso Not {"", "NaN"}.Contains(form.txtAccelerationLimit.Text))), "limits shown")
+        Dim limits = Run(Function()
+                             form.btnATStart.PerformClick()
+                             Return {CDbl(form.txtDistanceLimit.Text), CDbl(form.txtATVelocityLimit.Text)}
+                         End Function)
         Assert.Equal(Main.MotorRunningMode.VelocityTune, Main.CurrentRunningMode)
         Assert.True(WaitUntil(Function() Run(Function() form.pbAutoTune.Text) = "Done", 20), "done")
         Assert.True(WaitUntil(Function() Run(Function() form.txtVelKp.Text) = "1"), "gains shown")
         Rested()
         Assert.Equal(2.0, Drive(ODList.At_LoopSelection))
         ' Limits in user units go to the drive in counts.
-        Assert.Equal(Fix(10 * ModuleUnit.UnitToCnt_P), Drive(ODList.DP_Lim))
-        Assert.Equal(Fix(20 * ModuleUnit.UnitToCnt_V), Drive(ODList.VL_vLim))
+        Assert.Equal(Fix(limits(0) * ModuleUnit.UnitToCnt_P), Drive(ODList.DP_Lim))
+        Assert.Equal(Fix(limits(1) * ModuleUnit.UnitToCnt_V), Drive(ODList.VL_vLim))
+        ' A limit typed within the drive's is taken.
+        Type(form.txtAccelerationLimit, "30")
+        Assert.Equal("30", Run(Function() form.txtAccelerationLimit.Text))
     End Sub
 
     <Fact>

@@ -62,6 +62,16 @@ Public Module DriveTasks
         ' A motor of 2 A continuous current and 1000 counts an electrical cycle (TunePhase, CoggingCmp).
         Put(ODList.CurContF32, 2)
         Put(ODList.MCP1_Comm_PolePitch, 1000)
+        ' Factory limits the pages read as bounds and divisors: a 4 A / 12 A power stage for a 12 V
+        ' to 60 V bus, a 6 A motor peak current, 1 m/s maximum profile velocity (counts a second)
+        ' and 10 m/s² quick-stop deceleration.
+        Put(ODList.PwrStgSpec_CurCont, 4)
+        Put(ODList.PwrStgSpec_CurPeak, 12)
+        Put(ODList.DCBusVolt_Min, 12)
+        Put(ODList.DCBusVolt_Max, 60)
+        Put(ODList.CurPeakF32, 6)
+        Put(ODList.Velapp, 1000000)
+        Put(ODList.QckStopDec, 10000000)
         ' The EDS file SettingFieldbus downloads, longer than one 64-byte segment.
         Put(ODList.fieldbus_EDS_Segment, Text.Encoding.ASCII.GetBytes("[FileInfo]" & vbCrLf & "FileName=stand-in.eds" & vbCrLf & "Description=Stand-in drive" & vbCrLf & "[DeviceInfo]" & vbCrLf & "ProductName=Stand-in drive" & vbCrLf))
         For i = 0 To 3
