@@ -188,14 +188,16 @@ Public Class PhaseCoggingTests
 
     ''' <summary>
     ''' Start measures the torque per degree while the motor moves over a harmonic period and a
-    ''' quarter; the DFT tab ranks the stand-in's harmonics 6, 12 and 18 first, Apply Top 3 writes
-    ''' what it lists, a phase typed by hand is written as typed, and Export saves the curves.
+    ''' quarter, to the move's end; the DFT tab ranks the stand-in's harmonics 6, 12 and 18 first,
+    ''' Apply Top 3 writes what it lists, a phase typed by hand is written as typed, and Export
+    ''' saves the curves.
     ''' </summary>
     <Fact>
     Public Sub CoggingMeasuresTheCurveAndAppliesItsThreeLargestHarmonics()
         Dim form = Opened(Of CoggingCmp)("CoggingCmp", Function(f) f.lblCostingTime.Text <> "")
         Commit(form.txtPosPer, "3600")
         DriveHolds(ODList.MCP1_CoggingCompensation_CycleWidth, 3600)
+        Dim start = Drive(ODList.PositionActualValue)
         Run(Sub()
                 form.txtMoveLength.Text = "4.5"
                 form.txtMoveVelocity.Text = "0.25"
@@ -204,6 +206,9 @@ Public Class PhaseCoggingTests
             End Sub)
         Assert.True(WaitUntil(Function() Run(Function() form.btnAbort.Enabled), 10), "started")
         Assert.True(WaitUntil(Function() Run(Function() form.btnStart.Enabled), 60), "measured")
+        ' The run ends once the move has arrived (target reached), on its last step.
+        Assert.Equal(start + 4500, Drive(ODList.PositionActualValue))
+        Assert.Equal("4 / 4", Run(Function() form.pbMoveProgress.Text))
 
         Run(Sub() form.tbcChart.SelectedIndex = 1)
         Dim top = Run(Function() form.dgvDFT.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CDbl(c.Value)).ToArray()).ToArray())

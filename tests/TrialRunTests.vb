@@ -114,6 +114,7 @@ Public Class TrialRunTests
         Run(Sub()
                 form.txtPP_AbsPosA.Text = "1"
                 form.txtPP_AbsPosB.Text = "2"
+                form.txtPPPV.Text = "10"
                 form.txtPPDwellTime.Text = "0"
                 form.chkPPAbsoluteRepetitive.Checked = True
                 form.btnPP_AbsMoveToPosA.PerformClick()

@@ -143,13 +143,14 @@ Public Module DriveTasks
 
 #Region "Status word"
     ''' <summary>
-    ''' Bit 16 external enable, always; bits 2, 10 and 17 while the motor is on (on, target
-    ''' reached, operation enabled); bit 3 while ErrorState holds a code; bit 8 while the VM runs
-    ''' (bit 0 of VM1_FSM).
+    ''' Bit 16 external enable, always; bits 2 and 17 while the motor is on (on, operation
+    ''' enabled), and bit 10 (target reached) while it is on and no move runs (the last one has
+    ''' arrived); bit 3 while ErrorState holds a code; bit 8 while the VM runs (bit 0 of VM1_FSM).
     ''' </summary>
     Public Function StatusWord() As UInteger
         Dim stw As UInteger = 1UI << 16
-        If motorOn Then stw = stw Or (1UI << 2) Or (1UI << 10) Or (1UI << 17)
+        If motorOn Then stw = stw Or (1UI << 2) Or (1UI << 17)
+        If motorOn AndAlso Math.Abs(moveTo - Position()) < 1 Then stw = stw Or (1UI << 10)
         If Value(ODList.ErrorState) <> 0 Then stw = stw Or (1UI << 3)
         If (CInt(Value(ODList.VM1_FSM)) And 1) <> 0 Then stw = stw Or (1UI << 8)
         Return stw
