@@ -1,9 +1,15 @@
 #!/usr/bin/env bash
 # Starts the program against the stand-in drive: socat's pseudo-terminal pair, the stand-in drive on one end and
 # the program, which lists the other end (ttyHOST) first in Communication's port list. Build first (README).
+# For the firmware update, whose SerialPort lists only /dev/ttyS*, /dev/ttyUSB* and /dev/ttyACM*, that end is
+# /dev/ttyUSB-standin<pid> when /dev may be written (root), and stubs/SerialLines is preloaded so that it opens.
 cd "$(dirname "$0")"
 dir=$(mktemp -d)
 trap 'kill $(jobs -p) 2>/dev/null; rm -rf "$dir"' EXIT
-socat pty,raw,echo=0,link="$dir/ttyHOST" pty,raw,echo=0,link="$dir/drive.pty" &
+link="$dir/ttyHOST"
+[ -w /dev ] && link=/dev/ttyUSB-standin$$
+socat pty,raw,echo=0,link="$link" pty,raw,echo=0,link="$dir/drive.pty" &
+[ "$link" = "$dir/ttyHOST" ] || ln -s "$link" "$dir/ttyHOST"
 mono stubs/StandInDrive/bin/Debug/net48/StandInDrive.exe "$dir/drive.pty" &
-COMLIB_PORTS_DIR="$dir" MONO_IOMAP=all mono 002_GUITC1ver05/src/bin/Debug/net48/GUITC1ver05.exe
+COMLIB_PORTS_DIR="$dir" MONO_IOMAP=all LD_PRELOAD="$PWD/stubs/SerialLines/bin/libseriallines.so" \
+    mono 002_GUITC1ver05/src/bin/Debug/net48/GUITC1ver05.exe

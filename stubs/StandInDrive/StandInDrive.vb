@@ -138,6 +138,7 @@ Public Module StandInDrive
                 Thread.Sleep(1)
                 Continue Do
             End If
+            If BootLoader.Heard(port, buf.Take(n).ToArray()) Then Continue Do
             rx.AddRange(buf.Take(n))
             Do
                 Dim head = rx.FindIndex(Function(b) b = &H3A OrElse b = &H3B)
@@ -208,7 +209,7 @@ Public Module StandInDrive
     ''' </summary>
     Private Sub Beat()
         Do
-            Send(ODList.HB_Buf, READ_OK, HeartbeatData())
+            If Not BootLoader.Active Then Send(ODList.HB_Buf, READ_OK, HeartbeatData())
             Dim period = If(Value(ODList.HbControl) = 1 AndAlso Value(ODList.HbChsCount) > 0, Value(ODList.HbDivRatio), Value(ODList.HbPeriodNoChannel))
             Thread.Sleep(CInt(If(period <= 0, 500, Math.Min(Math.Max(period, 10), 500))))
         Loop
