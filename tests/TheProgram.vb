@@ -14,6 +14,11 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Module TheProgram
     Public ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "drive" & Guid.NewGuid().ToString("N"))
+    ''' <summary>
+    ''' The program's end of the drive's line (ttyHOST links to it) where Mono's SerialPort.GetPortNames
+    ''' lists it for the firmware update; Tests.runsettings preloads stubs/SerialLines so that it opens.
+    ''' </summary>
+    Public ReadOnly DrivePort As String = "/dev/ttyUSB-" & Path.GetFileName(Dir)
     Private ReadOnly started As New Object
     Private mainForm As Main
     ''' <summary>Made on the UI thread before the program starts; Run marshals through it.</summary>
@@ -33,7 +38,8 @@ Public Module TheProgram
 
     Private Sub Start()
         Directory.CreateDirectory(Dir)
-        StartWithUs($"socat pty,raw,echo=0,link={Dir}/ttyHOST pty,raw,echo=0,link={Dir}/drive.pty")
+        StartWithUs($"socat pty,raw,echo=0,link={DrivePort} pty,raw,echo=0,link={Dir}/drive.pty")
+        Process.Start("ln", $"-s {DrivePort} {Dir}/ttyHOST").WaitForExit()
         StartWithUs($"socat pty,raw,echo=0,link={Dir}/ttySILENT pty,raw,echo=0,link={Dir}/silent.pty")
         WaitUntil(Function() {"ttyHOST", "drive.pty", "ttySILENT"}.All(Function(f) File.Exists(Path.Combine(Dir, f))), 5)
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInDrive.exe")

@@ -4,7 +4,7 @@ Imports ComLib
 
 ''' <summary>
 ''' TrialRun (modes, motor on, run, reverse, zero, repetitive A/B moves, the error-map shift move),
-''' ErrorLog, ShowIOStatus, the set-up Wizard and the firmware update (BLClient), opened from Main
+''' ErrorLog, ShowIOStatus and the set-up Wizard, opened from Main
 ''' and run through their own handlers against the stand-in drive.
 ''' </summary>
 Public Class TrialRunTests
@@ -214,44 +214,6 @@ Public Class TrialRunTests
         Assert.Equal(cell + New Drawing.Size(-3, -1), Run(Function() hl.Location))
         Run(Sub() ComLib.RS232Agent.Instance.Close(True))
         Assert.True(WaitUntil(Function() Run(Function() Not Application.OpenForms.OfType(Of Wizard).Any())), "closed")
-    End Sub
-#End Region
-
-#Region "Firmware update"
-    ''' <summary>
-    ''' From Main's tool strip: the ports are listed, the firmware file read; the port, a
-    ''' pseudo-terminal Mono's SerialPort cannot open, fails with the program's own message.
-    ''' </summary>
-    <Fact>
-    Public Sub FirmwareUpdateReadsTheFileThenReportsThePort()
-        Connect()
-        Dim fw = Path.Combine(Dir, "fw.xml")
-        File.WriteAllText(fw, "<Firmware><TargetPlatform>Stand-in drive</TargetPlatform><HardwareVersion>3</HardwareVersion>" &
-                          "<BootloaderVersion>1</BootloaderVersion><WTBCnt>1</WTBCnt><WriteTaskBlock><Data>0102A0B0</Data></WriteTaskBlock></Firmware>")
-        Run(Sub() MainWindow.tsbBLClient.PerformClick())
-        Dim form = Shown(Of BLClient)()
-        Assert.False(Run(Function() MainWindow.Visible))
-        Assert.False(Run(Function() ComLib.RS232Agent.Instance.IsConnected))
-        Run(Sub()
-                form.FWFilePath.Text = fw
-                form.COMList.DataSource = {Path.Combine(Dir, "ttyHOST")}
-                MainWindow.BeginInvoke(New Action(Sub() form.btnStart.PerformClick()))
-            End Sub)
-        Dim box As Form = Nothing
-        Assert.True(WaitUntil(Function()
-                                  box = Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm"))
-                                  Return box IsNot Nothing
-                              End Function), "message")
-        ' Mono's message box keeps its text in a field of its own.
-        Assert.Equal("Error: Unable to use specified serial port", Run(Function() CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))))
-        Run(Sub() box.Close())
-        Dim console = Run(Function() form.TBconsole.Text)
-        Assert.Contains("Taget Device: Stand-in drive", console)
-        Assert.Contains("Target Hardware Version: 3", console)
-        Assert.Contains("WTBCnt: 1", console)
-        Run(Sub() form.Close())
-        Assert.True(WaitUntil(Function() Run(Function() MainWindow.Visible)), "Main back")
-        Assert.Equal("Communication", Run(Function() MainWindow.currentForm))
     End Sub
 #End Region
 
