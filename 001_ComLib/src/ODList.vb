@@ -1592,7 +1592,6 @@ Public Enum ODList As UInteger
     CtrlPeakCurrent = CurPeakF32
     CurrentPeak = CurPeakF32
     NegativePeakCurrentLimit = CurPeakF32
-    pef_SysLimit_Peak_Current = CurPeakF32
     PH_U_ref = CurPeakF32
     psc_Brushless_CurrPeakF32 = CurPeakF32
     SpeedControlChangeTime_328F_i = CurPeakF32
@@ -1764,6 +1763,7 @@ Public Enum ODList As UInteger
     Profile_Deceleration = DecPrfl
     ProfileDeceleration = DecPrfl
     P03_72_Quick_Stop_Deceleration = QckStopDec
+    pef_SysLimit_Peak_Current = QckStopDec
     Prfl_Acc = QckStopDec
     QuickStopDec = QckStopDec
     QuickStopDec_6085_i = QckStopDec
