@@ -200,8 +200,10 @@ Public Class PhaseCoggingTests
                 form.txtMoveLength.Text = "4.5"
                 form.txtMoveVelocity.Text = "0.25"
                 form.txtAcceleration.Text = "1"
-                form.btnStart.PerformClick()
+                Raise(form.txtAcceleration, "OnLostFocus", EventArgs.Empty)
             End Sub)
+        Assert.Equal("18.2 s", Run(Function() form.lblCostingTime.Text))
+        Run(Sub() form.btnStart.PerformClick())
         Assert.True(WaitUntil(Function() Run(Function() form.btnAbort.Enabled), 10), "started")
         Assert.True(WaitUntil(Function() Run(Function() form.btnStart.Enabled), 60), "measured")
 

@@ -277,13 +277,13 @@ Partial Public Class CoggingCmp
     ''' Move length, velocity and acceleration are only used to recompute the timing and are not
     ''' written to the drive.
     ''' </summary>
-    Private Sub txtMoveLength_LostFocus()
+    Private Sub txtMoveLength_LostFocus() Handles txtMoveLength.LostFocus
         CalCostingTime()
     End Sub
-    Private Sub txtMoveVelocity_LostFocus()
+    Private Sub txtMoveVelocity_LostFocus() Handles txtMoveVelocity.LostFocus
         CalCostingTime()
     End Sub
-    Private Sub txtAcceleration_LostFocus()
+    Private Sub txtAcceleration_LostFocus() Handles txtAcceleration.LostFocus
         CalCostingTime()
     End Sub
 
