@@ -226,6 +226,11 @@ Public Class ScriptTests
         ClickLater(AddressOf form.tsbCompiler.PerformClick)
         ChooseFile(Path.Combine(Files, "il.txt"))
         Assert.True(WaitUntil(Function() Run(Function() form.tbLogM.Text).Contains("3 instruction(s)")))
+        ' An edit compiles without being saved first.
+        program = program.Replace("End 0", "WaitDelayTime 50" & vbCrLf & "End 0")
+        Run(Sub() area.tbCont.Text = program)
+        Run(Sub() form.tsbCompiler.PerformClick())
+        Assert.Contains("4 instruction(s)", Run(Function() form.tbLogM.Text))
 
         ' The progress window closes once the drive has saved the code.
         Run(Sub() form.tsbSaveToFLASH.PerformClick())

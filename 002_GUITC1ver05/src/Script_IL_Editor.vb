@@ -152,6 +152,7 @@ Public Class Script_IL_Editor
                 Dim fileReader As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(path)
                 theUC.tbCont.Text = fileReader.ReadToEnd
                 fileReader.Close()
+                AddHandler theUC.tbCont.TextChanged, Sub() blTextchg = True
                 thePG.Controls.Clear()
                 thePG.Controls.Add(theUC)
             End If
@@ -490,6 +491,7 @@ Public Class Script_IL_Editor
         ' existing name.
         thePG.Text = "Script" & TabC_Program.TabCount + 1
         Dim TheUC As New Script_UCProgArea
+        AddHandler TheUC.tbCont.TextChanged, Sub() blTextchg = True
         thePG.Controls.Add(TheUC)
         TabC_Program.TabPages.Add(thePG)
     End Sub
