@@ -206,8 +206,6 @@ Public Class TuningTests
         Run(Sub() form.tcBottom.SelectedTab = form.tpFrequencyResponse)
         Run(Sub()
                 form.txtTestVelocity.Text = "10"
-                form.txtFrequencyStart.Text = "10"
-                form.txtFrequencyEnd.Text = "1000"
                 form.btnBPStart.PerformClick()
             End Sub)
         Assert.Equal(Main.MotorRunningMode.VelocityBode, Main.CurrentRunningMode)
@@ -262,12 +260,8 @@ Public Class TuningTests
         Type(form.txtVelKp, "4")
         DriveHolds(ODList.VelKp_Set2_3252_06, 4)
 
-        ' The simulated response is drawn over the Bode plot's range.
-        Run(Sub()
-                form.txtFrequencyStart.Text = "10"
-                form.txtFrequencyEnd.Text = "1000"
-                form.tcTop.SelectedTab = form.tpFilter
-            End Sub)
+        ' The simulated response is drawn over the Bode plot's range, 10 to 1000 Hz as the page starts.
+        Run(Sub() form.tcTop.SelectedTab = form.tpFilter)
         Assert.True(WaitUntil(Function() Run(Function() form.txt1stFrequency.Text) <> ""), "filters read")
         Type(form.txt1stFrequency, "100")
         DriveHolds(ODList.FILTER0_FREQ, 100)
