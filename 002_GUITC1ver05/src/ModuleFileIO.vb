@@ -465,12 +465,14 @@ Module ModuleFileIO
                     'Save the EMTable
                     For Each tmpODList In incEmTable
                         ' A cancel during the filter pass leaves that loop and arrives here. The
-                        ' temporary file is then deleted.
+                        ' temporary file is then deleted and the drive given back its password.
                         If IOflag = False Then
                             sWriter.Close()
 
                             File.Delete(AppFolder + str_arr.Last)
                             IOflag = True
+                            agent.Write(ODList.NewPassword, NewPassword, False)
+                            agent.Write(ODList.FOE_Support, FOE_Support, False)
 
                             Exit Function
                         End If
