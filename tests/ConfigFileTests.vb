@@ -76,7 +76,7 @@ Public Class ConfigFileTests
     ''' <summary>
     ''' The stand-in drive's configuration, saved once through Main's Save to File after the test
     ''' wrote known values: command limits 5000 and -5000, over-position fault limit 5000 counts,
-    ''' encoder resolution 1000 nm a count, velocity Kp 2.5.
+    ''' encoder resolution 1000 nm a count, velocity Kp 2.5, input pin 1's function 3.
     ''' </summary>
     Private Shared Function SavedFile() As String
         If saved IsNot Nothing Then Return saved
@@ -86,6 +86,7 @@ Public Class ConfigFileTests
         Put(ODList.OD_329D_02, 5000)
         Put(ODList.FmFdbkRes, 1000)
         Put(ODList.VelocityLoop_Kp, 2.5)
+        Put(ODList.DIPIN_3146497 + 1, 3)
         Dim file = Path.Combine(Files, "saved.cfg")
         Directory.CreateDirectory(Files)
         ChooseFile(Sub() MainWindow.tsmiSaveToFile.PerformClick(), file)
@@ -175,6 +176,8 @@ Public Class ConfigFileTests
         Run(Sub() mp.tabControl.SelectedTab = mp.tpPosition)
         Assert.True(WaitUntil(Function() Run(Function() mp.txtCommandForwardLimit.Text) = "5000"))
         Assert.Equal("-5000", Run(Function() mp.txtCommandBackwardLimit.Text))
+        Dim inputs = Page(Of SettingInput)("SettingInput")
+        Assert.True(WaitUntil(Function() Run(Function() inputs.dgvInput.RowCount = 8 AndAlso CStr(inputs.dgvInput.Rows(1).Cells("Functions").Value) = "Input function 3")), "input function")
 
         Page(Of Communication)("Communication")
         Run(Sub() form.chkPreviewEnable.Checked = False)

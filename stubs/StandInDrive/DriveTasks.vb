@@ -33,8 +33,8 @@ Public Module DriveTasks
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
     ''' with its compressed source; EncoderFeedback at 5, the encoder status and sin/cos calibration,
     ''' with A/B, sin/cos, BiSS-C and Tamagawa supported), the revision count, the VM flash origin, a
-    ''' device name, small table counts with a name for each entry, and the fault code given on the
-    ''' command line.
+    ''' device name, small table counts with a name for each entry, a function entry for each pin, and
+    ''' the fault code given on the command line.
     ''' </summary>
     Public Sub Seed(fault As UShort)
         For Each kv In New Dictionary(Of ODList, Integer) From {
@@ -48,6 +48,7 @@ Public Module DriveTasks
                 {ODList.DInFuncCnt, 4}, {ODList.DOutFuncCnt, 4}, {ODList.HMErrCodeCnt, 2}, {ODList.ATErrCodeCnt, 2},
                 {ODList.DInPinCnt, 4}, {ODList.DInNoLimitPinCnt, 2}, {ODList.DInLimitActivePinCnt, 2},
                 {ODList.DOutPinCnt, 2}, {ODList.DOutNoMotorOnPinCnt, 1}, {ODList.DOutMotorOnPinCnt, 1},
+                {ODList.DinFuncLen, 8}, {ODList.DoutFuncLen, 4},
                 {ODList.SupportedEncoderCnt, 4}, {ODList.SupportedEncoder0, 0}, {ODList.SupportedEncoder0 + 1, 1},
                 {ODList.SupportedEncoder0 + 2, 2}, {ODList.SupportedEncoder0 + 3, 3}}
             Put(kv.Key, kv.Value)
