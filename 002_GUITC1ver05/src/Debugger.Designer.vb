@@ -186,6 +186,7 @@ Partial Class Debugger
         '
         'txtMessage
         '
+        Me.txtMessage.ContextMenu = Nothing ' Mono's TextBox has its own Cut/Copy menu, which shows before ContextMenuStrip
         Me.txtMessage.ContextMenuStrip = Me.cmsMessage
         Me.txtMessage.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtMessage.Location = New System.Drawing.Point(0, 79)

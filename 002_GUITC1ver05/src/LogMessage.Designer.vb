@@ -31,6 +31,7 @@ Partial Class LogMessage
         '
         'txtMessage
         '
+        Me.txtMessage.ContextMenu = Nothing ' Mono's TextBox has its own Cut/Copy menu, which shows before ContextMenuStrip
         Me.txtMessage.ContextMenuStrip = Me.cmsMessage
         Me.txtMessage.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtMessage.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
