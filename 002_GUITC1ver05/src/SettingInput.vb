@@ -170,6 +170,7 @@ Public Class SettingInput
             ' Bit n of DINSTATUS drives row n: set shows lime, clear shows red.
             dgvInput.Rows(row).Cells("Light").Style.ForeColor = IIf(ModuleBitOperator.GetBit(tmp, row), Color.Lime, Color.Red)
         Next
+        dgvInput.Invalidate()
         timerDone = True
     End Sub
 

@@ -228,6 +228,7 @@ Public Class SettingOutput
             ' Is On? Green Word
             dgvOutput.Rows(i).Cells(2).Style.ForeColor = IIf(ModuleBitOperator.GetBit(dout_status, i), Color.Lime, Color.Red)
         Next 'i
+        dgvOutput.Invalidate()
 
         timerDone = True
 

@@ -34,6 +34,8 @@ Public Class ShowIOStatus
                 End With
 
             Next
+            dgvInput.Invalidate()
+            dgvOutput.Invalidate()
         Catch ex As Exception
             ' In an Async Sub, an exception not caught here never reaches a caller.
             DBG(ex.Message, True)
