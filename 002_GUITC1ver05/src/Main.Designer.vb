@@ -147,8 +147,6 @@ Partial Public Class Main
         Me.trvLeft.Nodes.Add("Script_IL_Editor", "IL Editor")
         Me.trvLeft.Nodes.Add("ErrorLog", "Error Log")
         Me.trvLeft.Nodes.Add("ShowIOStatus", "I/O Status")
-        Me.trvLeft.Nodes.Add("Statistics", "Statistics")
-        Me.trvLeft.Nodes.Add("Debugger", "Debugger")
         Me.trvLeft.Nodes.Add("LogMessage", "Exception Log")
         Me.trvLeft.Nodes.Add("Preference", "Preference")
         Me.trvLeft.Width = 180
