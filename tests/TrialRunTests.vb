@@ -187,8 +187,8 @@ Public Class TrialRunTests
 
 #Region "Wizard"
     ''' <summary>
-    ''' Opened as WizardForValueChange's Apply opens it: each step shows its page and highlights its
-    ''' control; a link change closes it.
+    ''' Opened as WizardForValueChange's Apply opens it: the first step shows its instruction, each
+    ''' step shows its page and highlights its control; a link change closes it.
     ''' </summary>
     <Fact>
     Public Sub WizardWalksTheStepsAndClosesOnALinkChange()
@@ -200,6 +200,7 @@ Public Class TrialRunTests
             End Sub)
         Dim wiz = Shown(Of Wizard)()
         Assert.NotNull(wiz)
+        Assert.Contains("Motor Type", Run(Function() wiz.txtMessage.Text))
         For Each shows In {"SettingMP", "SettingMP", "SettingFeedback", "TuneCurrent", "TunePhase", "TuneVelocity"}
             Run(Sub() wiz.btnNext.PerformClick())
             Assert.Equal(shows, Run(Function() MainWindow.currentForm))
