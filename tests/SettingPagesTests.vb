@@ -337,8 +337,8 @@ Public Class SettingPagesTests
         Filled(fieldbus.txtPersistentNodeID)
         Type(fieldbus.txtPersistentNodeID, "5")
         Holds(5, ODList.fieldbus_PersistentNodeID)
-        Choose(fieldbus.cbbPersistentBaudCode, "250000")
-        Holds(3, ODList.fieldbus_PersistentBaudCode)
+        Choose(fieldbus.cbbPersistentBaudCode, "50000")
+        Holds(6, ODList.fieldbus_PersistentBaudCode)
         Run(Sub() fieldbus.btnSaveNodeID.PerformClick())
         Holds(&H65766173, ODList.fieldbus_CurrentASCIINodeID)
         Run(Sub()
@@ -347,7 +347,7 @@ Public Class SettingPagesTests
                 fieldbus.btnRefresh.PerformClick()
             End Sub)
         Shows("5", fieldbus.txtPersistentNodeID)
-        Shows("250000", fieldbus.cbbPersistentBaudCode)
+        Shows("50000", fieldbus.cbbPersistentBaudCode)
     End Sub
 
     ''' <summary>

@@ -439,7 +439,7 @@ Partial Public Class SettingFieldbus
             Case ComLib.ODList.fieldbus_PendingBaudCode
                 ControlText(txtPendingBaudCode, val)
             Case ComLib.ODList.fieldbus_PersistentBaudCode
-                ComboBoxSelectedIndex(cbbPersistentBaudCode, val)
+                ComboBoxSelectedIndex(cbbPersistentBaudCode, cbbPersistentBaudCode.Items.IndexOf(PersistentBaudCode(val)))
             ' This relies on ObjectIdx0 to ObjectIdx3 being contiguous. The offset picks the
             ' label, so ObjectIdx2 maps to lbl101803. "X8" pads the value to eight hex digits, so
             ' &H1A00 is shown as "00001A00".
