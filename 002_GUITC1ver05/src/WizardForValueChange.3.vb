@@ -400,6 +400,11 @@ Partial Public Class WizardForValueChange
                 LoadFeedback_EncoderData()
                 LoadFeedback_DataChanged()
         End Select
+        ' Only the selected page shows: Mono's TabControl leaves the page it showed first visible
+        ' when the index changes before the dialog's handle is made again.
+        For Each page As Control In tcDivider.TabPages
+            page.Visible = page Is tcDivider.SelectedTab
+        Next
     End Sub
     ''' <summary>
     ''' Re-enters on the UI thread when called from a worker, with frm and parent passed through.
