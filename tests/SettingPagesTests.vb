@@ -289,7 +289,8 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
-    ''' With a sin/cos encoder, the calibration records the raw cosine and sine from the heartbeat
+    ''' With a sin/cos encoder on the stand-in's linear motor, the interpolation factor typed reaches
+    ''' the drive; the calibration records the raw cosine and sine from the heartbeat
     ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
     ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive.
     ''' </summary>
@@ -301,6 +302,9 @@ Public Class SettingPagesTests
         Try
             Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
             Shows(SettingFeedback.EncSinCos, feedback.txtEncoderType)
+            Filled(feedback.txtInterpolationFactor)
+            Type(feedback.txtInterpolationFactor, "256")
+            Holds(256, ODList.InterpolationFactor)
             ' The page loads twice as it opens (its Activated event and Main's ReActivate), and the
             ' later load shows the first sub-tab again, which stops a recording; so the
             ' calibration tab is chosen and started again until the recording holds.

@@ -113,7 +113,7 @@ Partial Public Class SettingFeedback
             Else
                 ' Only runs for non-rotary motors. The value is truncated toward zero by Fix
                 ' before it is written.
-                agent.Write(InterpolationFactor, Fix(txtFundCycCnt.Text), False)
+                agent.Write(InterpolationFactor, Fix(txtInterpolationFactor.Text), False)
             End If
 
         End If
