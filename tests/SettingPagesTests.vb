@@ -292,7 +292,8 @@ Public Class SettingPagesTests
     ''' With a sin/cos encoder on the stand-in's linear motor, the interpolation factor typed reaches
     ''' the drive; the calibration records the raw cosine and sine from the heartbeat
     ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
-    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive.
+    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive. Then, with a
+    ''' BiSS-C encoder, the page shows the drive's error flag and Clear Error clears it.
     ''' </summary>
     <Fact>
     Public Sub SinCosCalibrationFitsTheRecordedEllipse()
@@ -322,6 +323,14 @@ Public Class SettingPagesTests
             Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), Math.PI / 2 - 1 - 0.05, Math.PI / 2 - 1 + 0.05)
             Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
             Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
+            RS232Agent.Instance.Write(ODList.EncoderType, 2)
+            RS232Agent.Instance.Write(ODList.BiSSCD_ErrorCode, &H1A)
+            Holds(&H1A, ODList.BiSSCD_ErrorCode)
+            feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+            Shows("0x1A", feedback.txtBissErrorCode)
+            Run(Sub() feedback.btnBissCClearError.PerformClick())
+            Shows("0x0", feedback.txtBissErrorCode)
+            Holds(0, ODList.BiSSCD_ErrorCode)
         Finally
             RS232Agent.Instance.Write(ODList.EncoderType, 0)
             Holds(0, ODList.EncoderType)

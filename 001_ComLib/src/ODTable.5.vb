@@ -576,7 +576,7 @@ Partial Public Class ODTable
     Index_LUT(idx).DataType(0) = DType.Datatype_u8
     Index_LUT(idx).R_W(0) = R_WType.RO
     Index_LUT(idx).DataType(1) = DType.Datatype_u16
-    Index_LUT(idx).R_W(1) = R_WType.RO
+    Index_LUT(idx).R_W(1) = R_WType.RW
     Index_LUT(idx).DataType(2) = DType.Datatype_u16
     Index_LUT(idx).R_W(2) = R_WType.RO
     '31E6 EnDAT_Encoder_Parameters
