@@ -294,9 +294,11 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
-    ''' With a sin/cos encoder, the calibration records the raw cosine and sine from the heartbeat
+    ''' With a sin/cos encoder on the stand-in's linear motor, the interpolation factor typed reaches
+    ''' the drive; the calibration records the raw cosine and sine from the heartbeat
     ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
-    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive.
+    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive. Then, with a
+    ''' BiSS-C encoder, the page shows the drive's error flag and Clear Error clears it.
     ''' </summary>
     <Fact>
     Public Sub SinCosCalibrationFitsTheRecordedEllipse()
@@ -306,6 +308,9 @@ Public Class SettingPagesTests
         Try
             Dim feedback = Revisit(Of SettingFeedback)("SettingFeedback")
             Shows(SettingFeedback.EncSinCos, feedback.txtEncoderType)
+            Filled(feedback.txtInterpolationFactor)
+            Type(feedback.txtInterpolationFactor, "256")
+            Holds(256, ODList.InterpolationFactor)
             ' The page loads twice as it opens (its Activated event and Main's ReActivate), and the
             ' later load shows the first sub-tab again, which stops a recording; so the
             ' calibration tab is chosen and started again until the recording holds.
@@ -323,6 +328,14 @@ Public Class SettingPagesTests
             Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), Math.PI / 2 - 1 - 0.05, Math.PI / 2 - 1 + 0.05)
             Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
             Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
+            RS232Agent.Instance.Write(ODList.EncoderType, 2)
+            RS232Agent.Instance.Write(ODList.BiSSCD_ErrorCode, &H1A)
+            Holds(&H1A, ODList.BiSSCD_ErrorCode)
+            feedback = Revisit(Of SettingFeedback)("SettingFeedback")
+            Shows("0x1A", feedback.txtBissErrorCode)
+            Run(Sub() feedback.btnBissCClearError.PerformClick())
+            Shows("0x0", feedback.txtBissErrorCode)
+            Holds(0, ODList.BiSSCD_ErrorCode)
         Finally
             RS232Agent.Instance.Write(ODList.EncoderType, 0)
             Holds(0, ODList.EncoderType)
@@ -342,8 +355,8 @@ Public Class SettingPagesTests
         Filled(fieldbus.txtPersistentNodeID)
         Type(fieldbus.txtPersistentNodeID, "5")
         Holds(5, ODList.fieldbus_PersistentNodeID)
-        Choose(fieldbus.cbbPersistentBaudCode, "250000")
-        Holds(3, ODList.fieldbus_PersistentBaudCode)
+        Choose(fieldbus.cbbPersistentBaudCode, "50000")
+        Holds(6, ODList.fieldbus_PersistentBaudCode)
         Run(Sub() fieldbus.btnSaveNodeID.PerformClick())
         Holds(&H65766173, ODList.fieldbus_CurrentASCIINodeID)
         Run(Sub()
@@ -352,7 +365,7 @@ Public Class SettingPagesTests
                 fieldbus.btnRefresh.PerformClick()
             End Sub)
         Shows("5", fieldbus.txtPersistentNodeID)
-        Shows("250000", fieldbus.cbbPersistentBaudCode)
+        Shows("50000", fieldbus.cbbPersistentBaudCode)
     End Sub
 
     ''' <summary>
