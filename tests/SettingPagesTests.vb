@@ -56,20 +56,6 @@ Public Class SettingPagesTests
             ModuleOfflineReader.clearOfflineDic()
         End Try
     End Sub
-    ''' <summary>
-    ''' Types text into a bound box as a user does: the first key press lets ModuleTextBoxValidator
-    ''' keep the text before the edit, the text changes while the box has the focus, Enter commits.
-    ''' </summary>
-    Private Shared Sub Type(box As TextBox, text As String)
-        Run(Sub() box.Focus())
-        Assert.True(WaitUntil(Function() Run(Function() box.Focused)), "focus")
-        Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(key)})
-        Run(Sub()
-                press(text(0))
-                box.Text = text
-                press(ChrW(Keys.Enter))
-            End Sub)
-    End Sub
 
     ''' <summary>Picks item in a combo box and commits it, as a user's choice does.</summary>
     Private Shared Sub Choose(box As ComboBox, item As String)

@@ -132,6 +132,21 @@ Public Module TheProgram
         ChooseFile(file)
     End Sub
 
+    ''' <summary>
+    ''' Types text into a bound box as a user does: the first key press lets ModuleTextBoxValidator
+    ''' keep the text before the edit, the text changes while the box has the focus, Enter commits.
+    ''' </summary>
+    Public Sub Type(box As TextBox, text As String)
+        Run(Sub() box.Focus())
+        Assert.True(WaitUntil(Function() Run(Function() box.Focused)), "focus")
+        Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(key)})
+        Run(Sub()
+                press(text(0))
+                box.Text = text
+                press(ChrW(Keys.Enter))
+            End Sub)
+    End Sub
+
     ''' <summary>Opens the page named as Main's tree does, and returns it.</summary>
     Public Function Page(Of T As Form)(name As String) As T
         Return Run(Function()

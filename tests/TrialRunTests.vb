@@ -111,10 +111,13 @@ Public Class TrialRunTests
     Public Sub RepeatedABMovesStopWhenMainSwitchesTheMotorOff()
         Dim form = MotorOnIn(3)
         Dim a = Fix(1 * ModuleUnit.UnitToCnt_P), b = Fix(2 * ModuleUnit.UnitToCnt_P)
+        ' Profile velocity and acceleration within the drive's maxima are taken.
+        Type(form.txtPPPV, "10")
+        Type(form.txtPPPA, "100")
+        Assert.True(WaitUntil(Function() Drive(ODList.ProfileAcceleration) = Fix(100 * ModuleUnit.UnitToCnt_A)), "acceleration")
         Run(Sub()
                 form.txtPP_AbsPosA.Text = "1"
                 form.txtPP_AbsPosB.Text = "2"
-                form.txtPPPV.Text = "10"
                 form.txtPPDwellTime.Text = "0"
                 form.chkPPAbsoluteRepetitive.Checked = True
                 form.btnPP_AbsMoveToPosA.PerformClick()

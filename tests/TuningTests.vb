@@ -22,18 +22,6 @@ Public Class TuningTests
         Assert.True(WaitUntil(Function() Math.Abs(Drive(index) - value) < 0.0001), $"{index} = {value}")
     End Sub
 
-    ''' <summary>Types text into a bound box as a user does, and presses Enter.</summary>
-    Private Shared Sub Type(box As TextBox, text As String)
-        Run(Sub() box.Focus())
-        Assert.True(WaitUntil(Function() Run(Function() box.Focused)), "focus")
-        Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(key)})
-        Run(Sub()
-                press(text(0))
-                box.Text = text
-                press(ChrW(Keys.Enter))
-            End Sub)
-    End Sub
-
     ''' <summary>A user's click on a check box.</summary>
     Private Shared Sub Click(box As CheckBox)
         Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty}))
