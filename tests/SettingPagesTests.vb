@@ -424,9 +424,8 @@ Public Class SettingPagesTests
         ChooseFile(Sub() fieldbus.btnDownloadEDS.PerformClick(), file)
         Assert.True(WaitUntil(Function() IO.File.Exists(file)), "saved")
         Assert.True(WaitUntil(Function() Not Run(Function() Application.OpenForms.OfType(Of MyWaiting).Any(Function(f) f.Visible))), "waiting closed")
-        Dim eds = IO.File.ReadAllText(file)
-        Assert.StartsWith("[FileInfo]", eds)
-        Assert.True(eds.Length > 64, "more than one segment")
+        ' The stand-in's EDS text (DriveTasks.Seed), longer than one 64-byte segment.
+        Assert.Equal("[FileInfo]" & vbCrLf & "FileName=stand-in.eds" & vbCrLf & "Description=Stand-in drive" & vbCrLf & "[DeviceInfo]" & vbCrLf & "ProductName=Stand-in drive" & vbCrLf, IO.File.ReadAllText(file))
     End Sub
 
 End Class

@@ -15,6 +15,10 @@ Public Module StandInDrive
     Private ReadOnly store As New Concurrent.ConcurrentDictionary(Of UInteger, Byte())
     Private ReadOnly started As DateTime = DateTime.Now
     Private tasks As Timer
+    ''' <summary>
+    ''' Where the next segment of each DOMAIN entry being read starts.
+    ''' </summary>
+    Private ReadOnly segmentAt As New Dictionary(Of UInteger, Integer)
 
     Private Const READ_ As Byte = &H1, WRITE_ As Byte = &H2, READ_OK As Byte = &H4, READ_SEGMENT As Byte = &H5, WRITE_OK As Byte = &H8
     Private Const OD_NOT_EXIST As Byte = &H30, SUB_INDEX_ERROR As Byte = &H50, PERMISSION As Byte = &H70
@@ -172,11 +176,11 @@ Public Module StandInDrive
                 DriveTasks.BeforeRead(index)
                 Dim bytes = Stored(index)
                 If EntryType(index) = ODTable.DType.Datatype_DOMAIN Then
-                    ' Segments of 64 bytes; all but the last as ReadSegment, the last as ReadOK.
-                    For offset = 0 To bytes.Length - 65 Step 64
-                        Send(index, READ_SEGMENT, bytes.Skip(offset).Take(64).ToArray())
-                    Next
-                    Send(index, READ_OK, bytes.Skip(Math.Max(0, (bytes.Length - 1) \ 64 * 64)).ToArray())
+                    ' One 64-byte segment a request, from where the last ended: ReadSegment while more
+                    ' follow, ReadOK for the last, after which the next request starts again.
+                    Dim offset = If(segmentAt.ContainsKey(index), segmentAt(index), 0)
+                    segmentAt(index) = If(bytes.Length - offset > 64, offset + 64, 0)
+                    Send(index, If(segmentAt(index) > 0, READ_SEGMENT, READ_OK), bytes.Skip(offset).Take(64).ToArray())
                 Else
                     Send(index, READ_OK, bytes)
                 End If
