@@ -1,9 +1,10 @@
 #!/usr/bin/env bash
 # Starts the program against the stand-in drive: socat's pseudo-terminal pair, the stand-in drive on one end and
 # the program, which lists the other end (ttyHOST) first in Communication's port list. Build first (README).
+# Arguments go on to the stand-in drive after its pty (README), e.g. ./start.sh 3210 20: fault 0x3210 after 20 s.
 cd "$(dirname "$0")"
 dir=$(mktemp -d)
 trap 'kill $(jobs -p) 2>/dev/null; rm -rf "$dir"' EXIT
 socat pty,raw,echo=0,link="$dir/ttyHOST" pty,raw,echo=0,link="$dir/drive.pty" &
-mono stubs/StandInDrive/bin/Debug/net48/StandInDrive.exe "$dir/drive.pty" &
+mono stubs/StandInDrive/bin/Debug/net48/StandInDrive.exe "$dir/drive.pty" "$@" &
 COMLIB_PORTS_DIR="$dir" MONO_IOMAP=all mono 002_GUITC1ver05/src/bin/Debug/net48/GUITC1ver05.exe

@@ -28,15 +28,19 @@ Public Module DriveTasks
     ''' moveStart.
     ''' </summary>
     Private moveFrom, moveTo As Double, moveStart As DateTime, lastCtw As Integer
+    ''' <summary>
+    ''' The fault code given on the command line, until it arrives at faultAt.
+    ''' </summary>
+    Private pendingFault As UShort, faultAt As DateTime
 
     ''' <summary>
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
     ''' with its compressed source; EncoderFeedback at 5, the encoder status and sin/cos calibration,
     ''' with A/B, sin/cos, BiSS-C and Tamagawa supported), the revision count, the VM flash origin, a
     ''' device name, small table counts with a name for each entry, and the fault code given on the
-    ''' command line.
+    ''' command line, to arrive seconds after the start.
     ''' </summary>
-    Public Sub Seed(fault As UShort)
+    Public Sub Seed(fault As UShort, seconds As Double)
         For Each kv In New Dictionary(Of ODList, Integer) From {
                 {ODList.REVBootloader, 1}, {ODList.REVRS232, 3}, {ODList.REVFieldbus, 0}, {ODList.REVNVMService, 1},
                 {ODList.REVProtothread, 1}, {ODList.REVControlFunction, 5}, {ODList.REVControlLoop, 3},
@@ -72,9 +76,8 @@ Public Module DriveTasks
             Put(ODList.REVHMErrCodeName0 + i, "Homing error " & i)
             Put(ODList.REVATErrCode0 + i, "Tuning error " & i)
         Next
-        Put(ODList.ErrorState, fault)
-        ' A fault given at start is also the one record of the fault history.
-        If fault <> 0 Then Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, fault)
+        pendingFault = fault
+        faultAt = DateTime.Now.AddSeconds(seconds)
     End Sub
 
 #Region "Motion"
@@ -228,12 +231,18 @@ Public Module DriveTasks
     End Sub
 
     ''' <summary>
-    ''' One step of each running task. Logger: 1 Init, 2 Armed, 3 Recording, 4 Complete, with the
-    ''' ring filled on Complete. Phase find: Fault bit 1 (finding), then bit 0 (found). Auto-tune and
-    ''' Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
+    ''' The command line's fault once its time has come, then one step of each running task. Logger:
+    ''' 1 Init, 2 Armed, 3 Recording, 4 Complete, with the ring filled on Complete. Phase find: Fault
+    ''' bit 1 (finding), then bit 0 (found). Auto-tune and Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
     ''' the confirmation ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
     ''' </summary>
     Public Sub Tick()
+        ' The fault given on the command line arrives; it is also the one record of the fault history.
+        If pendingFault <> 0 AndAlso DateTime.Now >= faultAt Then
+            Put(ODList.ErrorState, pendingFault)
+            Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, pendingFault)
+            pendingFault = 0
+        End If
         Dim logFsm = CInt(Value(ODList.tc_odch_oscp_sts))
         If logFsm >= LOG_INIT AndAlso logFsm < LOG_COMPLETE Then
             If logFsm + 1 = LOG_COMPLETE Then FillRing(LoggerSamples())

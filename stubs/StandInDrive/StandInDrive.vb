@@ -2,7 +2,7 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code]. Opens the pty with COM_SerialPort,
+''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code [seconds before it]]. Opens the pty with COM_SerialPort,
 ''' answers every Read, ReadSegment and Write frame from a store of values keyed by index, sends
 ''' the heartbeat frame on its own, and runs the drive tasks of DriveTasks.vb every 200 ms.
 ''' </summary>
@@ -25,7 +25,7 @@ Public Module StandInDrive
 
     Public Sub Main(args As String())
         If args.Length < 1 Then
-            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code]")
+            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code [seconds before it]]")
             Environment.Exit(2)
         End If
         ' Started together with socat, the link may take a moment to appear.
@@ -36,7 +36,7 @@ Public Module StandInDrive
         port = New COM_SerialPort(args(0), 115200, Parity.None, 8, StopBits.One)
         AddHandler port.SerialPortErrorReceived, Sub(s, msg) Console.Error.WriteLine(msg)
         port.Open()
-        DriveTasks.Seed(If(args.Length > 1, Convert.ToUInt16(args(1), 16), 0US))
+        DriveTasks.Seed(If(args.Length > 1, Convert.ToUInt16(args(1), 16), 0US), If(args.Length > 2, CDbl(args(2)), 0))
         Dim beating As New Thread(AddressOf Beat) With {.IsBackground = True}
         beating.Start()
         tasks = New Timer(Sub() DriveTasks.Tick(), Nothing, 200, 200)
