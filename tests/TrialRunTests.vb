@@ -144,30 +144,75 @@ Public Class TrialRunTests
 
 #Region "ErrorLog, ShowIOStatus"
     ''' <summary>
-    ''' A second stand-in started with a fault: the log lists its record, Clear Fault clears it.
+    ''' Leaves the stand-in drive for a second one on tty{name}, started with args (a fault code and
+    ''' its delay), and connects to it from Communication; returns Communication.
     ''' </summary>
-    <Fact>
-    Public Sub ErrorLogListsTheFaultAndClearFaultClearsIt()
+    Private Shared Function ConnectToSecondDrive(name As String, args As String) As Communication
         Run(Sub() ComLib.RS232Agent.Instance.Close(True))
         Dim host = Process.GetCurrentProcess().Id
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInDrive.exe")
-        Process.Start("sh", $"-c ""socat pty,raw,echo=0,link={Dir}/ttyFAULT pty,raw,echo=0,link={Dir}/fault.pty & s=$!; sleep 1; mono {exe} {Dir}/fault.pty 3210 & d=$!; while kill -0 {host} 2>/dev/null; do sleep 1; done; kill $d $s""")
-        Assert.True(WaitUntil(Function() File.Exists(Path.Combine(Dir, "fault.pty"))))
+        Process.Start("sh", $"-c ""socat pty,raw,echo=0,link={Dir}/tty{name} pty,raw,echo=0,link={Dir}/{name}.pty & s=$!; sleep 1; mono {exe} {Dir}/{name}.pty {args} & d=$!; while kill -0 {host} 2>/dev/null; do sleep 1; done; kill $d $s""")
+        Assert.True(WaitUntil(Function() File.Exists(Path.Combine(Dir, name & ".pty"))))
         Threading.Thread.Sleep(1500)
         Dim com = Page(Of Communication)("Communication")
         Run(Sub()
                 com.btnSearchPort.PerformClick()
-                com.cbbPort.SelectedIndex = com.cbbPort.FindStringExact(Path.Combine(Dir, "ttyFAULT"))
+                com.cbbPort.SelectedIndex = com.cbbPort.FindStringExact(Path.Combine(Dir, "tty" & name))
                 com.btnConnect.PerformClick()
             End Sub)
+        Return com
+    End Function
+
+    ''' <summary>
+    ''' A second stand-in started with a fault and connected before the log is first opened: the log
+    ''' lists its record, dated by the drive's clock read at the connect; Clear Fault clears it.
+    ''' </summary>
+    <Fact>
+    Public Sub ErrorLogListsTheFaultAndClearFaultClearsIt()
+        Dim com = ConnectToSecondDrive("FAULT", "3210")
         Try
             Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
             Dim form = Page(Of ErrorLog)("ErrorLog")
             Assert.True(WaitUntil(Function() Run(Function() form.dgvError.RowCount) = 1), "history")
             Assert.Equal("0x3210", Run(Function() CStr(form.dgvError.Rows(0).Cells(1).Value)))
-            Assert.True(WaitUntil(Function() Run(Function() form.btnClearFault.Enabled)), "fault seen")
+            ' The stand-in's clock and the record's time read 0, so the fault is dated at the connect.
+            Dim time = Date.ParseExact(Run(Function() CStr(form.dgvError.Rows(0).Cells(0).Value)), "yyyy/MM/dd/HH:mm:ss", Nothing)
+            Assert.InRange(time, Now.AddMinutes(-2), Now)
+            ' The error handler polls the fault code while the heartbeat shows a fault.
+            Dim codes As New Concurrent.ConcurrentQueue(Of ModuleErrorHandler.ErrorCode_List)
+            AddHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
+            Assert.True(WaitUntil(Function() codes.Contains(&H3210)), "fault polled")
             Run(Sub() form.btnClearFault.PerformClick())
             Assert.True(WaitUntil(Function() Drive(ODList.ErrorState) = 0), "cleared")
+            Assert.True(WaitUntil(Function() Not Run(Function() form.btnClearFault.Enabled)), "fault gone")
+            RemoveHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
+        Finally
+            Run(Sub() com.btnDisconnect.PerformClick())
+            WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Motor off on fault (Preference): a fault that arrives while the motor is on switches it off.
+    ''' </summary>
+    <Fact>
+    Public Sub AFaultSwitchesTheMotorOff()
+        Dim com = ConnectToSecondDrive("LATEFAULT", "3210 15")
+        Try
+            Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
+            Dim pref = Page(Of Preference)("Preference")
+            Run(Sub() pref.chkErrorMotorOff.Checked = True)
+            ComLib.RS232Agent.Instance.Write(ODList.pwm_control_disable, 1, False)
+            Assert.True(WaitUntil(AddressOf MotorIsOn), "motor on")
+            Assert.Equal(0.0, Drive(ODList.ErrorState))
+            Assert.True(WaitUntil(Function() Drive(ODList.ErrorState) <> 0, 20), "fault")
+            Assert.True(WaitUntil(Function() Not MotorIsOn()), "motor off")
+            ' Cleared before the link ends, as a user would: phase find stops while a fault is known.
+            Dim codes As New Concurrent.ConcurrentQueue(Of ModuleErrorHandler.ErrorCode_List)
+            AddHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
+            ModuleErrorHandler.ClearFault()
+            Assert.True(WaitUntil(Function() codes.Contains(ModuleErrorHandler.ErrorCode_List.EC_301_NoError)), "fault ended")
+            RemoveHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
         Finally
             Run(Sub() com.btnDisconnect.PerformClick())
             WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))

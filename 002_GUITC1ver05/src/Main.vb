@@ -66,6 +66,8 @@ Public Class Main
         AddHandler agent.StatusChanged, AddressOf agent_StatusChanged
         AddHandler agent.WriteOK, AddressOf agent_WriteOK
         AddHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
+        ' The error handler starts now, so it sees the first connect (fault polling, motor off on fault).
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(ModuleErrorHandler).TypeHandle)
         trvLeft.ExpandAll()
         ' Communication is the only page that opens the port, so it comes first.
         SelectForm("Communication", True)
