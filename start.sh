@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Starts the program against the stand-in drive: socat's pseudo-terminal pair, the stand-in drive on one end and
 # the program, which lists the other end (ttyHOST) first in Communication's port list. Build first (README).
-# Arguments go on to the stand-in drive after its pty (README), e.g. ./start.sh 3210 20: fault 0x3210 after 20 s.
+# Arguments go on to the stand-in drive after its pty (README): ./start.sh 3210 20 for fault 0x3210 after 20 s,
+# ./start.sh --newer for a newer drive.
 cd "$(dirname "$0")"
 dir=$(mktemp -d)
 trap 'kill $(jobs -p) 2>/dev/null; rm -rf "$dir"' EXIT

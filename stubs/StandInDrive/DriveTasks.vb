@@ -80,6 +80,31 @@ Public Module DriveTasks
         faultAt = DateTime.Now.AddSeconds(seconds)
     End Sub
 
+    ''' <summary>
+    ''' A newer drive (start option --newer): ControlFunction and EncoderFeedback at 6 and ControlLoop
+    ''' at 5, with EnDat, resolver and Nikon supported too, and the values their branches read: the
+    ''' counts a metre and a revolution (units), the commutation multiplier and divider (1000 counts a
+    ''' pole pitch, as MCP1_Comm_PolePitch), a 17 + 12 bit absolute encoder, a resolver of 4096
+    ''' counts a cycle, the Nikon over-temperature limit and temperature (kept four times over: 100
+    ''' and 25 degrees), the current loop's dead-time and NL factor, and the velocity filters' depth
+    ''' with the first filter a notch at 500 Hz.
+    ''' </summary>
+    Public Sub SeedNewer()
+        For Each kv In New Dictionary(Of ODList, Double) From {
+                {ODList.REVControlFunction, 6}, {ODList.REVEncoderFeedback, 6}, {ODList.REVControlLoop, 5},
+                {ODList.SupportedEncoderCnt, 7}, {ODList.SupportedEncoder0 + 4, 4}, {ODList.SupportedEncoder0 + 5, 5},
+                {ODList.SupportedEncoder0 + 6, 6}, {ODList.FmCntPerMtr, 1000000}, {ODList.FmCntPerMechCyc, 10000},
+                {ODList.MCP1_MS_CommutationMultiplier, 1000}, {ODList.MCP1_MS_CommutationDivider, 1},
+                {ODList.Absolute_SerialAbsSTBitLen, 17}, {ODList.Absolute_SerialAbsMTBitLen, 12},
+                {ODList.Fundemental_Cycle_Cnt, 1}, {ODList.Interpolation_Factor, 4096},
+                {ODList.Nikon_OTPLim, 400}, {ODList.Nikon_Temperature, 100}, {ODList.FILTER0_FLAG, 2},
+                {ODList.FILTER0_FREQ, 500}, {ODList.FILTER0_DAMPING, 0.1},
+                {ODList.dig_out_dead_time_magni, 0.02}, {ODList.dig_out_dead_time_thrld, 100}, {ODList.cfg_fctr_notch_filt, 0.5},
+                {ODList.FILTER0_DEPTH, 0.5}, {ODList.FILTER0_DEPTH + 1, 0.5}, {ODList.FILTER0_DEPTH + 2, 0.5}}
+            Put(kv.Key, kv.Value)
+        Next
+    End Sub
+
 #Region "Motion"
     ''' <summary>
     ''' Where the move has got to: VelPrfl counts a second (1 while unwritten) from moveFrom.

@@ -2,9 +2,10 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code [seconds before it]]. Opens the pty with COM_SerialPort,
-''' answers every Read, ReadSegment and Write frame from a store of values keyed by index, sends
-''' the heartbeat frame on its own, and runs the drive tasks of DriveTasks.vb every 200 ms.
+''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code [seconds before it]] [--newer]. Opens the
+''' pty with COM_SerialPort, answers every Read, ReadSegment and Write frame from a store of values
+''' keyed by index, sends the heartbeat frame on its own, and runs the drive tasks of DriveTasks.vb
+''' every 200 ms.
 ''' </summary>
 Public Module StandInDrive
     Private port As COM_SerialPort
@@ -24,8 +25,10 @@ Public Module StandInDrive
     Private Const OD_NOT_EXIST As Byte = &H30, SUB_INDEX_ERROR As Byte = &H50, PERMISSION As Byte = &H70
 
     Public Sub Main(args As String())
+        Dim newer = args.Contains("--newer")
+        args = args.Where(Function(a) a <> "--newer").ToArray()
         If args.Length < 1 Then
-            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code [seconds before it]]")
+            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code [seconds before it]] [--newer]")
             Environment.Exit(2)
         End If
         ' Started together with socat, the link may take a moment to appear.
@@ -37,6 +40,7 @@ Public Module StandInDrive
         AddHandler port.SerialPortErrorReceived, Sub(s, msg) Console.Error.WriteLine(msg)
         port.Open()
         DriveTasks.Seed(If(args.Length > 1, Convert.ToUInt16(args(1), 16), 0US), If(args.Length > 2, CDbl(args(2)), 0))
+        If newer Then DriveTasks.SeedNewer()
         Dim beating As New Thread(AddressOf Beat) With {.IsBackground = True}
         beating.Start()
         tasks = New Timer(Sub() DriveTasks.Tick(), Nothing, 200, 200)
