@@ -28,15 +28,19 @@ Public Module DriveTasks
     ''' moveStart.
     ''' </summary>
     Private moveFrom, moveTo As Double, moveStart As DateTime, lastCtw As Integer
+    ''' <summary>
+    ''' The fault code given on the command line, until it arrives at faultAt.
+    ''' </summary>
+    Private pendingFault As UShort, faultAt As DateTime
 
     ''' <summary>
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
     ''' with its compressed source; EncoderFeedback at 5, the encoder status and sin/cos calibration,
     ''' with A/B, sin/cos, BiSS-C and Tamagawa supported), the revision count, the VM flash origin, a
     ''' device name, small table counts with a name for each entry, a function entry for each pin, and
-    ''' the fault code given on the command line.
+    ''' the fault code given on the command line, to arrive seconds after the start.
     ''' </summary>
-    Public Sub Seed(fault As UShort)
+    Public Sub Seed(fault As UShort, seconds As Double)
         For Each kv In New Dictionary(Of ODList, Integer) From {
                 {ODList.REVBootloader, 1}, {ODList.REVRS232, 3}, {ODList.REVFieldbus, 0}, {ODList.REVNVMService, 1},
                 {ODList.REVProtothread, 1}, {ODList.REVControlFunction, 5}, {ODList.REVControlLoop, 3},
@@ -83,9 +87,33 @@ Public Module DriveTasks
             Put(ODList.REVHMErrCodeName0 + i, "Homing error " & i)
             Put(ODList.REVATErrCode0 + i, "Tuning error " & i)
         Next
-        Put(ODList.ErrorState, fault)
-        ' A fault given at start is also the one record of the fault history.
-        If fault <> 0 Then Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, fault)
+        pendingFault = fault
+        faultAt = DateTime.Now.AddSeconds(seconds)
+    End Sub
+
+    ''' <summary>
+    ''' A newer drive (start option --newer): ControlFunction and EncoderFeedback at 6 and ControlLoop
+    ''' at 5, with EnDat, resolver and Nikon supported too, and the values their branches read: the
+    ''' counts a metre and a revolution (units), the commutation multiplier and divider (1000 counts a
+    ''' pole pitch, as MCP1_Comm_PolePitch), a 17 + 12 bit absolute encoder, a resolver of 4096
+    ''' counts a cycle, the Nikon over-temperature limit and temperature (kept four times over: 100
+    ''' and 25 degrees), the current loop's dead-time and NL factor, and the velocity filters' depth
+    ''' with the first filter a notch at 500 Hz.
+    ''' </summary>
+    Public Sub SeedNewer()
+        For Each kv In New Dictionary(Of ODList, Double) From {
+                {ODList.REVControlFunction, 6}, {ODList.REVEncoderFeedback, 6}, {ODList.REVControlLoop, 5},
+                {ODList.SupportedEncoderCnt, 7}, {ODList.SupportedEncoder0 + 4, 4}, {ODList.SupportedEncoder0 + 5, 5},
+                {ODList.SupportedEncoder0 + 6, 6}, {ODList.FmCntPerMtr, 1000000}, {ODList.FmCntPerMechCyc, 10000},
+                {ODList.MCP1_MS_CommutationMultiplier, 1000}, {ODList.MCP1_MS_CommutationDivider, 1},
+                {ODList.Absolute_SerialAbsSTBitLen, 17}, {ODList.Absolute_SerialAbsMTBitLen, 12},
+                {ODList.Fundemental_Cycle_Cnt, 1}, {ODList.Interpolation_Factor, 4096},
+                {ODList.Nikon_OTPLim, 400}, {ODList.Nikon_Temperature, 100}, {ODList.FILTER0_FLAG, 2},
+                {ODList.FILTER0_FREQ, 500}, {ODList.FILTER0_DAMPING, 0.1},
+                {ODList.dig_out_dead_time_magni, 0.02}, {ODList.dig_out_dead_time_thrld, 100}, {ODList.cfg_fctr_notch_filt, 0.5},
+                {ODList.FILTER0_DEPTH, 0.5}, {ODList.FILTER0_DEPTH + 1, 0.5}, {ODList.FILTER0_DEPTH + 2, 0.5}}
+            Put(kv.Key, kv.Value)
+        Next
     End Sub
 
 #Region "Motion"
@@ -240,12 +268,18 @@ Public Module DriveTasks
     End Sub
 
     ''' <summary>
-    ''' One step of each running task. Logger: 1 Init, 2 Armed, 3 Recording, 4 Complete, with the
-    ''' ring filled on Complete. Phase find: Fault bit 1 (finding), then bit 0 (found). Auto-tune and
-    ''' Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
+    ''' The command line's fault once its time has come, then one step of each running task. Logger:
+    ''' 1 Init, 2 Armed, 3 Recording, 4 Complete, with the ring filled on Complete. Phase find: Fault
+    ''' bit 1 (finding), then bit 0 (found). Auto-tune and Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
     ''' the confirmation ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
     ''' </summary>
     Public Sub Tick()
+        ' The fault given on the command line arrives; it is also the one record of the fault history.
+        If pendingFault <> 0 AndAlso DateTime.Now >= faultAt Then
+            Put(ODList.ErrorState, pendingFault)
+            Put(ODList.ErrRec_Count, 1) : Put(ODList.ErrRec_FIFO_1, pendingFault)
+            pendingFault = 0
+        End If
         Dim logFsm = CInt(Value(ODList.tc_odch_oscp_sts))
         If logFsm >= LOG_INIT AndAlso logFsm < LOG_COMPLETE Then
             If logFsm + 1 = LOG_COMPLETE Then FillRing(LoggerSamples())

@@ -2,9 +2,10 @@
 Imports System.IO.Ports
 
 ''' <summary>
-''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code]. Opens the pty with COM_SerialPort,
-''' answers every Read, ReadSegment and Write frame from a store of values keyed by index, sends
-''' the heartbeat frame on its own, and runs the drive tasks of DriveTasks.vb every 200 ms.
+''' Usage: mono StandInDrive.exe &lt;pty path&gt; [fault code [seconds before it]] [--newer]. Opens the
+''' pty with COM_SerialPort, answers every Read, ReadSegment and Write frame from a store of values
+''' keyed by index, sends the heartbeat frame on its own, and runs the drive tasks of DriveTasks.vb
+''' every 200 ms.
 ''' </summary>
 Public Module StandInDrive
     Private port As COM_SerialPort
@@ -15,13 +16,19 @@ Public Module StandInDrive
     Private ReadOnly store As New Concurrent.ConcurrentDictionary(Of UInteger, Byte())
     Private ReadOnly started As DateTime = DateTime.Now
     Private tasks As Timer
+    ''' <summary>
+    ''' Where the next segment of each DOMAIN entry being read starts.
+    ''' </summary>
+    Private ReadOnly segmentAt As New Dictionary(Of UInteger, Integer)
 
     Private Const READ_ As Byte = &H1, WRITE_ As Byte = &H2, READ_OK As Byte = &H4, READ_SEGMENT As Byte = &H5, WRITE_OK As Byte = &H8
     Private Const OD_NOT_EXIST As Byte = &H30, SUB_INDEX_ERROR As Byte = &H50, PERMISSION As Byte = &H70
 
     Public Sub Main(args As String())
+        Dim newer = args.Contains("--newer")
+        args = args.Where(Function(a) a <> "--newer").ToArray()
         If args.Length < 1 Then
-            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code]")
+            Console.Error.WriteLine("Usage: mono StandInDrive.exe <pty path> [fault code [seconds before it]] [--newer]")
             Environment.Exit(2)
         End If
         ' Started together with socat, the link may take a moment to appear.
@@ -32,7 +39,8 @@ Public Module StandInDrive
         port = New COM_SerialPort(args(0), 115200, Parity.None, 8, StopBits.One)
         AddHandler port.SerialPortErrorReceived, Sub(s, msg) Console.Error.WriteLine(msg)
         port.Open()
-        DriveTasks.Seed(If(args.Length > 1, Convert.ToUInt16(args(1), 16), 0US))
+        DriveTasks.Seed(If(args.Length > 1, Convert.ToUInt16(args(1), 16), 0US), If(args.Length > 2, CDbl(args(2)), 0))
+        If newer Then DriveTasks.SeedNewer()
         Dim beating As New Thread(AddressOf Beat) With {.IsBackground = True}
         beating.Start()
         tasks = New Timer(Sub() DriveTasks.Tick(), Nothing, 200, 200)
@@ -173,11 +181,11 @@ Public Module StandInDrive
                 DriveTasks.BeforeRead(index)
                 Dim bytes = Stored(index)
                 If EntryType(index) = ODTable.DType.Datatype_DOMAIN Then
-                    ' Segments of 64 bytes; all but the last as ReadSegment, the last as ReadOK.
-                    For offset = 0 To bytes.Length - 65 Step 64
-                        Send(index, READ_SEGMENT, bytes.Skip(offset).Take(64).ToArray())
-                    Next
-                    Send(index, READ_OK, bytes.Skip(Math.Max(0, (bytes.Length - 1) \ 64 * 64)).ToArray())
+                    ' One 64-byte segment a request, from where the last ended: ReadSegment while more
+                    ' follow, ReadOK for the last, after which the next request starts again.
+                    Dim offset = If(segmentAt.ContainsKey(index), segmentAt(index), 0)
+                    segmentAt(index) = If(bytes.Length - offset > 64, offset + 64, 0)
+                    Send(index, If(segmentAt(index) > 0, READ_SEGMENT, READ_OK), bytes.Skip(offset).Take(64).ToArray())
                 Else
                     Send(index, READ_OK, bytes)
                 End If
