@@ -105,7 +105,7 @@ Public Class TrialRunTests
 
     ''' <summary>
     ''' Profile Position with repetition: A, then B once A is reached, until Main switches the
-    ''' motor off (Main.MotorOffEvent ends the repetition).
+    ''' motor off (Main.MotorOffEvent ends the repetition and shows Motor ON on the page's button).
     ''' </summary>
     <Fact>
     Public Sub RepeatedABMovesStopWhenMainSwitchesTheMotorOff()
@@ -129,6 +129,7 @@ Public Class TrialRunTests
         MotorOffFromMain()
         Assert.True(WaitUntil(Function() Main.CurrentRunningMode = Main.MotorRunningMode.Rest), "stopped")
         Assert.False(Run(Function() form.timerPPmodeDwellTime.Enabled))
+        Assert.True(WaitUntil(Function() Run(Function() form.btnMotorOn.Text) = "Motor ON"), "button shows Motor ON")
     End Sub
     <Fact>
     Public Sub ShiftMoveCalibratesFromSettingEMAndLinksBack()

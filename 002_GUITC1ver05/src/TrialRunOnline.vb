@@ -317,6 +317,8 @@ Partial Public Class TrialRun
             PPmovingType = PPmoveType.Null
 
             Main.CurrentRunningMode = Main.MotorRunningMode.Rest
+            ' The caption is the button's on/off state, so a motor switched off elsewhere shows Motor ON.
+            ControlText(btnMotorOn, "Motor ON")
             SetNoChannelHbPeriod(500)
         End Sub
 
