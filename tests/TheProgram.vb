@@ -137,8 +137,9 @@ Public Module TheProgram
     ''' keep the text before the edit, the text changes while the box has the focus, Enter commits.
     ''' </summary>
     Public Sub Type(box As TextBox, text As String)
-        Run(Sub() box.Focus())
-        Assert.True(WaitUntil(Function() Run(Function() box.Focused)), "focus")
+        ' Focus is asked again until it holds: a dialog the page shows for a moment (Motor ON's
+        ' phase find) can keep it.
+        Assert.True(WaitUntil(Function() Run(Function() box.Focus() AndAlso box.Focused)), "focus")
         Dim press = Sub(key As Char) GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(key)})
         Run(Sub()
                 press(text(0))
