@@ -165,8 +165,15 @@ Public Class TrialRunTests
                 com.cbbPort.SelectedIndex = com.cbbPort.FindStringExact(Path.Combine(Dir, "tty" & name))
                 com.btnConnect.PerformClick()
             End Sub)
+        Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
         Return com
     End Function
+
+    ''' <summary>Disconnects from Communication and waits for the link to end.</summary>
+    Private Shared Sub Disconnect(com As Communication)
+        Run(Sub() com.btnDisconnect.PerformClick())
+        WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+    End Sub
 
     ''' <summary>
     ''' A second stand-in started with a fault and connected before the log is first opened: the log
@@ -176,7 +183,6 @@ Public Class TrialRunTests
     Public Sub ErrorLogListsTheFaultAndClearFaultClearsIt()
         Dim com = ConnectToSecondDrive("FAULT", "3210")
         Try
-            Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
             Dim form = Page(Of ErrorLog)("ErrorLog")
             Assert.True(WaitUntil(Function() Run(Function() form.dgvError.RowCount) = 1), "history")
             Assert.Equal("0x3210", Run(Function() CStr(form.dgvError.Rows(0).Cells(1).Value)))
@@ -192,8 +198,7 @@ Public Class TrialRunTests
             Assert.True(WaitUntil(Function() Not Run(Function() form.btnClearFault.Enabled)), "fault gone")
             RemoveHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
         Finally
-            Run(Sub() com.btnDisconnect.PerformClick())
-            WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+            Disconnect(com)
         End Try
     End Sub
 
@@ -204,7 +209,6 @@ Public Class TrialRunTests
     Public Sub AFaultSwitchesTheMotorOff()
         Dim com = ConnectToSecondDrive("LATEFAULT", "3210 15")
         Try
-            Assert.True(WaitUntil(Function() Run(Function() com.btnDisconnect.Enabled), 30), "connect")
             Dim pref = Page(Of Preference)("Preference")
             Run(Sub() pref.chkErrorMotorOff.Checked = True)
             ComLib.RS232Agent.Instance.Write(ODList.pwm_control_disable, 1, False)
@@ -219,8 +223,7 @@ Public Class TrialRunTests
             Assert.True(WaitUntil(Function() codes.Contains(ModuleErrorHandler.ErrorCode_List.EC_301_NoError)), "fault ended")
             RemoveHandler ModuleErrorHandler.NewError, AddressOf codes.Enqueue
         Finally
-            Run(Sub() com.btnDisconnect.PerformClick())
-            WaitUntil(Function() Not Run(Function() ComLib.RS232Agent.Instance.IsConnected))
+            Disconnect(com)
         End Try
     End Sub
 
