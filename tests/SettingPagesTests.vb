@@ -381,7 +381,8 @@ Public Class SettingPagesTests
     ''' <summary>
     ''' Change Type on SettingFeedback opens WizardForValueChange's feedback page with the drive's
     ''' values; a new resolution, Next, Rescale and Apply write the resolution (times 1000 on this
-    ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts.
+    ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts;
+    ''' then BiSS-C, with the drive's counts a metre as its resolution, is applied and the wizard closes.
     ''' </summary>
     <Fact>
     Public Sub ChangeOfResolutionThroughTheWizardIsAppliedToTheDrive()
@@ -414,6 +415,22 @@ Public Class SettingPagesTests
         Holds(0, ODList.EncoderRegister)
         Assert.False(Run(Function() wizard.Visible))
         Dim guide = Shown("Wizard")
+        If guide IsNot Nothing Then Run(Sub() guide.Close())
+
+        ' BiSS-C on this linear motor takes the drive's counts a metre as the new resolution; with
+        ' none it took 0, wrote an infinite pole pitch, and the next Apply threw and stayed open.
+        Run(Sub() feedback.btnChangeType.PerformClick())
+        wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
+        Shows("2", wizard.txt_FB_ShowNewResolution)
+        Assert.True(WaitUntil(Function() Not Run(Function() wizard.pnl_FB_mid.Enabled)), "set up")
+        Choose(wizard.cbb_FB_EncoderType, "BiSS-C")
+        Shows("1000000", wizard.txt_FB_NewResolution)
+        Run(Sub() wizard.btn_FB_Next.PerformClick())
+        Run(Sub() wizard.btn_FB_Apply.PerformClick())
+        Holds(2, ODList.EncoderRegister)
+        Holds(0.032, ODList.P03_02_Module_Quick_Shift)
+        Assert.True(WaitUntil(Function() Not Run(Function() wizard.Visible)), "closed")
+        guide = Shown("Wizard")
         If guide IsNot Nothing Then Run(Sub() guide.Close())
     End Sub
 

@@ -60,10 +60,12 @@ Public Module DriveTasks
         Put(ODList.DeviceName, "Stand-in drive")
         ' A DC bus voltage for the live readings (SettingMP's Power Stage).
         Put(ODList.VDC_Result, 48)
-        ' A 20 kHz power stage and a 1000 nm encoder, so the tuning pages' sample counts and unit
-        ' conversions are finite.
+        ' A 20 kHz power stage and a 1000 nm encoder (1000000 counts a metre, the new resolution the
+        ' feedback wizard takes for BiSS-C), so the tuning pages' sample counts and unit conversions
+        ' are finite.
         Put(ODList.PWMFrequency, 20000)
         Put(ODList.FmFdbkRes, 1000)
+        Put(ODList.FmCntPerMtr, 1000000)
         ' A motor of 2 A continuous current and 1000 counts an electrical cycle (TunePhase, CoggingCmp).
         Put(ODList.CurContF32, 2)
         Put(ODList.MCP1_Comm_PolePitch, 1000)
@@ -94,7 +96,7 @@ Public Module DriveTasks
     ''' <summary>
     ''' A newer drive (start option --newer): ControlFunction and EncoderFeedback at 6 and ControlLoop
     ''' at 5, with EnDat, resolver and Nikon supported too, and the values their branches read: the
-    ''' counts a metre and a revolution (units), the commutation multiplier and divider (1000 counts a
+    ''' counts a revolution (units), the commutation multiplier and divider (1000 counts a
     ''' pole pitch, as MCP1_Comm_PolePitch), a 17 + 12 bit absolute encoder, a resolver of 4096
     ''' counts a cycle, the Nikon over-temperature limit and temperature (kept four times over: 100
     ''' and 25 degrees), the current loop's dead-time and NL factor, and the velocity filters' depth
@@ -104,7 +106,7 @@ Public Module DriveTasks
         For Each kv In New Dictionary(Of ODList, Double) From {
                 {ODList.REVControlFunction, 6}, {ODList.REVEncoderFeedback, 6}, {ODList.REVControlLoop, 5},
                 {ODList.SupportedEncoderCnt, 7}, {ODList.SupportedEncoder0 + 4, 4}, {ODList.SupportedEncoder0 + 5, 5},
-                {ODList.SupportedEncoder0 + 6, 6}, {ODList.FmCntPerMtr, 1000000}, {ODList.FmCntPerMechCyc, 10000},
+                {ODList.SupportedEncoder0 + 6, 6}, {ODList.FmCntPerMechCyc, 10000},
                 {ODList.MCP1_MS_CommutationMultiplier, 1000}, {ODList.MCP1_MS_CommutationDivider, 1},
                 {ODList.Absolute_SerialAbsSTBitLen, 17}, {ODList.Absolute_SerialAbsMTBitLen, 12},
                 {ODList.Fundemental_Cycle_Cnt, 1}, {ODList.Interpolation_Factor, 4096},
