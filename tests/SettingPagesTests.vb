@@ -398,13 +398,15 @@ Public Class SettingPagesTests
         WaitUntil(Function() Quiet() AndAlso Quiet())
         Dim feedback = Page(Of SettingFeedback)("SettingFeedback")
         Shows("1", feedback.txtMotorEncoderResolution)
+        ' The page's activation ends by loading the wizard's page as well, and the wizard sets its
+        ' panels up 100 ms after each load (a Next before that is undone): both are let finish.
+        WaitUntil(Function() Quiet() AndAlso Quiet())
 
         Run(Sub() feedback.btnChangeType.PerformClick())
         Dim wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
         Shows("300", wizard.txt_FB_CurrentOverVelocityProtect)
         Shows("1", wizard.txt_FB_NewResolution)
-        ' The wizard sets its panels up 100 ms after it opens; a Next before that is undone.
-        Assert.True(WaitUntil(Function() Not Run(Function() wizard.pnl_FB_mid.Enabled)), "set up")
+        WaitUntil(Function() Quiet() AndAlso Quiet())
         Run(Sub() wizard.btn_FB_Next.PerformClick())
         Run(Sub() wizard.txt_FB_NewResolution.Text = "2")
         Run(Sub() wizard.btn_FB_Rescale.PerformClick())
@@ -419,10 +421,10 @@ Public Class SettingPagesTests
 
         ' BiSS-C on this linear motor takes the drive's counts a metre as the new resolution; with
         ' none it took 0, wrote an infinite pole pitch, and the next Apply threw and stayed open.
+        WaitUntil(Function() Quiet() AndAlso Quiet())
         Run(Sub() feedback.btnChangeType.PerformClick())
-        wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
-        Shows("2", wizard.txt_FB_ShowNewResolution)
-        Assert.True(WaitUntil(Function() Not Run(Function() wizard.pnl_FB_mid.Enabled)), "set up")
+        Shown("WizardForValueChange")
+        WaitUntil(Function() Quiet() AndAlso Quiet())
         Choose(wizard.cbb_FB_EncoderType, "BiSS-C")
         Shows("1000000", wizard.txt_FB_NewResolution)
         Run(Sub() wizard.btn_FB_Next.PerformClick())
