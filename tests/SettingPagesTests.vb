@@ -381,7 +381,8 @@ Public Class SettingPagesTests
     ''' <summary>
     ''' Change Type on SettingFeedback opens WizardForValueChange's feedback page with the drive's
     ''' values; a new resolution, Next, Rescale and Apply write the resolution (times 1000 on this
-    ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts.
+    ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts;
+    ''' then BiSS-C, with the drive's counts a metre as its resolution, is applied and the wizard closes.
     ''' </summary>
     <Fact>
     Public Sub ChangeOfResolutionThroughTheWizardIsAppliedToTheDrive()
@@ -397,13 +398,15 @@ Public Class SettingPagesTests
         WaitUntil(Function() Quiet() AndAlso Quiet())
         Dim feedback = Page(Of SettingFeedback)("SettingFeedback")
         Shows("1", feedback.txtMotorEncoderResolution)
+        ' The page's activation ends by loading the wizard's page as well, and the wizard sets its
+        ' panels up 100 ms after each load (a Next before that is undone): both are let finish.
+        WaitUntil(Function() Quiet() AndAlso Quiet())
 
         Run(Sub() feedback.btnChangeType.PerformClick())
         Dim wizard = CType(Shown("WizardForValueChange"), WizardForValueChange)
         Shows("300", wizard.txt_FB_CurrentOverVelocityProtect)
         Shows("1", wizard.txt_FB_NewResolution)
-        ' The wizard sets its panels up 100 ms after it opens; a Next before that is undone.
-        Assert.True(WaitUntil(Function() Not Run(Function() wizard.pnl_FB_mid.Enabled)), "set up")
+        WaitUntil(Function() Quiet() AndAlso Quiet())
         Run(Sub() wizard.btn_FB_Next.PerformClick())
         Run(Sub() wizard.txt_FB_NewResolution.Text = "2")
         Run(Sub() wizard.btn_FB_Rescale.PerformClick())
@@ -414,6 +417,22 @@ Public Class SettingPagesTests
         Holds(0, ODList.EncoderRegister)
         Assert.False(Run(Function() wizard.Visible))
         Dim guide = Shown("Wizard")
+        If guide IsNot Nothing Then Run(Sub() guide.Close())
+
+        ' BiSS-C on this linear motor takes the drive's counts a metre as the new resolution; with
+        ' none it took 0, wrote an infinite pole pitch, and the next Apply threw and stayed open.
+        WaitUntil(Function() Quiet() AndAlso Quiet())
+        Run(Sub() feedback.btnChangeType.PerformClick())
+        Shown("WizardForValueChange")
+        WaitUntil(Function() Quiet() AndAlso Quiet())
+        Choose(wizard.cbb_FB_EncoderType, "BiSS-C")
+        Shows("1000000", wizard.txt_FB_NewResolution)
+        Run(Sub() wizard.btn_FB_Next.PerformClick())
+        Run(Sub() wizard.btn_FB_Apply.PerformClick())
+        Holds(2, ODList.EncoderRegister)
+        Holds(0.032, ODList.P03_02_Module_Quick_Shift)
+        Assert.True(WaitUntil(Function() Not Run(Function() wizard.Visible)), "closed")
+        guide = Shown("Wizard")
         If guide IsNot Nothing Then Run(Sub() guide.Close())
     End Sub
 
