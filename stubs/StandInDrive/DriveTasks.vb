@@ -37,8 +37,8 @@ Public Module DriveTasks
     ''' Revisions at the minima ValidateRevisions accepts (VirtualMachine at 5, the script flash image
     ''' with its compressed source; EncoderFeedback at 5, the encoder status and sin/cos calibration,
     ''' with A/B, sin/cos, BiSS-C and Tamagawa supported), the revision count, the VM flash origin, a
-    ''' device name, small table counts with a name for each entry, a function entry for each pin, and
-    ''' the fault code given on the command line, to arrive seconds after the start.
+    ''' device name, small table counts with a name for each entry, the lengths of the pins' function
+    ''' tables, and the fault code given on the command line, to arrive seconds after the start.
     ''' </summary>
     Public Sub Seed(fault As UShort, seconds As Double)
         For Each kv In New Dictionary(Of ODList, Integer) From {
@@ -272,8 +272,9 @@ Public Module DriveTasks
     ''' <summary>
     ''' The command line's fault once its time has come, then one step of each running task. Logger:
     ''' 1 Init, 2 Armed, 3 Recording, 4 Complete, with the ring filled on Complete. Phase find: Fault
-    ''' bit 1 (finding), then bit 0 (found). Auto-tune and Bode: see Advance. Auto-phasing: WaitPush for five ticks (the push), WaitConfirm, then after
-    ''' the confirmation ConfirmMove through AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
+    ''' bit 1 (finding), then bit 0 (found). Auto-tune and Bode: see Advance. Auto-phasing: WaitPush
+    ''' for five ticks (the push), WaitConfirm, then after the confirmation ConfirmMove through
+    ''' AutoPhaseDone, with AutoPhase_Theta at 60 degrees a state.
     ''' </summary>
     Public Sub Tick()
         ' The fault given on the command line arrives; it is also the one record of the fault history.
