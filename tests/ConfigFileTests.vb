@@ -232,7 +232,8 @@ Public Class ConfigFileTests
 
     ''' <summary>
     ''' LogMessage, opened from Main's tree, shows the exception log that FDBG writes through
-    ''' ModuleFileIO.WriteLogger; its Clear empties the view and the file.
+    ''' ModuleFileIO.WriteLogger; its Clear empties the view and the file; a line written while
+    ''' Communication (opened at the start) shows is there when the log is shown again.
     ''' </summary>
     <Fact>
     Public Sub LogViewerShowsTheExceptionLogAndClearsIt()
@@ -245,5 +246,9 @@ Public Class ConfigFileTests
         Run(Sub() viewer.tsmiClear.PerformClick())
         Assert.True(WaitUntil(Function() Run(Function() viewer.txtMessage.Text) = ""))
         Assert.Equal("", File.ReadAllText(ModuleFileIO.LoggerPath))
+        Page(Of Communication)("Communication")
+        ModuleDebug.FDBG(marker)
+        Page(Of LogMessage)(node.Name)
+        Assert.True(WaitUntil(Function() Run(Function() viewer.txtMessage.Text).Contains(marker)), "shown again")
     End Sub
 End Class

@@ -61,6 +61,17 @@ Public Class IOSettingTests
             End Sub)
     End Sub
 
+    ''' <summary>Clicks a grid cell's centre with the left button, pressed and let go.</summary>
+    Private Shared Sub Click(dgv As DataGridView, row As Integer, col As Integer)
+        Run(Sub()
+                Dim cell = dgv.GetCellDisplayRectangle(col, row, False)
+                Dim e = New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+                Raise(dgv, "OnMouseDown", e)
+                Raise(dgv, "OnMouseUp", e)
+                Raise(dgv, "OnMouseClick", e)
+            End Sub)
+    End Sub
+
     ''' <summary>The open form of type T, once it shows.</summary>
     Private Shared Function Shown(Of T As Form)() As T
         Assert.True(WaitUntil(Function() Run(Function() Application.OpenForms.OfType(Of T).Any(Function(f) f.Visible))), GetType(T).Name)
@@ -99,8 +110,8 @@ Public Class IOSettingTests
 #End Region
 
     ''' <summary>
-    ''' One row a pin from the drive's pin counts; an invert tick and a function pick write the
-    ''' invert mask and the pin's function index; the input status lights the pins it sets.
+    ''' One row a pin from the drive's pin counts; one click on an invert tick and a function pick
+    ''' write the invert mask and the pin's function index; the input status lights the pins it sets.
     ''' </summary>
     <Fact>
     Public Sub DigitalInputsWriteInvertMaskAndFunctionAndLightFromStatus()
@@ -108,7 +119,7 @@ Public Class IOSettingTests
         Dim form = Page(Of SettingInput)("SettingInput")
         Assert.True(WaitUntil(Function() Column(form.dgvInput, 3).Count(Function(s) s <> "") = 8))
         Assert.Equal({"Din-A0", "Din-A1", "Din-A2", "Din-A3", "Din-B0", "Din-B1", "Din-C0", "Din-C1"}, Column(form.dgvInput, 0))
-        Edit(form.dgvInput, 1, 2, True)
+        Click(form.dgvInput, 1, 2)
         Assert.True(WaitUntil(Function() CUInt(Drive(ODList.DIINVERT)) = 2UI), "invert")
         Edit(form.dgvInput, 3, 3, "Input function 2")
         Assert.True(WaitUntil(Function() CInt(Drive(ODList.DIPIN_3146497 + 3)) = 2), "function")

@@ -76,9 +76,10 @@ Public Class PhaseCoggingTests
     End Sub
 
     ''' <summary>
-    ''' Start Auto Phase writes the test parameters and asks, once the drive has been pushed, for a
-    ''' confirmation: AutoPhaseConfirm's Cancel stops the run; its Yes lets the drive go through
-    ''' its states to Done, and the page shows the pole pitch cycle found.
+    ''' Start Auto Phase writes the test parameters (the page's starting values, nothing typed) and
+    ''' asks, once the drive has been pushed, for a confirmation: AutoPhaseConfirm's Cancel stops
+    ''' the run; its Yes lets the drive go through its states to Done, and the page shows the pole
+    ''' pitch cycle found.
     ''' </summary>
     <Fact>
     Public Sub AutoPhasingIsConfirmedOrCancelledAndShowsThePolePitchFound()
@@ -87,12 +88,6 @@ Public Class PhaseCoggingTests
                         Run(Sub() form.btnStartAutoPhase.PerformClick())
                         Return CType(Shown("AutoPhaseConfirm"), AutoPhaseConfirm)
                     End Function
-        Run(Sub()
-                form.txtAutoPhaseTestCurrent.Text = "50"
-                form.txtAutoPhaseTestTime.Text = "200"
-                form.txtCycleMargin.Text = "10"
-                form.txtThetaSweepVelocity.Text = "20"
-            End Sub)
         Dim cancel = start()
         Run(Sub() cancel.btnCancel.PerformClick())
         Assert.True(WaitUntil(Function() Run(Function() form.pbAutoPhase.Text) = "Auto Phase Cancelled"), "cancelled")
@@ -103,7 +98,7 @@ Public Class PhaseCoggingTests
         AddHandler ModuleAutoPhase.AutoPhaseStatus, onStatus
         Dim confirm = start()
         Assert.NotNull(confirm)
-        Assert.Equal(200, Drive(ODList.MotorControl_TestRampTime))
+        Assert.Equal(1000, Drive(ODList.MotorControl_TestRampTime))
         Run(Sub() confirm.btnYes.PerformClick())
         Assert.True(WaitUntil(Function() Run(Function() form.txtActualPolePitchCycle.Text) = "1000", 15), "done")
         RemoveHandler ModuleAutoPhase.AutoPhaseStatus, onStatus

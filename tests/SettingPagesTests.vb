@@ -282,8 +282,9 @@ Public Class SettingPagesTests
     ''' <summary>
     ''' With a sin/cos encoder on the stand-in's linear motor, the interpolation factor typed reaches
     ''' the drive; the calibration records the raw cosine and sine from the heartbeat
-    ''' (the stand-in's two sines a radian apart: an ellipse with no offset, equal gains and a phase
-    ''' error of pi/2 - 1), and Calculate writes the fitted compensation to the drive. Then, with a
+    ''' (the stand-in's sine lags by 0.2 rad: an ellipse with no offset, equal gains and a phase
+    ''' error of 0.2), Calculate writes the fitted compensation to the drive, and the compensated
+    ''' points the chart shows lie on a circle of the signals' amplitude, 1000. Then, with a
     ''' BiSS-C encoder, the page shows the drive's error flag and Clear Error clears it.
     ''' </summary>
     <Fact>
@@ -306,14 +307,17 @@ Public Class SettingPagesTests
                                               feedback.tbcSinCos.SelectedIndex = 1
                                               feedback.btnSinCosStartRecord.PerformClick()
                                           End Sub)
-                                      Return Run(Function() feedback.btnSinCosCalculate.Enabled)
+                                      Return Run(Function() feedback.btnSinCosCalculate.Enabled AndAlso Val(feedback.txtPointCount.Text) > 99)
                                   End Function, 30), "100 points")
             Run(Sub() feedback.btnSinCosCalculate.PerformClick())
             WaitUntil(Function() CDbl(Drive(ODList.resolverGainCompensation)) <> 0)
             Assert.InRange(CDbl(Drive(ODList.resolverGainCompensation)), 0.95, 1.05)
-            Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), Math.PI / 2 - 1 - 0.05, Math.PI / 2 - 1 + 0.05)
+            Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), 0.15, 0.25)
             Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
             Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
+            Dim radii = Run(Function() feedback.ChartSinCos.Series(1).Points.Select(Function(p) Math.Sqrt((p.XValue - 2048) ^ 2 + (p.YValues(0) - 2048) ^ 2)).ToArray())
+            Assert.NotEmpty(radii)
+            Assert.All(radii, Sub(r) Assert.InRange(r, 990, 1010))
             RS232Agent.Instance.Write(ODList.EncoderType, 2)
             RS232Agent.Instance.Write(ODList.BiSSCD_ErrorCode, &H1A)
             Holds(&H1A, ODList.BiSSCD_ErrorCode)

@@ -1,6 +1,19 @@
 Imports System.Runtime.InteropServices
 
 Public Class LogMessage
+    Implements IActivate
+
+    ''' <summary>
+    ''' Main.SelectForm calls this on every showing: under Mono, Activated does not come again for
+    ''' a page brought back into view.
+    ''' </summary>
+    Public Sub ReActivate() Implements IActivate.ReActivate
+        LogMessage_Activated(Me, Nothing)
+    End Sub
+    Public Sub DeActivate() Implements IActivate.DeActivate
+    End Sub
+    Public Sub Initialize() Implements IActivate.Initialize
+    End Sub
 
     <DllImport("user32.dll", EntryPoint:="HideCaret", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
     Public Shared Function HideCaret(ByVal hWnd As Int32) As Int32

@@ -8,6 +8,7 @@ Imports ComLib
 Imports ComLib.ODList
 
 Public Class Script_IL_Editor
+    Implements IActivate
     Dim path As String = ""
     ''' <summary>
     ''' Per-user work folder; the compiler writes byte.bin and LogMsg.log here, and flashCode.txt
@@ -44,6 +45,8 @@ Public Class Script_IL_Editor
 
     Private Sub IL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         byte_Writer = New ScriptSendData
+        ' The compiler and the scratch files need the work folder, which a new user's profile lacks.
+        Directory.CreateDirectory(folderPath)
 
         AddAProgram()
         ReDim bpList(BPNUMB)
@@ -352,7 +355,17 @@ Public Class Script_IL_Editor
         ToolStripButtonEnabled(Me, tsbSaveToFLASH, blConnectStatus)
     End Sub
 
-    Public Sub Initialize()
+    ''' <summary>
+    ''' Main.SelectForm calls this on every showing: under Mono, Activated does not come again for
+    ''' a page brought back into view.
+    ''' </summary>
+    Public Sub ReActivate() Implements IActivate.ReActivate
+        IL_Deactibe()
+    End Sub
+    Public Sub DeActivate() Implements IActivate.DeActivate
+    End Sub
+
+    Public Sub Initialize() Implements IActivate.Initialize
         TabC_Program.TabPages.Clear()
         AddAProgram()
         tbLogM.Text = ""

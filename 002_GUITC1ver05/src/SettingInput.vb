@@ -29,6 +29,14 @@ Public Class SettingInput
             dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub
+    ''' <summary>
+    ''' Under Mono a check box cell's click raises no CurrentCellDirtyStateChanged, so the invert
+    ''' tick is committed on the click itself.
+    ''' </summary>
+    Private Sub dgvInput_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvInput.CellContentClick
+        If e.ColumnIndex = 2 Then dgvInput.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
     Private Sub dgvInput_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvInput.CellClick
         Dim dgv As DataGridView = DirectCast(sender, DataGridView)
         ' F4 opens the drop-down so one click shows the list.

@@ -33,6 +33,14 @@ Public Class SettingOutput
         End If
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a check box cell's click raises no CurrentCellDirtyStateChanged, so the invert
+    ''' tick is committed on the click itself.
+    ''' </summary>
+    Private Sub dgvOutput_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOutput.CellContentClick
+        If e.ColumnIndex = 3 Then dgvOutput.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
     Private Sub dgvOutput_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOutput.CellClick
         Dim dgv As DataGridView = CType(sender, DataGridView)
         ' open the dropdown of datagridview combo box in a single click

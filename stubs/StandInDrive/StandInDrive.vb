@@ -23,6 +23,7 @@ Public Module StandInDrive
 
     Private Const READ_ As Byte = &H1, WRITE_ As Byte = &H2, READ_OK As Byte = &H4, READ_SEGMENT As Byte = &H5, WRITE_OK As Byte = &H8
     Private Const OD_NOT_EXIST As Byte = &H30, SUB_INDEX_ERROR As Byte = &H50, PERMISSION As Byte = &H70
+    Private Const SIN_PHASE_ERROR As Double = 0.2
 
     Public Sub Main(args As String())
         Dim newer = args.Contains("--newer")
@@ -227,7 +228,10 @@ Public Module StandInDrive
     ''' STW u32; the VM word (pause bit 15, step number) only while the VM runs (STW bit 8); Delay
     ''' u16, the heartbeat periods since the last frame (1: Scope steps its time axis by it); then
     ''' each of the eight slots' source value in the width ModuleHeartBeat's ChTable gives it: a
-    ''' sine, one period per second, shifted by slot.
+    ''' sine, one period per second, shifted by slot; but the encoder's raw sine and cosine (sources
+    ''' 104 and 105, which the sin/cos and resolver calibrations record) are those of one angle, one
+    ''' turn a second, the sine lagging by SIN_PHASE_ERROR radians (the calibration's model: cos =
+    ''' a·cos θ, sin = a·sin(θ - phase)).
     ''' </summary>
     Private Function HeartbeatData() As Byte()
         Dim stw = DriveTasks.StatusWord()
@@ -244,7 +248,9 @@ Public Module StandInDrive
                 Case 1 To 35 : data.AddRange(BitConverter.GetBytes(CSng(wave)))
                 Case 40 To 59 : data.AddRange(BitConverter.GetBytes(CInt(wave * 1000)))
                 Case 68, 69 : data.AddRange(BitConverter.GetBytes(CUInt(Math.Abs(wave) * 1000)))
-                Case 79 To 85, 104, 105 : data.AddRange(BitConverter.GetBytes(CShort(wave * 1000)))
+                Case 79 To 85 : data.AddRange(BitConverter.GetBytes(CShort(wave * 1000)))
+                Case 104 : data.AddRange(BitConverter.GetBytes(CShort(1000 * Math.Sin(2 * Math.PI * t - SIN_PHASE_ERROR))))
+                Case 105 : data.AddRange(BitConverter.GetBytes(CShort(1000 * Math.Cos(2 * Math.PI * t))))
                 Case 95 To 103, 106, 107 : data.AddRange(BitConverter.GetBytes(CUShort(Math.Abs(wave) * 1000)))
             End Select
         Next
