@@ -282,9 +282,9 @@ Public Class SettingPagesTests
     ''' <summary>
     ''' With a sin/cos encoder on the stand-in's linear motor, the interpolation factor typed reaches
     ''' the drive; the calibration records the raw cosine and sine from the heartbeat
-    ''' (the stand-in's sine lags by 0.2 rad: an ellipse with no offset, equal gains and a phase
-    ''' error of 0.2), Calculate writes the fitted compensation to the drive, and the compensated
-    ''' points the chart shows lie on a circle of the signals' amplitude, 1000. Then, with a
+    ''' (the stand-in's ADC counts around 2048, the sine lagging by 0.2 rad: an ellipse with equal
+    ''' gains and a phase error of 0.2), Calculate writes the fitted compensation to the drive, and
+    ''' the compensated points the chart shows lie on a circle of the signals' amplitude. Then, with a
     ''' BiSS-C encoder, the page shows the drive's error flag and Clear Error clears it.
     ''' </summary>
     <Fact>
@@ -313,8 +313,8 @@ Public Class SettingPagesTests
             WaitUntil(Function() CDbl(Drive(ODList.resolverGainCompensation)) <> 0)
             Assert.InRange(CDbl(Drive(ODList.resolverGainCompensation)), 0.95, 1.05)
             Assert.InRange(CDbl(Drive(ODList.resolverPhaseCompensation)), 0.15, 0.25)
-            Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), -20, 20)
-            Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), -20, 20)
+            Assert.InRange(CDbl(Drive(ODList.resolverCosineOffsetCompensation)), 2028, 2068)
+            Assert.InRange(CDbl(Drive(ODList.resolverSineOffsetCompensation)), 2028, 2068)
             Dim radii = Run(Function() feedback.ChartSinCos.Series(1).Points.Select(Function(p) Math.Sqrt((p.XValue - 2048) ^ 2 + (p.YValues(0) - 2048) ^ 2)).ToArray())
             Assert.NotEmpty(radii)
             Assert.All(radii, Sub(r) Assert.InRange(r, 990, 1010))

@@ -231,7 +231,7 @@ Public Module StandInDrive
     ''' sine, one period per second, shifted by slot; but the encoder's raw sine and cosine (sources
     ''' 104 and 105, which the sin/cos and resolver calibrations record) are those of one angle, one
     ''' turn a second, the sine lagging by SIN_PHASE_ERROR radians (the calibration's model: cos =
-    ''' a·cos θ, sin = a·sin(θ - phase)).
+    ''' O1 + a·cos θ, sin = O2 + a·sin(θ - phase)).
     ''' </summary>
     Private Function HeartbeatData() As Byte()
         Dim stw = DriveTasks.StatusWord()
@@ -239,6 +239,8 @@ Public Module StandInDrive
         If (stw And (1UI << 8)) <> 0 Then data.AddRange(BitConverter.GetBytes(DriveTasks.VmWord()))
         data.AddRange(BitConverter.GetBytes(1US))
         Dim t = (DateTime.Now - started).TotalSeconds
+        ' A sin/cos encoder's (EncoderType 1) raw signals are ADC counts around 2048; a resolver's centre on 0.
+        Dim adc = If(Value(ODList.EncoderType) = 1, 2048, 0)
         For i = 0 To 7
             Dim src = CInt(Value(ODList.HbChsIndex + i))
             Dim wave = Math.Sin(2 * Math.PI * t + i)
@@ -249,8 +251,8 @@ Public Module StandInDrive
                 Case 40 To 59 : data.AddRange(BitConverter.GetBytes(CInt(wave * 1000)))
                 Case 68, 69 : data.AddRange(BitConverter.GetBytes(CUInt(Math.Abs(wave) * 1000)))
                 Case 79 To 85 : data.AddRange(BitConverter.GetBytes(CShort(wave * 1000)))
-                Case 104 : data.AddRange(BitConverter.GetBytes(CShort(1000 * Math.Sin(2 * Math.PI * t - SIN_PHASE_ERROR))))
-                Case 105 : data.AddRange(BitConverter.GetBytes(CShort(1000 * Math.Cos(2 * Math.PI * t))))
+                Case 104 : data.AddRange(BitConverter.GetBytes(CShort(adc + 1000 * Math.Sin(2 * Math.PI * t - SIN_PHASE_ERROR))))
+                Case 105 : data.AddRange(BitConverter.GetBytes(CShort(adc + 1000 * Math.Cos(2 * Math.PI * t))))
                 Case 95 To 103, 106, 107 : data.AddRange(BitConverter.GetBytes(CUShort(Math.Abs(wave) * 1000)))
             End Select
         Next
