@@ -111,7 +111,8 @@ Public Class IOSettingTests
 
     ''' <summary>
     ''' One row a pin from the drive's pin counts; one click on an invert tick and a function pick
-    ''' write the invert mask and the pin's function index; the input status lights the pins it sets.
+    ''' write the invert mask and the pin's function index, another row's list opened and left writes
+    ''' nothing; the input status lights the pins it sets.
     ''' </summary>
     <Fact>
     Public Sub DigitalInputsWriteInvertMaskAndFunctionAndLightFromStatus()
@@ -123,6 +124,14 @@ Public Class IOSettingTests
         Assert.True(WaitUntil(Function() CUInt(Drive(ODList.DIINVERT)) = 2UI), "invert")
         Edit(form.dgvInput, 3, 3, "Input function 2")
         Assert.True(WaitUntil(Function() CInt(Drive(ODList.DIPIN_3146497 + 3)) = 2), "function")
+        ' Din-B0's list opened and left without a pick writes nothing.
+        Dim ownFunction = CInt(Drive(ODList.DIPIN_3146497 + 4))
+        Run(Sub()
+                form.dgvInput.CurrentCell = form.dgvInput.Rows(4).Cells(3)
+                form.dgvInput.BeginEdit(False)
+                form.dgvInput.CurrentCell = form.dgvInput.Rows(5).Cells(3)
+            End Sub)
+        Assert.Equal(ownFunction, CInt(Drive(ODList.DIPIN_3146497 + 4)))
         Assert.True(WaitUntil(Function() Run(Function() form.dgvInput.Rows(1).Cells("Light").Style.ForeColor = Color.Lime)), "light")
         Assert.Equal(Color.Red, Run(Function() form.dgvInput.Rows(0).Cells("Light").Style.ForeColor))
     End Sub

@@ -30,7 +30,7 @@ Partial Public Class Scope_Chart
     ' Storage of Ymax/Ymin while Ymax/Ymin are modified.
     '==============================================================
 
-    Private Sub Scope_Chart_Sub_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub Scope_Chart_Sub_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint, pnlNormal.Paint, pnlPlotXY.Paint
         ' Find Ymax and Ymin as target Ymax and Ymin when autoscale is on.
         Dim fullScaleRatio As Single
 
@@ -207,6 +207,8 @@ Partial Public Class Scope_Chart
                 Dim bufGraphic As BufferedGraphics
                 bufGraphic = Me.currentContext.Allocate(outputPanel.CreateGraphics, _
                                                 outputPanel.ClientRectangle)
+                ' Mono's new buffer starts transparent, so it is cleared before drawing.
+                bufGraphic.Graphics.Clear(outputPanel.BackColor)
                 drawGraphics(bufGraphic.Graphics)
 
                 bufGraphic.Render()

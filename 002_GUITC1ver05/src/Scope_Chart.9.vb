@@ -346,6 +346,7 @@ Partial Public Class Scope_Chart
             ' If allocation fails, the error is only logged and ScrollBuffer keeps its previous
             ' buffer.
             ScrollBuffer = currentContext.Allocate(pnlNormal.CreateGraphics, pnlNormal.ClientRectangle)
+            ScrollBuffer.Graphics.Clear(pnlNormal.BackColor)
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
         End Try

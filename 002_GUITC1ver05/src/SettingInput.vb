@@ -66,7 +66,11 @@ Public Class SettingInput
 
             For row As Integer = 0 To dgvInput.RowCount - 1
                 With dgvInput.Rows(row).Cells
-                    .Item(3) = New DataGridViewComboBoxCell With {.DataSource = DInNames}
+                    ' Each row's list holds its own copy of the names: Mono's bound cells share one
+                    ' selection, so a list opened and left would show and write another row's pick.
+                    Dim DinFuncCmbx As New DataGridViewComboBoxCell
+                    DinFuncCmbx.Items.AddRange(DInNames)
+                    .Item(3) = DinFuncCmbx
                 End With
             Next
             Me.ResumeLayout()

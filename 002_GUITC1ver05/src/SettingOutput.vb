@@ -99,9 +99,10 @@ Public Class SettingOutput
             For row As Integer = 0 To dgvOutput.RowCount - 1
                 With dgvOutput.Rows(row).Cells
                     Dim DoutFuncCmbx As New DataGridViewComboBoxCell
-                    DoutFuncCmbx.DataSource = DOutNames
-                    ' Each row gets its own combo cell bound to the current name table, because
-                    ' the column itself has no data source.
+                    DoutFuncCmbx.Items.AddRange(DOutNames)
+                    ' Each row gets its own combo cell filled from the current name table, because
+                    ' the column itself has no data source (a bound cell would share one selection
+                    ' with every other row under Mono).
                     .Item(4) = DoutFuncCmbx
                 End With
             Next
