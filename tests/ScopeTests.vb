@@ -481,6 +481,9 @@ Public Class ScopeTests
             Assert.True(WaitUntil(Function() Drive(ODList.MotorMode) = ModuleMotorControl.ModeOfOperation.ProfilePosition), "mode")
             Run(Sub() scope.btnPP_AbsMoveToPosB.PerformClick())
             Assert.True(WaitUntil(Function() Drive(ODList.pp_target) = Fix(2 * ModuleUnit.UnitToCnt_P)), "to B")
+            ' The move's control words (bits 0-3 set) come after its target, and one sent after Motor OFF
+            ' switches the drive on again; a user sees the move start first.
+            Assert.True(WaitUntil(Function() Quiet() AndAlso Quiet()), "moved")
             Run(Sub() scope.btnMotorON.PerformClick())
             Assert.True(WaitUntil(Function() Run(Function() scope.tslMSVal.Text) = "Not Ready To Switch On"), "motor off in PP")
         Finally

@@ -111,6 +111,12 @@ Public Class Main
         End If
 
         If name <> currentForm Then PageActivate(False)
+        ' Mono raises the page's Activated inside Show and Activate as well; PageActivate(True) is its one load.
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim key As Reflection.FieldInfo = If(GetType(Form).GetField("ActivatedEvent", flags), GetType(Form).GetField("EVENT_ACTIVATED", flags))
+        Dim events As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", flags).GetValue(frm, Nothing), ComponentModel.EventHandlerList)
+        Dim activated As EventHandler = CType(events(key.GetValue(Nothing)), EventHandler)
+        RemoveHandler frm.Activated, activated
         If frm.MdiParent Is Nothing Then
             frm.MdiParent = Me
             frm.FormBorderStyle = FormBorderStyle.None
@@ -123,6 +129,7 @@ Public Class Main
         ' BringToFront as well: Mono leaves the z-order alone on Activate while Main is hidden.
         frm.BringToFront()
         frm.Activate()
+        AddHandler frm.Activated, activated
         frm.PerformLayout()
         currentForm = name
         PageActivate(True)
