@@ -588,7 +588,7 @@ Public Enum ODList As UInteger
     EnDAT_StatusReg = &H31E701
     ENSIS_OptionReg = &H31EC01
     ENSIS_ENID = &H31EC02
-    ENSIS_ErrorFlagMask = &H31EC02
+    ENSIS_ErrorFlagMask = &H31EC03
     ENSIS_ErrorFlagLatched = &H31ED01
     ENSIS_ReceivedENID = &H31ED02
     SupportedEncoderLen = &H31D800
