@@ -1003,6 +1003,8 @@ Partial Public Class ODTable
             .EntrySize = subindex
             ReDim .DataType(subindex)
             ReDim .R_W(subindex)
+            .DataType(0) = DType.Datatype_u16
+            .R_W(0) = R_WType.RO
             For j As Integer = 1 To subindex Step 1
                 .DataType(j) = DType.Datatype_u16
                 .R_W(j) = R_WType.RW
