@@ -579,6 +579,10 @@ Partial Public Class ODTable
     Index_LUT(idx).R_W(1) = R_WType.RW
     Index_LUT(idx).DataType(2) = DType.Datatype_u16
     Index_LUT(idx).R_W(2) = R_WType.RO
+    For i = 3 To subIdx
+      Index_LUT(idx).DataType(i) = DType.Datatype_u16
+      Index_LUT(idx).R_W(i) = R_WType.RO
+    Next
     '31E6 EnDAT_Encoder_Parameters
     idx = 12774 : subIdx = 4
     Index_LUT(idx).Name = "EnDAT_Encoder_Parameters"
