@@ -1196,7 +1196,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(odIndex).DataType(maxSub)
         ReDim Index_LUT(odIndex).R_W(maxSub)
         Index_LUT(odIndex).DataType(0) = DType.Datatype_u16
-        Index_LUT(odIndex).R_W(0) = R_WType.RW
+        Index_LUT(odIndex).R_W(0) = R_WType.RO
         Index_LUT(odIndex).DataType(1) = DType.Datatype_i32
         Index_LUT(odIndex).R_W(1) = R_WType.RW
         Index_LUT(odIndex).DataType(2) = DType.Datatype_i32
