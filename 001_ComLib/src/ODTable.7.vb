@@ -624,7 +624,7 @@ Partial Public Class ODTable
         Index = &H60FE
         EntrySize = 0
         Index_LUT(Index).Name = "General Digital Output"
-        Index_LUT(Index).ObjectCode = OBType.ARRAY
+        Index_LUT(Index).ObjectCode = OBType.VAR
         Index_LUT(Index).EntrySize = EntrySize
         ReDim Index_LUT(Index).DataType(EntrySize)
         ReDim Index_LUT(Index).R_W(EntrySize)
