@@ -168,7 +168,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RW
+        Index_LUT(_index).R_W(0) = R_WType.RO
 
         Index_LUT(_index).DataType(1) = DType.Datatype_u32
         Index_LUT(_index).R_W(1) = R_WType.RW
