@@ -261,7 +261,9 @@ Public Class RS232Agent
                 End If
             End If
 
+            If packetSendingTimer IsNot Nothing Then packetSendingTimer.Dispose()
             packetSendingTimer = New Threading.Timer(New Threading.TimerCallback(AddressOf ResendPacketCheck), Nothing, 10, RESEND_PERIOD)
+            If serialErrorChecker IsNot Nothing Then serialErrorChecker.Dispose()
             serialErrorChecker = New Threading.Timer(New Threading.TimerCallback(AddressOf serialErrorCheck), Nothing, 200, 1000)
 
             If decodeThread Is Nothing Then
