@@ -459,14 +459,14 @@ L_Replied_boot:
             ''' ====特殊狀態==== Compatiable between TC1 and WILL1
             Dim CmpDeviceName As String = CntDeviceName
             ' TC1 and Will1 names count as the same family. For example, device "TC1-A" against
-            ' file "Will1-A" is compared as "Will1-A". Names shorter than 3 or 5 characters make
-            ' Substring throw, which ends the update through the outer handler.
-            If (CmpDeviceName.Substring(0, 3) = "TC1") AndAlso (FileDeviceName.Substring(0, 5) = "Will1") Then     'CntDeviceName = TC1開頭: TC1系列; FileDevicName = Will1
+            ' file "Will1-A" is compared as "Will1-A". Names shorter than the prefix do not match
+            ' it.
+            If CmpDeviceName.StartsWith("TC1", StringComparison.Ordinal) AndAlso FileDeviceName.StartsWith("Will1", StringComparison.Ordinal) Then     'CntDeviceName = TC1開頭: TC1系列; FileDevicName = Will1
                 CmpDeviceName = "Will1" + CmpDeviceName.Remove(0, 3)    '將TC1移除後, 再串接Will1, 藉以完成比對
             End If
             ' This can't undo the swap above, because the file name can't start with both "TC1"
             ' and "Will1".
-            If (CmpDeviceName.Substring(0, 5) = "Will1") AndAlso (FileDeviceName.Substring(0, 3) = "TC1") Then     '狀況同上
+            If CmpDeviceName.StartsWith("Will1", StringComparison.Ordinal) AndAlso FileDeviceName.StartsWith("TC1", StringComparison.Ordinal) Then     '狀況同上
                 CmpDeviceName = "TC1" + CmpDeviceName.Remove(0, 5)
             End If
             ''' ====特殊狀態==== 一般狀態
@@ -505,10 +505,10 @@ L_Replied_boot:
                     worker.ReportProgress(0, ".")
                     ' This maps 0 to 59 seconds onto a Progress of 20 to 49. For example, 30
                     ' seconds gives 35.
-                    Progress = 20 + (ST.Elapsed.Seconds / 2)
+                    Progress = 20 + (Math.Floor(ST.Elapsed.TotalSeconds) / 2)
                 End If
 
-                If ST.Elapsed.Seconds >= 60 Then
+                If ST.Elapsed.TotalSeconds >= 60 Then
                     Throw New Exception("Erase operation timed out")
                 End If
             End While
