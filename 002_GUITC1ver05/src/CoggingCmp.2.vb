@@ -38,7 +38,7 @@ Partial Public Class CoggingCmp
         ModuleCrossThreads.chartSeriesEnable(ChartCogging, 0, True)
 
         ModuleCrossThreads.CheckBoxChecked(chkResult, False)
-        ModuleCrossThreads.chartSeriesEnable(ChartCogging, 2, True)
+        ModuleCrossThreads.chartSeriesEnable(ChartCogging, 2, False)
 
         ' Measurement, result and both DFT series are cleared. The compensation series is kept.
         ModuleCrossThreads.chartSeriesClear(ChartCogging, 0)
@@ -344,9 +344,9 @@ Partial Public Class CoggingCmp
         Dim costingTime As Single = 0
 
         ' The test time for a triangular profile is sqrt(4d/a). Otherwise the profile is
-        ' trapezoidal, with time d/v + v/a. Example: d=1000, v=100, a=50 gives sqrt(80)*50 ≈ 447 >
+        ' trapezoidal, with time d/v + v/a. Example: d=1000, v=100, a=50 gives sqrt(80)*50/2 ≈ 224 >
         ' 100, so (10000 + 50000) / 5000 = 12 s.
-        If Math.Sqrt(4 * distance / acceleration) * acceleration <= velocity Then
+        If Math.Sqrt(4 * distance / acceleration) * acceleration / 2 <= velocity Then
             costingTime = CSng(Math.Sqrt(4 * distance / acceleration))
         Else
             costingTime = CSng((velocity * velocity + acceleration * distance) / (acceleration * velocity))
@@ -438,7 +438,7 @@ Partial Public Class CoggingCmp
             Dim maxValue As Double = Math.Abs(ChartCogging.Series(0).Points.FindMaxByValue().YValues(0))
             Dim minValue As Double = Math.Abs(ChartCogging.Series(0).Points.FindMinByValue().YValues(0))
             Dim range As Integer = CInt(Math.Ceiling(Math.Max(maxValue, minValue) * 10))
-            changeChartRange(ChartCogging, CSng(Math.Round(range * 0.1, 2)), 1)
+            changeChartRange(ChartCogging, CSng(Math.Round(range * 0.1, 2)), 0)
         End If
     End Sub
 
@@ -469,7 +469,7 @@ Partial Public Class CoggingCmp
                 End If
             ElseIf seriesIndex = 0 Then
                 Dim absMax As Single = Math.Abs(max)
-                If ChartCogging.Series(1).Points.Count = 0 OrElse absMax > ChartCogging.Series(1).Points.FindMaxByValue().YValues(0) OrElse -absMax < ChartCogging.Series(0).Points.FindMinByValue().YValues(0) Then
+                If ChartCogging.Series(1).Points.Count = 0 OrElse absMax > ChartCogging.Series(1).Points.FindMaxByValue().YValues(0) OrElse -absMax < ChartCogging.Series(1).Points.FindMinByValue().YValues(0) Then
                     Dim rangeValue As Single = absMax
                     ChartCogging.ChartAreas(0).AxisY.Maximum = CDbl(rangeValue.ToString())
                     ChartCogging.ChartAreas(0).AxisY.Minimum = -CDbl(rangeValue.ToString())
