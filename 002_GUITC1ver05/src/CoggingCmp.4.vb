@@ -47,6 +47,11 @@ Partial Public Class CoggingCmp
                                       CoggingPointsArr(i).clear()
                                   Next
 
+                                  If Not IsNumeric(txtMoveLength.Text) OrElse Not IsNumeric(txtAcceleration.Text) OrElse Not IsNumeric(txtMoveVelocity.Text) Then
+                                      ShowWarning(Me, "Move length, acceleration and velocity must be numbers.", True, "Warning")
+                                      disableTextboxes(False)
+                                      Exit Function
+                                  End If
                                   moveCnt = Round(CDbl(txtMoveLength.Text) * UnitToCnt_P)
                                   Debug.WriteLine("movement = " & moveCnt)
                                   ' Acceleration is truncated while position and velocity are
@@ -86,10 +91,10 @@ Partial Public Class CoggingCmp
                                   Dim waitResult As Boolean = motorOnEvent.WaitOne(3000)
                                   If waitResult = True Then
                                       Threading.Thread.Sleep(400)
-                                      RunPos(CInt(Round(moveCnt)), True)
-                                      ' Progress is measured from this position, read after the
+                                      ' Progress is measured from this position, read before the
                                       ' move command.
                                       startPos = Await GetValueAsync(ODList.PositionActualValue)
+                                      RunPos(CInt(Round(moveCnt)), True)
                                       currentPos = startPos
                                       targetPos = CInt(txtMoveLength.Text)
                                       timerMax = -1
@@ -154,9 +159,11 @@ Partial Public Class CoggingCmp
                 aveDip = Abs(Me.ChartCogging.Series(0).Points.FindMinByValue().YValues(0))
                 errorCount = Round(Math.Ceiling(Math.Max(avePeak, aveDip) * 10))
 
-                changeChartRange(Me.ChartCogging, Round(errorCount * 0.1, 2), 1)
+                changeChartRange(Me.ChartCogging, Round(errorCount * 0.1, 2), 0)
             End If
-            timeCount += Timer1.Interval
+            If timeCount <> -1 Then
+                timeCount += Timer1.Interval
+            End If
             timerDone = True
         End If
     End Sub
