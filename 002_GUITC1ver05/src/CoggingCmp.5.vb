@@ -72,9 +72,11 @@ Partial Public Class CoggingCmp
                 ' Symmetric range rounded up to the next 0.1, for example a largest magnitude of
                 ' 0.234 gives 3, so the axis spans 0.3.
                 Dim range As Integer = CInt(Math.Ceiling(Math.Max(maxValue, minValue) * 10))
-                changeChartRange(ChartCogging, CSng(Math.Round(range * 0.1, 2)), 1)
+                changeChartRange(ChartCogging, CSng(Math.Round(range * 0.1, 2)), 0)
             End If
-            timeCount += Timer1.Interval
+            If timeCount <> -1 Then
+                timeCount += Timer1.Interval
+            End If
             timerDone = True
         End If
     End Sub
@@ -95,7 +97,7 @@ Partial Public Class CoggingCmp
             lastAcceleration = CSng(Await taskAcceleration)
             lastDeceleration = CSng(Await taskDeceleration)
         Else
-            agent.Write(ODList.ModesOfOperationDisplay, lastMotorMode)
+            agent.Write(ODList.ModesOfOperation, lastMotorMode)
             agent.Write(ODList.TargetPosition, lastTargetPos)
             ' A zero value is not written, so the drive keeps its present setting.
             If lastVelocity <> 0 Then
