@@ -187,7 +187,7 @@ Public Class Communication
     End Sub
 
     Private Sub btnPreviewLoadFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPreviewLoadFile.Click
-        Dim opf As New OpenFileDialog()
+        Using opf As New OpenFileDialog()
         opf.Filter = "cfg files (*.cfg)|*.cfg"
         opf.RestoreDirectory = True
         If opf.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -205,6 +205,7 @@ Public Class Communication
             ShowProgress(Me, "Loading From File")
             ModuleFileIO.LoadFromFile(opf.FileName)
         End If
+        End Using
     End Sub
 
     Private Sub IOProgressHandler(ByVal progress As Integer, ByVal op As ModuleFileIO.IOOperation)
