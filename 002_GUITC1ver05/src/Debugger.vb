@@ -228,6 +228,10 @@ Public Class Debugger
 
             End If
         Else
+            If Me.InvokeRequired Then
+                Me.Invoke(New Action(Of String)(AddressOf getString), str)
+                Return
+            End If
             If AppendChecker(str) Then
                 tempStr &= TimeOfDay & "    " & str & vbCrLf
             End If
