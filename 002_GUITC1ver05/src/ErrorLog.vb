@@ -8,6 +8,7 @@ Public Class ErrorLog
 
     Private errIndex As Integer = 0
     Private errCount As Integer = 0
+    Private refreshing As Integer = 0
     Dim agent As RS232Agent = RS232Agent.Instance  'Single Instance 
     '以程式更新UI前掉
     Private WithEvents readTimer As New Timers.Timer With {.Enabled = True, .Interval = 1000}
@@ -67,6 +68,7 @@ Public Class ErrorLog
     End Sub
 
     Private Async Sub refreshContent()
+        If Interlocked.CompareExchange(refreshing, 1, 0) <> 0 Then Exit Sub
         Try
 
             '更新Error Fault Raise & Record
@@ -75,8 +77,6 @@ Public Class ErrorLog
             ' The grid is rebuilt only when the index or count has changed, so unchanged ticks
             ' skip the full reread.
             If uiErrIndex <> errIndex OrElse uiErrCount <> errCount Then
-                errIndex = uiErrIndex
-                errCount = uiErrCount
                 ' Elapsed runs on a pool thread, so grid changes go through ModuleCrossThreads.
                 ModuleCrossThreads.DataGridViewClear(dgvError)
 
@@ -90,12 +90,16 @@ Public Class ErrorLog
                     Dim errDate = DriverStartTime.AddMilliseconds(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_LSW + isErrOccuredIndex))).AddDays(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_MSW + isErrOccuredIndex))).ToString("yyyy/MM/dd/HH:mm:ss")
                     ModuleCrossThreads.DataGridViewAdd(dgvError, errDate, "0x" + Hex(CInt(errCode)), ModuleErrorHandler.GetErrorName(errCode), ModuleErrorHandler.GetErrorDescription(errCode), ModuleErrorHandler.GetErrorAction(errCode))
                 Next
+                errIndex = uiErrIndex
+                errCount = uiErrCount
 
             End If
 
         Catch ex As Exception
             ' Errors are caught here because an Async Sub cannot pass them to its caller.
             DBG("ErrorLog : " & ex.Message, True)
+        Finally
+            Interlocked.Exchange(refreshing, 0)
         End Try
 
     End Sub
