@@ -45,16 +45,22 @@ Module ModuleAutoTune
         agent.Write(ODList.LoopLevelMode, GainPara.LoopLevel)
         Dim ptSts As PT_Sts_List
 Loop1:
-        ' Only exits once the drive reports Run.
+        ' Exits once the drive reports Run, or when cancelled.
         ptSts = Await GetValueAsync(ODList.PT_Sts)
         If ptSts <> PT_Sts_List.Run Then
+            If fsmEvent.WaitOne(500) Then
+                RaiseEvent AutoTuneStatus(New AutoTuneSts With {.Progress = 0, .FSM = FSMList.Cancelled,
+                                                                .ErrorCode = ErrList.ATEC_None})
+                agent.Write(ODList.ModeOfOperation, preMotorMode)
+                agent.SetLimitPKT(0)
+                Exit Sub
+            End If
             GoTo Loop1
         End If
         RaiseEvent AutoTuneStatus(New AutoTuneSts With {.Progress = 0, .FSM = FSMList.WaitingForParameterSetup,
                                                         .ErrorCode = ErrList.ATEC_None})
-        ' Not awaited. For Position tuning it returns at its read of LoopErrorPeriod, before the
-        ' remaining writes are made.
-        writeParams(GainPara)
+        ' Awaited, so every write is made before tuning starts.
+        Await writeParams(GainPara)
         agent.Write(ODList.AutoTuneFSM, FSMList.Running)
         Dim tunests As New AutoTuneSts
 Loop2:
@@ -85,7 +91,7 @@ Loop2:
         agent.Write(ODList.ModeOfOperation, preMotorMode)
         agent.SetLimitPKT(0)
     End Sub
-    Private Async Sub writeParams(ByVal input As GainPara)
+    Private Async Function writeParams(ByVal input As GainPara) As Task
         agent.Write(ODList.RigidityScale, input.GainHardness)
         ' A zero leaves the drive's current setting unchanged.
         If input.SetPoint <> 0 Then
@@ -114,6 +120,6 @@ Loop2:
         ' Cleared so the first polls do not read values left from an earlier run.
         agent.Write(ODList.AutoTuneError, 0)
         agent.Write(ODList.AutoTunePrg, 0)
-    End Sub
+    End Function
 
 End Module
