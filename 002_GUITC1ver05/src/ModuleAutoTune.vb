@@ -94,6 +94,7 @@ Module ModuleAutoTune
     Public Sub StartAutoTuneTask(ByVal params As AutoTuneParam)
         ' startAutoTune is an Async Sub, so this task ends at its first Await. Results reach
         ' callers only through AutoTuneStatus.
+        fsmEvent.Reset()
         Task.Factory.StartNew(Sub() startAutoTune(params))
     End Sub
 
@@ -125,6 +126,12 @@ Module ModuleAutoTune
         Dim PT_sts As PT_Sts_List
         Do
             PT_sts = Await GetValueAsync(ObjDictionary.PT_Status)
+            If PT_sts <> PT_Sts_List.Run AndAlso fsmEvent.WaitOne(500) Then
+                RaiseEvent AutoTuneStatus(New AutoTuneSts With {.Progress = 0, .FSM = FSMList.Cancelled, .ErrorCode = ErrList.ATEC_None})
+                agent.Write(ObjDictionary.MotorModeOfOper, preMotorMode, False)
+                agent.SetLimitPKT(0)
+                Exit Sub
+            End If
         Loop Until PT_sts = PT_Sts_List.Run
         '' 3. Report to the system Status Change Handler: waiting for Parameter Setup.
         '' Pass to the Task Manager that the system is currently waiting for
@@ -135,7 +142,7 @@ Module ModuleAutoTune
         '' start to execute, or wait for the test execution to reach some point, and, optionally
         '' update the parameters accordingly
         '' 4.1 Write the parameters depends on the setting of the params
-        writeParams(params)
+        Await writeParams(params)
 
         '' 4.2 When everything has been set, Enter the run mode for the TuneFSM
         agent.Write(ObjDictionary.At_FSM, FSMList.Running, False)
@@ -177,7 +184,7 @@ Module ModuleAutoTune
         agent.SetLimitPKT(0)
     End Sub
 
-    Private Async Sub writeParams(ByVal p As AutoTuneParam)
+    Private Async Function writeParams(ByVal p As AutoTuneParam) As Task
         agent.Write(ObjDictionary.At_GainHardness, p.GainHardness, False)
 
         ' A zero field is skipped, so the drive keeps whatever value it already holds.
@@ -208,7 +215,7 @@ Module ModuleAutoTune
 
         agent.Write(ObjDictionary.At_ErrCode, 0, False)
         agent.Write(ObjDictionary.At_Progress, 0, False)
-    End Sub
+    End Function
 
 #End Region
 
