@@ -136,12 +136,12 @@ Module ModuleBigData
         ' For example, 300 values on 3 channels give 100 each.
         ReDim bigData.Data(channelCount - 1)
         For i = 0 To channelCount - 1
-            ReDim singleArray((txCount / channelCount) - 1)
+            ReDim singleArray((txCount \ channelCount) - 1)
             bigData.Data(i) = singleArray
         Next
         Dim outByteArray As Byte()
         outByteArray = byteTmp.ToArray
-        While (byteCnt < sampleByted) AndAlso (grabing = True)
+        While (byteCnt + channelCount * 4 <= sampleByted) AndAlso (grabing = True)
             For i = 0 To channelCount - 1
                 bigData.Data(i)(sampleCnt) = BitConverter.ToSingle(outByteArray, byteCnt)
                 byteCnt += 4
@@ -163,9 +163,9 @@ Module ModuleBigData
         Start_Flag = True
         RaiseEvent BigDataProgress(0)
         Dim tempByte As New List(Of Byte)
-        ' The upper bound is inclusive, so 640 bytes gives 11 reads (i = 0..10). Indices of 128
+        ' The count is rounded up to whole blocks, so 640 bytes gives 10 reads (i = 0..9). Indices of 128
         ' and above wrap onto the same 0x233201 base.
-        For i As Double = 0 To (txCount / 64)
+        For i As Double = 0 To Math.Ceiling(txCount / 64) - 1
             If (i < 128) Then
                 tempByte.AddRange(Await ModuleDataReader.GetValueAsync(&H233201 + i))
             Else
@@ -188,7 +188,7 @@ Module ModuleBigData
         RaiseEvent BigDataProgress(0)
         Dim tempByte As New List(Of Byte)
         ' 640 bytes gives 10 reads. Blocks at index 256 and above are not read.
-        For i As Double = 0 To (txCount / 64 - 1)
+        For i As Double = 0 To Math.Ceiling(txCount / 64) - 1
             If (i < 128) Then
                 tempByte.AddRange(Await ModuleDataReader.GetValueAsync(&H233301 + i))
                 RaiseEvent BigDataProgress(Math.Floor(((i) + 1) / Math.Ceiling((txCount) / 64) * 100))
@@ -223,7 +223,7 @@ Module ModuleBigData
         Start_Flag = True
         RaiseEvent BigDataProgress(0)
         Dim tempByte As New List(Of Byte)
-        For i As Double = 0 To (txCount / 64 - 1)
+        For i As Double = 0 To Math.Ceiling(txCount / 64) - 1
             If (i < 128) Then
                 tempByte.AddRange(Await ModuleDataReader.GetValueAsync(&H233301 + i))
                 RaiseEvent BigDataProgress(Math.Floor(((i) + 1) / Math.Ceiling((txCount) / 64) * 100))
