@@ -31,6 +31,7 @@ Module ModuleBigData
     Public Event ILByteData(ByVal IL_Byte() As Byte)
 
     Private grabing As Boolean = False
+    Private AskLock As New Object
     Public Sub StartGrabBigData(ByVal Param As BigDataParam)
         Task.Factory.StartNew(Async Function()
                                   Interlocked.Exchange(grabing, True)
@@ -148,16 +149,19 @@ Module ModuleBigData
 
     Public Sub Start_AskEMTable(ByVal Param As BigDataParam)
         ' A call made while a table or code read is running is ignored.
-        If Start_Flag Then Return
+        SyncLock AskLock
+            If Start_Flag Then Return
+            Start_Flag = True
+        End SyncLock
         Task.Factory.StartNew(Async Function()
                                   Dim DataCnt As Integer = Param.DataCnt
                                   Dim n As Integer = DataCnt
-                                  Start_Flag = True
                                   RaiseEvent BigDataProgress(0)
                                   Dim mem As New List(Of Byte)
                                   ' Block indexes repeat after 127, so block 130 reads &H233203
                                   ' again.
-                                  For i = 0 To n / 64
+                                  Try
+                                  For i = 0 To Math.Ceiling(n / 64) - 1
                                       If i < 128 Then
                                           mem.AddRange(Await ModuleDataReader.GetValueAsync(&H233201 + i))
                                           RaiseEvent BigDataProgress(Math.Floor((i + 1) / Math.Ceiling(n / 64) * 100))
@@ -171,6 +175,11 @@ Module ModuleBigData
                                           Exit Function
                                       End If
                                   Next
+                                  Catch ex As Exception
+                                      DBG(ex.Message, True)
+                                      Start_Flag = False
+                                      Exit Function
+                                  End Try
                                   Dim Arr = mem.ToArray
                                   RaiseEvent EMTableData(Arr)
                                   Start_Flag = False
@@ -178,16 +187,19 @@ Module ModuleBigData
     End Sub
 
     Public Sub Start_AskVMCode(ByVal Param As BigDataParam)
-        If Start_Flag Then Return
+        SyncLock AskLock
+            If Start_Flag Then Return
+            Start_Flag = True
+        End SyncLock
         Task.Factory.StartNew(Async Function()
                                   Dim DataCnt As Integer = Param.DataCnt
                                   Dim n As Integer = DataCnt
-                                  Start_Flag = True
                                   RaiseEvent BigDataProgress(0)
                                   Dim mem As New List(Of Byte)
                                   ' Blocks 0 to 127 come from &H233301 onward and blocks 128 to
                                   ' 255 from &H233401 onward. Blocks past 255 add nothing.
-                                  For i = 0 To n / 64 - 1
+                                  Try
+                                  For i = 0 To Math.Ceiling(n / 64) - 1
                                       If i < 128 Then
                                           mem.AddRange(Await ModuleDataReader.GetValueAsync(&H233301 + i))
                                           RaiseEvent BigDataProgress(Math.Floor((i + 1) / Math.Ceiling(n / 64) * 100))
@@ -200,6 +212,11 @@ Module ModuleBigData
                                           Exit Function
                                       End If
                                   Next
+                                  Catch ex As Exception
+                                      DBG(ex.Message, True)
+                                      Start_Flag = False
+                                      Exit Function
+                                  End Try
                                   Dim Arr = mem.ToArray
                                   For i = 0 To Arr.Length - 1
                                       If (Arr(i) < 0) Then
@@ -219,16 +236,19 @@ Module ModuleBigData
     End Sub
 
     Public Sub Start_AskILCode(ByVal Param As BigDataParam)
-        If Start_Flag Then Return
+        SyncLock AskLock
+            If Start_Flag Then Return
+            Start_Flag = True
+        End SyncLock
         Task.Factory.StartNew(Async Function()
                                   Dim DataCnt As Integer = Param.DataCnt
                                   Dim n As Integer = DataCnt
-                                  Start_Flag = True
                                   RaiseEvent BigDataProgress(0)
                                   Dim mem As New List(Of Byte)
                                   ' This reads the same block indexes as Start_AskVMCode; only the
                                   ' raised event differs.
-                                  For i = 0 To n / 64 - 1
+                                  Try
+                                  For i = 0 To Math.Ceiling(n / 64) - 1
                                       If i < 128 Then
                                           mem.AddRange(Await ModuleDataReader.GetValueAsync(&H233301 + i))
                                           RaiseEvent BigDataProgress(Math.Floor((i + 1) / Math.Ceiling(n / 64) * 100))
@@ -240,6 +260,11 @@ Module ModuleBigData
                                           Exit Function
                                       End If
                                   Next
+                                  Catch ex As Exception
+                                      DBG(ex.Message, True)
+                                      Start_Flag = False
+                                      Exit Function
+                                  End Try
                                   Dim Arr() As Byte = mem.ToArray
                                   RaiseEvent ILByteData(Arr)
                                   Start_Flag = False
