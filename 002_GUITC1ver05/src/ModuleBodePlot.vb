@@ -15,6 +15,7 @@ Module ModuleBodePlot
                                       End Sub)
     End Sub
     Private Async Sub startBodePlot(ByVal p As BodePlotParam)
+        fsmEvent.Reset()
         agent.SetLimitPKT(1)
         ' The mode saved here is written back at the end on every exit path: done, fault or
         ' cancel.
@@ -23,10 +24,17 @@ Module ModuleBodePlot
         RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 000, .FSM = FSMList.WaitingForChooseLoop, .ErrorCode = ErrList.ATEC_None})
 
         Dim ptFSM As PT_Sts_List
-        ' Polls with no delay or timeout and leaves only once PTHrd_0_FSM reads Run.
+        ' Polls every 500 ms and leaves once PTHrd_0_FSM reads Run, or when StopBodePlot sets
+        ' fsmEvent.
         Do
             ptFSM = Await ModuleDataReader.GetValueAsync(ComLib.ODList.PTHrd_0_FSM)
             If ptFSM = PT_Sts_List.Run Then Exit Do
+            If fsmEvent.WaitOne(500) Then
+                RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 000, .FSM = FSMList.Cancelled, .ErrorCode = ErrList.ATEC_None})
+                agent.Write(ComLib.ODList.Mode_of_operation, preMotorMode, False)
+                agent.SetLimitPKT(0)
+                Exit Sub
+            End If
         Loop
 
         RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 000, .FSM = FSMList.WaitingForChooseLoop, .ErrorCode = ErrList.ATEC_None})
