@@ -13,7 +13,11 @@ Module ModuleCrossThreads
     ''' <summary>
     ''' Returns the number of milliseconds since Windows started, from winmm.
     ''' </summary>
-    Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long
+    Public Function timeGetTime() As Long
+        Return timeGetTimeNative()
+    End Function
+
+    Private Declare Function timeGetTimeNative Lib "winmm.dll" Alias "timeGetTime" () As UInteger
 
 #Region "Control Property"
     Public Sub ControlEnabled(ByVal sender As Object, ByVal flag As Boolean)
@@ -639,11 +643,12 @@ Module ModuleCrossThreads
 
         If tac.InvokeRequired Then
             Try
-                ' If the marshalled call throws, the function falls through and returns 0, the
-                ' default for Integer.
+                ' If the marshalled call throws, the error is logged and -1, the TabControl value
+                ' for no selection, is returned.
                 Return tac.Invoke(New tacSelectedIndexDelegate(AddressOf tabControlSelectedIndex), sender)
             Catch ex As Exception
-
+                DBG(ex.Message, True)
+                Return -1
             End Try
         Else
             Return tac.SelectedIndex
@@ -1446,10 +1451,10 @@ Module ModuleCrossThreads
         If Chart.InvokeRequired Then
             Try
                 ' The exception from the parameter check below, thrown on the UI thread, comes
-                ' back through Invoke and is dropped here without being logged.
+                ' back through Invoke and is logged here.
                 Chart.Invoke(New traceXYDelegate(AddressOf PlotTraceXY), Chart, X, Y, type, zooming, showPreValue)
             Catch ex As Exception
-
+                DBG(ex.Message, True)
             End Try
         Else
 
@@ -1643,7 +1648,7 @@ Module ModuleCrossThreads
             End Select
 
         End If
-        Chart.Parent.BringToFront()
+        ControlBringToFront(Chart.Parent)
         ControlVisible(Chart, True)
 
 
