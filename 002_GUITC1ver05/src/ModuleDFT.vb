@@ -39,7 +39,7 @@ Module ModuleDFT
         Dim DFT As Double()() = New Double(1)() {}
         For k = 0 To size - 1
             For i = 0 To size - 1
-                Val_N_K = X(i) * Alpha_N((k * i) Mod size)
+                Val_N_K = X(i) * Alpha_N(CInt((CLng(k) * i) Mod size))
                 Val_N(k) += Val_N_K
             Next
         Next
@@ -68,7 +68,7 @@ Module ModuleDFT
         For k = 0 To size - 1
             V_k_n_outer(k) = 0
             For n = 0 To size - 1
-                V_k_n_outer(k) += x(n) * Numerics.Complex.Exp(-Numerics.Complex.ImaginaryOne * 2 * Math.PI * (k * n) / Convert.ToSingle(size))
+                V_k_n_outer(k) += x(n) * Numerics.Complex.Exp(-Numerics.Complex.ImaginaryOne * 2 * Math.PI * (CLng(k) * n) / Convert.ToSingle(size))
             Next
 
             V_k_n_outer(k) /= size
