@@ -103,7 +103,7 @@ Module ModuleDataReader
             Next kvp
         End SyncLock
     End Sub
-    Private Sub agent_RS232ErrorReceived(ByVal msg As String)
+    Private Sub agent_RS232ErrorReceived(ByVal msg As String) Handles agent.RS232ErrorReceived
         Interlocked.Exchange(errFlag, True)
     End Sub
 
