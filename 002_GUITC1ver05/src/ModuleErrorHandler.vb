@@ -321,9 +321,9 @@ Module ModuleErrorHandler
             Case ErrorCode_List.EC_402_FollowingError
                 Return "Position error satisfy following error"
             Case ErrorCode_List.EC_TALSALIA_PositionLimitMinimum
-                Return "Position feedback over limit"
-            Case ErrorCode_List.EC_TALSALIA_PositionLimitMaximum
                 Return "Position feedback under limit"
+            Case ErrorCode_List.EC_TALSALIA_PositionLimitMaximum
+                Return "Position feedback over limit"
             Case ErrorCode_List.EC_TALSALIA_ExternalAlarmDigitalInput
                 Return "External alarm triggered"
             Case ErrorCode_List.EC_TALSALIA_MainISROverload
