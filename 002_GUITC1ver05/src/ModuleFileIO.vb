@@ -124,6 +124,7 @@ Module ModuleFileIO
             Dim FOE_Support As Integer = Await ModuleDataReader.GetValueAsync(ODList.FOE_Support)
             agent.Write(ODList.NewPassword, 1000, False)
             agent.Write(ODList.FOE_Support, 0, False)
+            Try
 
             Dim inclList As New List(Of Integer)
 
@@ -508,6 +509,13 @@ Module ModuleFileIO
                 File.Delete(AppFolder + str_arr.Last)
             End If
             IOflag = True
+            Catch ex As Exception
+                agent.Write(ODList.NewPassword, NewPassword, False)
+                agent.Write(ODList.FOE_Support, FOE_Support, False)
+                IOflag = True
+                WriteLogger(ex.ToString)
+                RaiseEvent IOCancel()
+            End Try
         End Function)
     End Sub
 
@@ -676,6 +684,10 @@ Module ModuleFileIO
                     If Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Kp) AndAlso Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Ki) Then
                         tmpODListDic.Add(ODList.VelocityLoop_Kp, tmpODListDic(ODList.VelocityLoop_Kp_Legacy) / 1000)
                         tmpODListDic.Add(ODList.VelocityLoop_Ki, tmpODListDic(ODList.VelocityLoop_Ki_Legacy) / 1000 * tmpODListDic(ODList.VelocityLoop_Kp))
+                        If FileVersion > 0 Then
+                            tmpODListDic(ODList.VelocityLoop_Kp) = BitConverter.DoubleToInt64Bits(tmpODListDic(ODList.VelocityLoop_Kp)).ToString("X")
+                            tmpODListDic(ODList.VelocityLoop_Ki) = BitConverter.DoubleToInt64Bits(tmpODListDic(ODList.VelocityLoop_Ki)).ToString("X")
+                        End If
                     End If
                     tmpODListDic.Remove(ODList.VelocityLoop_Kp_Legacy)
                     tmpODListDic.Remove(ODList.VelocityLoop_Ki_Legacy)
@@ -914,6 +926,10 @@ Module ModuleFileIO
                         If Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Kp) AndAlso Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Ki) Then
                             tmpODListDic.Add(ODList.VelocityLoop_Kp, tmpODListDic(ODList.VelocityLoop_Kp_Legacy) / 1000)
                             tmpODListDic.Add(ODList.VelocityLoop_Ki, tmpODListDic(ODList.VelocityLoop_Ki_Legacy) / 1000 * tmpODListDic(ODList.VelocityLoop_Kp))
+                            If loadFileVersion > 0 Then
+                                tmpODListDic(ODList.VelocityLoop_Kp) = BitConverter.DoubleToInt64Bits(tmpODListDic(ODList.VelocityLoop_Kp)).ToString("X")
+                                tmpODListDic(ODList.VelocityLoop_Ki) = BitConverter.DoubleToInt64Bits(tmpODListDic(ODList.VelocityLoop_Ki)).ToString("X")
+                            End If
                         End If
                         tmpODListDic.Remove(ODList.VelocityLoop_Kp_Legacy)
                         tmpODListDic.Remove(ODList.VelocityLoop_Ki_Legacy)
@@ -921,6 +937,10 @@ Module ModuleFileIO
                 Else
                     If (tmpODListDic.ContainsKey(ODList.VelocityLoop_Kp) AndAlso tmpODListDic.ContainsKey(ODList.VelocityLoop_Ki)) Then
                         If Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Kp_Legacy) AndAlso Not tmpODListDic.ContainsKey(ODList.VelocityLoop_Ki_Legacy) Then
+                            If loadFileVersion > 0 Then
+                                tmpODListDic(ODList.VelocityLoop_Kp) = BitConverter.Int64BitsToDouble(Convert.ToInt64(tmpODListDic(ODList.VelocityLoop_Kp), 16))
+                                tmpODListDic(ODList.VelocityLoop_Ki) = BitConverter.Int64BitsToDouble(Convert.ToInt64(tmpODListDic(ODList.VelocityLoop_Ki), 16))
+                            End If
                             tmpODListDic.Add(ODList.VelocityLoop_Kp_Legacy, tmpODListDic(ODList.VelocityLoop_Kp) * 1000)
                             tmpODListDic.Add(ODList.VelocityLoop_Ki_Legacy, tmpODListDic(ODList.VelocityLoop_Ki) / tmpODListDic(ODList.VelocityLoop_Kp) * 1000)
                         End If
@@ -933,6 +953,7 @@ Module ModuleFileIO
                 ' cancel exit. The handler is attached only for this loop.
                 agent.SetCIAndRP(20000)
                 AddHandler agent.WriteOK, AddressOf agent_WriteOK
+                Try
 
                 Dim lpCnt As Integer = 0
                 For Each tmpObj In tmpODListDic
@@ -1064,6 +1085,15 @@ Module ModuleFileIO
                 agent.Write(ODList.FOE_Support, FOE_Support, False)
 
                 IOflag = True
+                Catch ex As Exception
+                    RemoveHandler agent.WriteOK, AddressOf agent_WriteOK
+                    agent.SetCIAndRP(0)
+                    agent.Write(ODList.NewPassword, saveNumberOfODList, False)
+                    agent.Write(ODList.FOE_Support, FOE_Support, False)
+                    IOflag = True
+                    WriteLogger(ex.ToString)
+                    RaiseEvent IOCancel()
+                End Try
             End If
         End Function)
     End Sub
@@ -1174,7 +1204,7 @@ Module ModuleFileIO
         Next
         ' If the last real pattern is non-zero, a zero entry is appended one step further on, so
         ' the table ends on zero.
-        If oldpattern(newCount - 1).ToString <> 0 Then
+        If newCount > 0 AndAlso oldpattern(newCount - 1).ToString <> 0 Then
             newCount += 1
             ReDim Preserve oldpattern(newCount)
             ReDim Preserve oldpos(newCount)
