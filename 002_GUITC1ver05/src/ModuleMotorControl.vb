@@ -168,7 +168,7 @@ Public Module ModuleMotorControl
         If GetBit(hbSTW, 2) = True Then
             agent.Write(ODList.pwm_control_disable, 0, CutInLine)
         End If
-        RaiseEvent MotorOnStatus(MotorStatus.NotReadyToSwitchOn)
+        RaiseEvent MotorOnStatus(MotorStatus.NotReadyToSwitchOn.ToString)
     End Sub
 
     ''' <summary>
@@ -255,8 +255,8 @@ Public Module ModuleMotorControl
     Private Sub phaseFindBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles phaseFindBackgroundWorker.DoWork
         ' The handler is attached before phase find starts, so no status report is missed.
         AddHandler ModulePhaseFind.PhaseFindStatus, AddressOf PhaseFindStatusHandler
-        ModulePhaseFind.StartPhaseFindTask(False)
         phaseEvent.Reset()
+        ModulePhaseFind.StartPhaseFindTask(False)
         ' True if Done, Cancelled or Fault arrives, or MotorOff sets the event, within 10 s. False
         ' on timeout.
         e.Result = phaseEvent.WaitOne(10000)
