@@ -63,6 +63,8 @@ Module ModuleOfflineReader
     Public Sub clearOfflineDic()
         offlineParamDic.Clear()
         featureDic.Clear()
+        offlineDInFuncNames.Clear()
+        offlineDOutFuncNames.Clear()
     End Sub
 
     ''' <summary>
@@ -126,8 +128,8 @@ Module ModuleOfflineReader
     End Sub
 
     ''' <summary>
-    ''' Names are appended, and clearOfflineDic does not empty these lists, so another call adds to
-    ''' the old names.
+    ''' Names are appended; clearOfflineDic empties these lists, so another call without a clear adds
+    ''' to the old names.
     ''' </summary>
     Public Sub offlineSetDInNames(ByVal str As String)
         Dim strs As String() = str.Split(","c)
