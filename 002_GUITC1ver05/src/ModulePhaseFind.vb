@@ -12,6 +12,7 @@ Module ModulePhaseFind
 
     ' private variable
     Private running As Boolean = False
+    Private ReadOnly runningLock As New Object()
 
     'private variables
     Private errCode As ErrorCode_List = ErrorCode_List.EC_301_NoError
@@ -91,9 +92,10 @@ Module ModulePhaseFind
 #Region " --- Private Method --- "
     Private Async Sub startPhaseFind(ByVal necessary As Boolean)
         ' A second start while one is running is ignored.
-        If running Then Exit Sub
-
-        Interlocked.Exchange(running, True)
+        SyncLock runningLock
+            If running Then Exit Sub
+            running = True
+        End SyncLock
         RaiseEvent PhaseFindStatus(PhaseFindSts.CheckingMotor)
 
         cancelEvent.Reset()
@@ -114,6 +116,9 @@ Module ModulePhaseFind
             ' Bit 0 clear means the phase is not yet found, so the search is forced.
             If Not GetBit(sts, 0) Then necessary = True
         End If
+
+        ' A cancel during the Fault read has already been reported by StopPhaseFind.
+        If cancelEvent.WaitOne(0) Then Exit Sub
 
         If necessary Then
             ExecuteTask(PT_Func_List.Theta_Init)
