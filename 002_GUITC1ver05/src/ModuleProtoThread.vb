@@ -9,6 +9,8 @@ Module ModuleProtoThread
 #Region " --- Private Member --- "
     Private agent As ComLib.RS232Agent = ComLib.RS232Agent.Instance
     Private autoEvent As New System.Threading.AutoResetEvent(False)
+    Private taskLock As New Object
+    Private lastTask As Threading.Tasks.Task = Nothing
 #End Region
 
 #Region " --- Public Type --- "
@@ -72,7 +74,7 @@ Module ModuleProtoThread
 
         ' Returns before the writes finish. PT_Func goes first so Init applies to the function
         ' just selected.
-        Threading.Tasks.Task.Factory.StartNew(Sub()
+        QueueWrites(Sub()
                                                   agent.Write(ODList.PT_Func, func, False)
                                                   agent.Write(ODList.PT_Cmd, PT_Cmd_List.Init, False)
                                               End Sub)
@@ -85,9 +87,19 @@ Module ModuleProtoThread
     ''' <remarks></remarks>
     Public Sub CancelTask(Optional ByVal CutInLine As Boolean = False)
         ' Returns at once; the Kill write happens on a worker thread.
-        Threading.Tasks.Task.Factory.StartNew(Sub()
+        QueueWrites(Sub()
                                                   agent.Write(ODList.PT_Cmd, PT_Cmd_List.Kill, CutInLine)
                                               End Sub)
+    End Sub
+
+    Private Sub QueueWrites(ByVal work As Action)
+        SyncLock taskLock
+            If lastTask Is Nothing Then
+                lastTask = Threading.Tasks.Task.Factory.StartNew(work)
+            Else
+                lastTask = lastTask.ContinueWith(Sub(t) work())
+            End If
+        End SyncLock
     End Sub
 
 
