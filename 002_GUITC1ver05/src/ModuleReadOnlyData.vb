@@ -261,7 +261,7 @@ Module ModuleReadOnlyData
         If dic.ContainsKey(index) Then
             ' Only the first non-Nothing reply for a key advances progress, so a repeated reply
             ' for the same key is not counted twice. Keys that were never requested are ignored.
-            If dic(index) = Nothing Then Interlocked.Increment(progress)
+            If dic(index) Is Nothing Then Interlocked.Increment(progress)
             dic(index) = value
         End If
         ' Loading is complete once every requested key has a value. The non-zero check stops an
@@ -289,7 +289,18 @@ Module ModuleReadOnlyData
             Interlocked.Increment(progress)
         End If
         ' The callback runs once every key has either answered or failed.
-        If progress = dic.Count Then callbackObj.Invoke(Nothing)
+        If progress = dic.Count Then
+            RemoveHandler agent.NewData, AddressOf agent_NewData
+            RemoveHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
+            InitUnit()
+            If IsNothing(checkReceive) = False Then
+                checkReceive.Dispose()
+                checkReceive = Nothing
+            End If
+            callbackObj.Invoke(Nothing)
+            ModuleCrossThreads.CloseWaiting(target)
+            target = Nothing
+        End If
     End Sub
 
     Public Async Sub RequestData(ByVal parent As System.Windows.Forms.Form, ByVal [callback] As Threading.WaitCallback)
