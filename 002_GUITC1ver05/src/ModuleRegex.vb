@@ -35,7 +35,9 @@ Module ModuleRegex
             If dot Then
                 num = Convert.ToDouble(str)
             Else
-                num = Convert.ToInt64(str)
+                Dim lng As Long
+                If Not Long.TryParse(str, lng) Then Return False
+                num = lng
             End If
 
             'convert to count according to unit
