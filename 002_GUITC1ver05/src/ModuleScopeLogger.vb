@@ -149,9 +149,9 @@ Module ModuleScopeLogger
     End Sub
     Private Sub BigProgress(ByVal Progress As Integer)
         If Progress < 100 Then
-            D.FSM = ModuleAutoTune.FSMList.Cancelled
+            D.FSM = Logger_FSM.ReadData
         Else
-            D.FSM = ModuleAutoTune.FSMList.ReceivingData
+            D.FSM = Logger_FSM.ReadOK
         End If
         ' The status text is looked up by D.FSM, so that value must lie within Logger_Sts.
         D.Status = Logger_Sts(D.FSM)
