@@ -7,7 +7,7 @@ Module ModuleTextBoxValidator
 
 
     '--var---------------------------------
-    Private origStr As String = ""
+    Private origStr As String = Nothing
 
     ''' <summary>
     ''' Per box settings read by the event handlers. Min and Max are Objects so they can hold a
@@ -110,8 +110,8 @@ Module ModuleTextBoxValidator
                 max = Single.MaxValue
 
             Case ComLib.ODTable.DType.SByte
-                min = 127
-                max = -128
+                min = -128
+                max = 127
 
             Case ComLib.ODTable.DType.Bool
                 min = 0
@@ -188,7 +188,7 @@ Module ModuleTextBoxValidator
     Private Sub keyPressEvent(sender As Object, e As KeyPressEventArgs)
         Dim txt As TextBox = sender
         ' The text as it was before the first typed key becomes the original for this edit.
-        If String.IsNullOrEmpty(origStr) = True Then
+        If origStr Is Nothing Then
             origStr = txt.Text
         End If
         If Asc(e.KeyChar) = Keys.Enter Then
@@ -204,7 +204,7 @@ Module ModuleTextBoxValidator
                 txt.Text = origStr
             End If
             ' Clearing lets the next key press capture the current text as the new original.
-            origStr = ""
+            origStr = Nothing
             txt.BackColor = DEFAULT_COLOR
         End If
     End Sub
@@ -212,7 +212,7 @@ Module ModuleTextBoxValidator
         ' Delete raises no KeyPress, so the original text is captured here before the deletion
         ' changes it.
         If e.KeyValue = Keys.Delete Then
-            If String.IsNullOrEmpty(origStr) = True Then
+            If origStr Is Nothing Then
                 Dim txt As TextBox = sender
                 origStr = txt.Text
             End If
@@ -237,7 +237,7 @@ Module ModuleTextBoxValidator
                 RaiseEvent validationEvent(txt, "leave")
             Else
                 txt.BackColor = FAULT_COLOR
-                If IsNumeric(txt.Text) = True AndAlso dic.Item(txt).ShowTooltip = True Then
+                If IsNumeric(txt.Text) = True AndAlso dic.Item(txt).ShowTooltip = True AndAlso dic.Item(txt).Max IsNot Nothing AndAlso dic.Item(txt).Min IsNot Nothing Then
                     Dim cVal As Double = 1
                     ' Any value other than "P", "V" or "A" leaves the divisor at 1, including the
                     ' defaults "NaN" and "False".
@@ -351,7 +351,7 @@ Module ModuleTextBoxValidator
                 RaiseEvent validationEvent(txt, "leave")
             Else
                 txt.BackColor = FAULT_COLOR
-                If IsNumeric(txt.Text) = True AndAlso dic.Item(txt).ShowTooltip = True Then
+                If IsNumeric(txt.Text) = True AndAlso dic.Item(txt).ShowTooltip = True AndAlso dic.Item(txt).Max IsNot Nothing AndAlso dic.Item(txt).Min IsNot Nothing Then
                     Dim cVal As Double = 1
                     Select Case dic.Item(txt).ConvertToCount
                         Case "P"
@@ -454,13 +454,13 @@ Module ModuleTextBoxValidator
         If txt.BackColor <> DEFAULT_COLOR Then
             txt.BackColor = DEFAULT_COLOR
 
-            If String.IsNullOrEmpty(origStr) = False Then
+            If origStr IsNot Nothing Then
                 txt.Text = origStr
             End If
         End If
 
-        If String.IsNullOrEmpty(origStr) = False Then
-            origStr = ""
+        If origStr IsNot Nothing Then
+            origStr = Nothing
         End If
 
         ' Raised on every leave so any range hint is hidden.
@@ -476,15 +476,24 @@ Module ModuleTextBoxValidator
             ' On failure the limit is set to the bound that was crossed, so Max 100 and value
             ' "150" give limit 100 and a False result. When neither comparison holds, limit keeps
             ' its previous value.
-            If value > dic.Item(txt).Max Then
-                limit = dic.Item(txt).Max
-            ElseIf value < dic.Item(txt).Min Then
-                limit = dic.Item(txt).Min
+            If IsNumeric(value) Then
+                If CDbl(value) > BoundValue(dic.Item(txt).Max) Then
+                    limit = BoundValue(dic.Item(txt).Max)
+                ElseIf CDbl(value) < BoundValue(dic.Item(txt).Min) Then
+                    limit = BoundValue(dic.Item(txt).Min)
 
+                End If
             End If
         End If
         '-----------------------------------------------------------
         Return verify_judge
+    End Function
+
+    Private Function BoundValue(bound As Object) As Double
+        Dim s As String = Convert.ToString(bound)
+        If s.Contains("<") Then Return CDbl(s.Split("<"c)(1))
+        If s.Contains(">") Then Return CDbl(s.Split(">"c)(1))
+        Return CDbl(bound)
     End Function
 
     '----------------------------------------------------------------------
