@@ -144,12 +144,13 @@ Module ModuleTrace
         RemoveHandler agent.WriteOK, AddressOf cmd_WriteDataOK
 
 
+        ' Set before the motor is stopped, so a running ramp ends and a Set_Target reached later
+        ' does not start the logger again.
+        quit = True
+
         Stop_Motor(False, True)
 
         ModuleScopeLogger.Stop_Log()
-        ' Set once the motor is stopped, so a Set_Target reached later by a running ramp does not
-        ' start the logger again.
-        quit = True
 
         RaiseEvent TraceStatus(New Trace_Status With {.Sts = "Cancel"})
         Start_Flag = False
@@ -158,6 +159,12 @@ Module ModuleTrace
         ' Writes back the values StartTraceTask read before the trace changed them.
         agent.Write(ODList.ControlWordExtend, AuxRefEnable, False)
         agent.Write(ODList.MODES_OF_OPERATION, preMotorMode, False)
+        ' The profile values are written back only if position mode overwrote them.
+        If Chk_SetPosParam = True Then
+            agent.Write(ODList.ProfileVelocity, preVelPrfl, False)
+            agent.Write(ODList.ProfileAcceleration, preAccPrfl, False)
+            agent.Write(ODList.ProfileDeceleration, preDecPrfl, False)
+        End If
 
     End Sub
 
@@ -255,6 +262,7 @@ Module ModuleTrace
         AddHandler ModuleErrorHandler.NewError, AddressOf newErrHandler
         AddHandler ModuleScopeLogger.LogSts, AddressOf LogSts_Handle
         quit = False
+        Chk_SetPosParam = False
         Target = T
         Mode = M
 
@@ -307,6 +315,7 @@ Module ModuleTrace
                     agent.Write(ODList.TARGET_VELOCITY_DS402, CSng(Target), False)
                     Dim max As Single = Wave_Param.Amp * 100
                     For i As Single = 1 To max
+                        If quit = True Then Exit Sub
                         agent.Write(ODList.VELOCITY_VALUE_IN_UNIT_1To6, i / 100, False)
                         Threading.Thread.Sleep(5)
                     Next
