@@ -143,13 +143,13 @@ Public Module ModuleUnit
 #Region "Procedures for changing unit"
     Public Sub ChangeLinearResolution(ByVal LinearS As UInt32)
         Dim StructNumber = LinearS
-        ' The value is copied to a local before the lambda captures it. The store runs on a pool
-        ' thread, so a read right after the call may still see the old value.
-        Task.Factory.StartNew(Sub() cntPerMtr = StructNumber)
+        ' The value is copied to a local and stored at once, so a read right after the call
+        ' sees the new value.
+        cntPerMtr = StructNumber
     End Sub
     Public Sub ChangeRotaryResolution(ByVal RotS As UInt32)
         Dim StructNumber = RotS
-        Task.Factory.StartNew(Sub() cntPerMechCyc = StructNumber)
+        cntPerMechCyc = StructNumber
     End Sub
 
 #Region "Changing display unit"
