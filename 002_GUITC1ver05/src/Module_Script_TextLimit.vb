@@ -24,10 +24,9 @@ Module Module_Script_TextLimit
                 Return False
             End If
 
-            ' A suffix that is not an Int16, such as "IRX", makes Convert.ToInt16 throw to the
-            ' caller instead of returning False.
-            Dim rA As Int16 = Convert.ToInt16(txt_upper.Substring(2))
-            If rA >= 1 AndAlso rA <= 32 Then
+            ' A suffix that is not an Int16, such as "IRX", makes the check return False.
+            Dim rA As Int16
+            If Int16.TryParse(txt_upper.Substring(2), rA) AndAlso rA >= 1 AndAlso rA <= 32 Then
                 Return True
             End If
         End If
@@ -37,8 +36,8 @@ Module Module_Script_TextLimit
                 Return False
             End If
 
-            Dim rA As Int16 = Convert.ToInt16(txt_upper.Substring(2))
-            If rA >= 1 AndAlso rA <= 32 Then
+            Dim rA As Int16
+            If Int16.TryParse(txt_upper.Substring(2), rA) AndAlso rA >= 1 AndAlso rA <= 32 Then
                 Return True
             End If
         End If
@@ -71,6 +70,7 @@ Module Module_Script_TextLimit
             If OrigStr = CType(CurrBox, Object).text Then
 
                 CType(CurrBox, Object).Backcolor = DEFAULT_COLOR
+                Exit Sub
             End If
 
         End If
