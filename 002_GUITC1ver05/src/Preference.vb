@@ -200,8 +200,8 @@ Public Class Preference
             Thread.CurrentThread.CurrentUICulture = New CultureInfo("zh-TW")
             Thread.CurrentThread.CurrentCulture = New CultureInfo("zh-TW")
         ElseIf lang = langList(2) Then 'zh-CN
-            Thread.CurrentThread.CurrentUICulture = New CultureInfo("zh-TW")
-            Thread.CurrentThread.CurrentCulture = New CultureInfo("zh-TW")
+            Thread.CurrentThread.CurrentUICulture = New CultureInfo("zh-CN")
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("zh-CN")
         Else
             ' de-DE and ja-JP fall here, so their thread culture is en-US.
             Thread.CurrentThread.CurrentUICulture = New CultureInfo("en-US")
@@ -217,7 +217,7 @@ Public Class Preference
         'Setting Motor Data -- 
         Dim mdi As Form = Main.ActiveMdiChild
         ' The screen is matched by form name and reactivated after its controls are relocalized.
-        If mdi.Name = SettingMotorData.Name Then
+        If mdi IsNot Nothing AndAlso mdi.Name = SettingMotorData.Name Then
             SettingMotorData.ReActivate()
         End If
 
