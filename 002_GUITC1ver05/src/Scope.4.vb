@@ -672,16 +672,16 @@ Partial Public Class Scope
             If checkingMotor Then Exit Sub
             checkingMotor = True
 
-            Threading.Tasks.Task.Factory.StartNew(Sub()
+            Me.BeginInvoke(New MethodInvoker(Sub()
                                                       ShowWarning(Me, "Wating external trigger, override?", False, "Warning")
-                                                      If MyWarning.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                                                      If MyWarning.DialogResult = Windows.Forms.DialogResult.OK Then
                                                           ' OK writes 1 to PositionControlEnable to override
                                                           ' the wait. Any other answer writes 0.
                                                           agent.Write(ControlODlist.PositionControlEnable, CInt(1), False)
                                                       Else
                                                           agent.Write(ControlODlist.PositionControlEnable, CInt(0), False)
                                                       End If
-                                                  End Sub)
+                                                  End Sub))
         End If
     End Sub
 #End Region
