@@ -70,13 +70,15 @@ SetTargetLmtAsync:
                     End If
                 ElseIf PEr = False And NEr = False Then  'no violation
                     TextBoxLimiter(txtPPTargetPosition, False, True, 0, (Integer.MaxValue * CntToUnit_P)) 'set default : home
-                    TextBoxLimiter(txtPP_AbsPosA, True, True, Round(NLmt * CntToUnit_P, 3), Round(PLmt * CntToUnit_P, 3))
-                    TextBoxLimiter(txtPP_AbsPosB, True, True, Round(NLmt * CntToUnit_P, 3), Round(PLmt * CntToUnit_P, 3))
-                    ' Software limits of 0..0 are treated as unset for txtDPTP only.
+                    ' Software limits of 0..0 are treated as unset.
                     If NLmt = 0 And PLmt = 0 Then
                         TextBoxLimiter(txtDPTP, True, True, (Integer.MinValue * CntToUnit_P), (Integer.MaxValue * CntToUnit_P))
+                        TextBoxLimiter(txtPP_AbsPosA, True, True, (Integer.MinValue * CntToUnit_P), (Integer.MaxValue * CntToUnit_P))
+                        TextBoxLimiter(txtPP_AbsPosB, True, True, (Integer.MinValue * CntToUnit_P), (Integer.MaxValue * CntToUnit_P))
                     Else
                         TextBoxLimiter(txtDPTP, True, True, Round(NLmt * CntToUnit_P, 3), Round(PLmt * CntToUnit_P, 3))
+                        TextBoxLimiter(txtPP_AbsPosA, True, True, Round(NLmt * CntToUnit_P, 3), Round(PLmt * CntToUnit_P, 3))
+                        TextBoxLimiter(txtPP_AbsPosB, True, True, Round(NLmt * CntToUnit_P, 3), Round(PLmt * CntToUnit_P, 3))
                     End If
                 Else 'single violation
                     ' With one limit violated, the software limits still apply, and the target is
