@@ -103,11 +103,11 @@ Partial Class Scope
 
     End Sub
 
-    Private Sub loadScript()
-        Task.Factory.StartNew(Async Function()
+    Private Async Sub loadScript()
+        Await Task.Factory.StartNew(Async Function()
                                   ' loadScript returns before haveCode is assigned.
                                   haveCode = Await ModuleDataReader.GetValueAsync(ComLib.ODList.HaveCodeAddr)
-                              End Function)
+                              End Function).Unwrap()
     End Sub
 
 #End Region
