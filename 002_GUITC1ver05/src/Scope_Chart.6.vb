@@ -16,6 +16,8 @@ Partial Public Class Scope_Chart
         SyncLock chartDFT
             If e.Error IsNot Nothing Then
                 'Error State!
+                pbDFT.Text = "Error"
+                FDBG("FFT computing error." + ControlChars.NewLine + e.Error.ToString, True)
 
             ElseIf e.Cancelled Then
                 pbDFT.Text = "Cancelled"
