@@ -19,7 +19,7 @@ Partial Public Class Scope_Chart
     Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles SaveFileDialog1.FileOk
         Dim SavefilePath As String = SaveFileDialog1.FileName
-        Dim SW As New System.IO.StreamWriter(SavefilePath)
+        Using SW As New System.IO.StreamWriter(SavefilePath)
         Dim Wstr As String
         Dim i As Integer = 0
 
@@ -61,8 +61,9 @@ Partial Public Class Scope_Chart
                 ' Factor_Unit only, not by the multiply and add factors used for display.
                 Wstr = (i + 1) & ";" & X_Real(activateXCH)(i) * Chart_P.Xaxis.Interval
                 For j As Integer = 0 To Y_Real.Count - 1
-                    If Y_Real(j).Count > j Then
-                        Wstr += ";" & Y_Real(j)(i) * Factor_Unit(j)
+                    If CtrlPanel(j).Ch_Name <> "ChOff" Then
+                        Wstr += ";"
+                        If Y_Real(j).Count > i Then Wstr &= CStr(Y_Real(j)(i) * Factor_Unit(j))
                     End If
                 Next
                 Wstr += ";"
@@ -74,6 +75,7 @@ Partial Public Class Scope_Chart
 
 
         SW.Close()
+        End Using
     End Sub
 
     Private Sub SavejpgToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SavejpgToolStripMenuItem.Click
@@ -84,6 +86,7 @@ Partial Public Class Scope_Chart
             Dim G_Graphics As Graphics = Graphics.FromImage(G_bmp)
             G_Graphics.Clear(Color.Black)
             drawGraphics(G_Graphics)
+            G_Graphics.Dispose()
 
             If SaveFileDialog2.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 G_bmp.Save(SaveFileDialog2.FileName, Imaging.ImageFormat.Png)
