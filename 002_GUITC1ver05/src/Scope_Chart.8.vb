@@ -43,10 +43,10 @@ Partial Public Class Scope_Chart
 
                 Dim xStr As String = xStart.ToString("N1")
                 Dim xSize As Size = TextRenderer.MeasureText(xStr, lblFont)
-                g.DrawString(xStr, Me.lblFont, New SolidBrush(Color.White), New PointF(j - xSize.Width / 2 - 5, H - drawingPadding.Bottom + 10))
+                g.DrawString(xStr, Me.lblFont, Brushes.White, New PointF(j - xSize.Width / 2 - 5, H - drawingPadding.Bottom + 10))
 
                 If j = drawingPadding.Left Then
-                    g.DrawString("(ms)", Me.lblFont, New SolidBrush(Color.DimGray), New PointF(j + xSize.Width / 2 - 15, H - drawingPadding.Bottom + 10))
+                    g.DrawString("(ms)", Me.lblFont, Brushes.DimGray, New PointF(j + xSize.Width / 2 - 15, H - drawingPadding.Bottom + 10))
                 End If
 
                 xStart += xStep
@@ -64,7 +64,7 @@ Partial Public Class Scope_Chart
                 ' 0.001 use scientific notation; otherwise the value is rounded to three decimals.
                 Dim str As String = IIf(yValueScale > 1000 OrElse yValueScale < 0.001, yAxisValue.ToString("0.###E+0", System.Globalization.CultureInfo.InvariantCulture), Math.Round(yAxisValue, 3))
                 Dim s As SizeF = TextRenderer.MeasureText(str, Me.lblFont)
-                g.DrawString(str, Me.lblFont, New SolidBrush(Color.White), New PointF(drawingPadding.Left - s.Width, j - s.Height / 2))
+                g.DrawString(str, Me.lblFont, Brushes.White, New PointF(drawingPadding.Left - s.Width, j - s.Height / 2))
                 xStart += 1
             Next
 
@@ -189,7 +189,7 @@ Partial Public Class Scope_Chart
 
                 'v 0.4 changes
                 For ch As Integer = 0 To 7
-                    If MarkAPos >= 0 AndAlso Y_Show(ch).Count > 0 Then
+                    If MarkAPos >= 0 AndAlso MarkAPos < Y_Show(ch).Count Then
                         marksA(ch).Text = Y_Show(ch)(MarkAPos).ToString("N5")
                     Else
                         marksA(ch).ResetText()
@@ -215,7 +215,7 @@ Partial Public Class Scope_Chart
 
                 'v 0.4 changes
                 For ch As Integer = 0 To 7
-                    If MarkAPos >= 0 AndAlso Y_Show(ch).Count > 0 Then
+                    If MarkAPos >= 0 AndAlso MarkAPos < Y_Show(ch).Count Then
                         marksB(ch).Text = Y_Show(ch)(MarkAPos).ToString("N5")
                     Else
                         marksB(ch).ResetText()
@@ -265,7 +265,7 @@ Partial Public Class Scope_Chart
                 Dim yNewEnd As Double = Ymax_Value - (rt.Location.Y + rt.Height - drawingPadding.Top) / yRatio
 
                 '放大不能较大于1ms
-                If (Math.Abs(xNewStart - xNewEnd) < 1) OrElse Math.Round(Chart_P.Yaxis.Ymin, 3) >= Math.Round(Chart_P.Yaxis.Ymax, 3) Then
+                If (Math.Abs(xNewStart - xNewEnd) < 1) OrElse yNewEnd >= yNewStart Then
                     Return
                 End If
 
@@ -336,10 +336,10 @@ Partial Public Class Scope_Chart
 
                     Dim xStr As String = xStart.ToString("N1")
                     Dim xSize As Size = TextRenderer.MeasureText(xStr, Me.lblFont)
-                    g.DrawString(xStr, Me.lblFont, New SolidBrush(Color.White), New PointF(j - xSize.Width / 2 - 5, H - drawingPadding.Bottom + 10))
+                    g.DrawString(xStr, Me.lblFont, Brushes.White, New PointF(j - xSize.Width / 2 - 5, H - drawingPadding.Bottom + 10))
 
                     If j = drawingPadding.Left Then
-                        g.DrawString("(ms)", Me.lblFont, New SolidBrush(Color.DimGray), New PointF(j + xSize.Width / 2 - 15, H - drawingPadding.Bottom + 10))
+                        g.DrawString("(ms)", Me.lblFont, Brushes.DimGray, New PointF(j + xSize.Width / 2 - 15, H - drawingPadding.Bottom + 10))
                     End If
 
                     xStart += xStep
@@ -359,7 +359,7 @@ Partial Public Class Scope_Chart
                     Dim yAxisValue As Double = Ymax_Value - yValueScale * xStart
                     Dim str As String = IIf(yValueScale > 1000 OrElse yValueScale < 0.001, yAxisValue.ToString("0.###E+0", System.Globalization.CultureInfo.InvariantCulture), Math.Round(yAxisValue, 3))
                     Dim s As SizeF = TextRenderer.MeasureText(str, Me.lblFont)
-                    g.DrawString(str, Me.lblFont, New SolidBrush(Color.White), New PointF(drawingPadding.Left - s.Width, j - s.Height / 2))
+                    g.DrawString(str, Me.lblFont, Brushes.White, New PointF(drawingPadding.Left - s.Width, j - s.Height / 2))
                     xStart += 1
                     'Level the temp axis
                     yAxisTemp(i) = intJ
