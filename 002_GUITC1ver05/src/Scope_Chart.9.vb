@@ -164,7 +164,7 @@ Partial Public Class Scope_Chart
             g.DrawLine(Pens.DimGray, New PointF(x, drawingPadding.Top), New PointF(x, cHeight - drawingPadding.Bottom + 5))
             Dim xLabel As String = Math.Round(CDbl(exeX), 3).ToString("N3")
             Dim labelSize As Size = TextRenderer.MeasureText(xLabel, lblFont)
-            g.DrawString(xLabel, lblFont, New SolidBrush(Color.White), New PointF(x - (labelSize.Width / 2), (cHeight - drawingPadding.Bottom + 10)))
+            g.DrawString(xLabel, lblFont, Brushes.White, New PointF(x - (labelSize.Width / 2), (cHeight - drawingPadding.Bottom + 10)))
             exeX += ceilingX
         Next x
         ' Draw row lines
@@ -176,7 +176,7 @@ Partial Public Class Scope_Chart
             strYLabel = IIf(ceilingY > 1000, yvalue.ToString("0.###E+0", System.Globalization.CultureInfo.InvariantCulture), yvalue.ToString("0.000", System.Globalization.CultureInfo.InvariantCulture))
             Dim labelSize As Size = TextRenderer.MeasureText(strYLabel, lblFont)
             exeX = Math.Max(exeX, labelSize.Width)
-            g.DrawString(strYLabel, lblFont, New SolidBrush(Color.White), New PointF(drawingPadding.Left - labelSize.Width + 5, y - (labelSize.Height / 2)))
+            g.DrawString(strYLabel, lblFont, Brushes.White, New PointF(drawingPadding.Left - labelSize.Width + 5, y - (labelSize.Height / 2)))
             exeY += 1
         Next y
 
@@ -232,6 +232,7 @@ Partial Public Class Scope_Chart
 
             g.DrawLine(markPen, New PointF(markA.X, 0), New PointF(markA.X, cHeight))
             g.DrawLine(markPen, New PointF(0, markA.Y), New PointF(cWidth, markA.Y))
+            markPen.Dispose()
 
             lblAX.Text = Math.Round((markA.X - drawingPadding.Left) / originXRatio + Xmin_Value, 5)
             lblAY.Text = Math.Round(Ymax_Value - ((markA.Y - drawingPadding.Top) / originYRatio), 5)
@@ -247,6 +248,7 @@ Partial Public Class Scope_Chart
 
             g.DrawLine(markPen, New PointF(markB.X, 0), New PointF(markB.X, cHeight))
             g.DrawLine(markPen, New PointF(0, markB.Y), New PointF(cWidth, markB.Y))
+            markPen.Dispose()
 
             lblBX.Text = Math.Round((markB.X - drawingPadding.Left) / originXRatio + Xmin_Value, 5)
             lblBY.Text = Math.Round(Ymax_Value - ((markB.Y - drawingPadding.Top) / originYRatio), 5)
@@ -290,7 +292,7 @@ Partial Public Class Scope_Chart
             origXmin = Chart_P.Xaxis.XminPlotXY
 
             ' Auto scale is turned off so the next frame does not overwrite the zoomed limits.
-            chkXAutoScale.Checked = False
+            chkXAutoScalePlotXY.Checked = False
             chkYAutoScale.Checked = False
 
             ' Pixel edges are mapped back to axis values with the same ratios used for plotting.
@@ -331,7 +333,9 @@ Partial Public Class Scope_Chart
             CInt(center.Y - radius), _
             radius * 2, _
             radius * 2)
-        g.FillEllipse(New SolidBrush(newColor), eclipseRectF)
+        Using fillBrush As New SolidBrush(newColor)
+            g.FillEllipse(fillBrush, eclipseRectF)
+        End Using
     End Sub
 
     Private Sub Plot_Clear()
