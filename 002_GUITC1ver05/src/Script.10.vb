@@ -540,6 +540,12 @@ Partial Public Class Script
             If ScriptTemp.arrayFunc(ScriptTemp.StepSize - 2) = "Script_Exit 1" Then
                 ScriptTemp.arrayFunc(ScriptTemp.StepSize - 2) = ScriptTemp.arrayFunc(ScriptTemp.StepSize - 1)
                 ScriptTemp.arrayFunc(ScriptTemp.StepSize - 1) = "Script_Exit 1"
+                Dim jumpSwap As String = ScriptTemp.TruePage(ScriptTemp.StepSize - 2).JumpTO
+                Dim breakSwap As Boolean = ScriptTemp.TruePage(ScriptTemp.StepSize - 2).BreakPoint
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 2).JumpTO = ScriptTemp.TruePage(ScriptTemp.StepSize - 1).JumpTO
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 2).BreakPoint = ScriptTemp.TruePage(ScriptTemp.StepSize - 1).BreakPoint
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 1).JumpTO = jumpSwap
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 1).BreakPoint = breakSwap
 
                 ' paramTemp - 8 is the first slot of the previous step. For a new step at index 5,
                 ' slots 40 to 47 are copied down to 32 to 39.
@@ -589,6 +595,12 @@ Partial Public Class Script
             ElseIf ScriptTemp.arrayFunc(ScriptTemp.StepSize - 2) = "End 1" Then
                 ScriptTemp.arrayFunc(ScriptTemp.StepSize - 2) = ScriptTemp.arrayFunc(ScriptTemp.StepSize - 1)
                 ScriptTemp.arrayFunc(ScriptTemp.StepSize - 1) = "End 1"
+                Dim jumpSwap As String = ScriptTemp.TruePage(ScriptTemp.StepSize - 2).JumpTO
+                Dim breakSwap As Boolean = ScriptTemp.TruePage(ScriptTemp.StepSize - 2).BreakPoint
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 2).JumpTO = ScriptTemp.TruePage(ScriptTemp.StepSize - 1).JumpTO
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 2).BreakPoint = ScriptTemp.TruePage(ScriptTemp.StepSize - 1).BreakPoint
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 1).JumpTO = jumpSwap
+                ScriptTemp.TruePage(ScriptTemp.StepSize - 1).BreakPoint = breakSwap
 
                 ScriptTemp.arrayParam(paramTemp - 8 + 0) = ScriptTemp.arrayParam(paramTemp + 0)
                 ScriptTemp.arrayParam(paramTemp - 8 + 1) = ScriptTemp.arrayParam(paramTemp + 1)
