@@ -92,9 +92,9 @@ Partial Public Class Script
         ' value check without a register check.
         If chk.Length >= 2 Then
             If chk.Substring(0, 2) = "IR" Then
-                ' Convert.ToInt16 throws FormatException when the text after IR is not a number,
-                ' e.g. "IR" alone or "IRX".
-                RegNum = Convert.ToInt16(chk.Substring(2))
+                ' Text after IR that is not a number, e.g. "IR" alone or "IRX", leaves RegNum at 0
+                ' and fails the range check.
+                Short.TryParse(chk.Substring(2), RegNum)
                 If RegNum >= 1 And RegNum <= SCRIPTNUM Then
                     rtn = True
                 Else
@@ -124,7 +124,7 @@ Partial Public Class Script
         If IsReg Then
             If chk.Length >= 2 Then
                 If chk.Substring(0, 2) = "IR" Then
-                    RegNum = Convert.ToInt16(chk.Substring(2))
+                    Short.TryParse(chk.Substring(2), RegNum)
                     If RegNum >= 1 And RegNum <= SCRIPTNUM Then
                         Return (True)
                     End If
@@ -133,6 +133,7 @@ Partial Public Class Script
         End If
         If IsNumber Then
             If IsNumeric(chk) Then
+                If (Val(chk) > Int32.MaxValue) Or (Val(chk) < Int32.MinValue) Then ShowWarning(Me, OUTTEXT + " should be integer between -2147483648~2147483647 !", True, "Warning") : Return (False)
                 Return (True)
             Else
                 ShowWarning(Me, OUTTEXT + " should be integer number Or IR1~IR32.", True, "Warning")
@@ -151,7 +152,7 @@ Partial Public Class Script
         ' the value.
         If chk.Length >= 2 Then
             If chk.Substring(0, 2) = "FR" Then
-                RegNum = Convert.ToInt16(chk.Substring(2))
+                Short.TryParse(chk.Substring(2), RegNum)
                 If RegNum >= 1 And RegNum <= SCRIPTNUM Then
                     rtn = True
                 Else
@@ -180,7 +181,7 @@ Partial Public Class Script
         If IsReg Then
             If chk.Length >= 2 Then
                 If chk.Substring(0, 2) = "FR" Then
-                    RegNum = Convert.ToInt16(chk.Substring(2))
+                    Short.TryParse(chk.Substring(2), RegNum)
                     If RegNum >= 1 And RegNum <= SCRIPTNUM Then
                         Return (True)
                     End If
@@ -200,8 +201,8 @@ Partial Public Class Script
     Private Function Check_LabelIndependent() As Boolean
         Dim LabelNum As Integer
         LabelNum = Label_List.Count - 1
+        If TBox_Label.Text.Contains(" ") Then ShowWarning(Me, "Label text can't contain space !", True, "Warning") : Return (False)
         For i As Integer = 0 To LabelNum
-            If TBox_Label.Text.Contains(" ") Then ShowWarning(Me, "Label text can't contain space !", True, "Warning") : Return (False)
             ' Both sides are trimmed, so " L1" and "L1" count as the same label.
             If Trim(Label_List(i).Label) = Trim(TBox_Label.Text) Then ShowWarning(Me, "Label text can't repeat !", True, "Warning") : Return (False)
         Next
@@ -517,10 +518,10 @@ Partial Public Class Script
             If SelectIndex = 0 Then Exit Sub    ' If first one selected, then return
 
             ' 2016.03.17 Can not move up Exit.
-            If (TempScript.arrayFunc(SelectIndex + 1) = "Script_Exit 1") Then ' Can not move up...
+            If (TempScript.arrayFunc(SelectIndex) = "Script_Exit 1") Then ' Can not move up...
                 Exit Sub
             End If
-            If (TempScript.arrayFunc(SelectIndex + 1) = "End 1") Then ' Can not move up...
+            If (TempScript.arrayFunc(SelectIndex) = "End 1") Then ' Can not move up...
                 Exit Sub
             End If
 
