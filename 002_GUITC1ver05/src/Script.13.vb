@@ -255,7 +255,7 @@ Partial Public Class Script
                 If ScriptTP.arrayParam(Begin + 2) = 0 Then
                     TBox_CondJumpVal.Text = ScriptTP.arrayParam(Begin + 3)
                 Else
-                    TBox_CondJumpVal.Text = "IR" + ScriptTP.arrayFunc(Begin + 3)
+                    TBox_CondJumpVal.Text = "IR" + ScriptTP.arrayParam(Begin + 3)
                 End If
                 ' The stored operator code is used directly as the combo index, so the operator
                 ' list order must match the codes. Val gives 0 for non-numeric text.
@@ -351,7 +351,7 @@ Partial Public Class Script
                 If ScriptTP.arrayParam(Begin + 2) = 0 Then
                     TBox_CondJpFloatVal.Text = ScriptTP.arrayParam(Begin + 3)
                 Else
-                    TBox_CondJpFloatVal.Text = "FR" + ScriptTP.arrayFunc(Begin + 2)
+                    TBox_CondJpFloatVal.Text = "FR" + ScriptTP.arrayParam(Begin + 3)
                 End If
                 Combo_CondJpFloatOpera.SelectedIndex = Val(ScriptTP.arrayParam(Begin + 4))
                 Combo_CondJpFloatLabel.Text = ScriptTP.arrayParam(Begin + 5)
