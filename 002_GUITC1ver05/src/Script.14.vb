@@ -415,6 +415,8 @@ Partial Public Class Script
     Private Sub ToolBtn_Step_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbStep.Click
         ' Runs on a worker thread, so the command writes and the state changes happen after the
         ' click handler returns.
+        ToolStripButtonEnabled(Me, tsbRun, False)
+        ToolStripButtonEnabled(Me, tsbStep, False)
         Task.Factory.StartNew(Sub()
                                   agent.Write(ODList.LdrCmd, 19, False)
                                   ' Command 19 is sent before 23, the same 19 that Pause sends.
@@ -427,6 +429,9 @@ Partial Public Class Script
 
                                   flag_UpdateReg = False
                                   isPause = True
+                                  canlisten = True
+                                  ' Counting this step makes the next Run take the resume path.
+                                  sendMachineCode = sendMachineCode + 1
 
                                   ControlEnabled(ToolStrip_StepEdit, False)
                                   ControlEnabled(btnFunctionAdd, False)
@@ -437,10 +442,6 @@ Partial Public Class Script
                                   ToolStripButtonEnabled(Me, tsbPause, False)
                                   ToolStripButtonEnabled(Me, tsbRun, True)
                                   ToolStripButtonEnabled(Me, tsbSaveToRom, False)
-
-                                  canlisten = True
-                                  ' Counting this step makes the next Run take the resume path.
-                                  sendMachineCode = sendMachineCode + 1
                               End Sub)
     End Sub
 
@@ -587,7 +588,10 @@ Partial Public Class Script
     ''' </summary>
     Private Sub GraphicBPToBPList()
         Task.Factory.StartNew(Sub()
-                                  clearAllBreakPoints()
+                                  For c As Integer = 1 To 7
+                                      agent.Write(CType(&H204202 + c - 1, UInt32), BPNONACTIVE, False)
+                                      bpList(c) = BPNONACTIVE
+                                  Next
 
                                   Dim i As Integer
                                   Dim j As Integer
