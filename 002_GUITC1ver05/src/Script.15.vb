@@ -347,7 +347,7 @@ Partial Public Class Script
                             ' Text containing "FR" is stored unchanged; otherwise the number is
                             ' scaled by 0.01, so 80 becomes "0.8". CDbl throws on non-numeric
                             ' text.
-                            If TBox_CurrCntLimit.Text.Contains("FR") Then
+                            If TBox_HomeCurrentLimit.Text.Contains("FR") Then
                                 Cnt.arrayParam(ArrParam + 5) = TBox_HomeCurrentLimit.Text
                             Else : Cnt.arrayParam(ArrParam + 5) = CStr(CDbl(TBox_HomeCurrentLimit.Text) * 0.01)
                             End If
@@ -656,7 +656,7 @@ Partial Public Class Script
                         MyLine = Text_GenLineTxt(Cnt.arrayFunc(j), Cnt, j)
                         tmpTVItem.SubItems.Add(MyLine)
                         'StateImageKey============================================
-                        If (j = BPOrgFn(tmpBPOrgInx)) And (BPOrgFn(tmpBPOrgInx) <> 0) Then
+                        If (tmpBPOrgInx < tmpBPNUM) AndAlso (j = BPOrgFn(tmpBPOrgInx)) Then
                             tmpTVItem.StateImageIndex = 1 '0 checked, '1 un-checked
                             tmpBPOrgInx = tmpBPOrgInx + 1
                         Else
