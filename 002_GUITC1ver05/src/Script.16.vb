@@ -463,9 +463,9 @@ Partial Public Class Script : Inherits Form : Implements IActivate
                 lvi.SubItems.Add(strLine)
 
                 ' Saved breakpoint rows are in ascending order, so one cursor walks them while the
-                ' rows are rebuilt. Unused slots stay 0, and the <> 0 test keeps them from
-                ' matching.
-                If Loopi = arrayBPActiveLocal(intRegisterIDLocal0) And arrayBPActiveLocal(intRegisterIDLocal0) <> 0 Then
+                ' rows are rebuilt. The cursor stops at the number of breakpoints found, so unused
+                ' slots are never read.
+                If intRegisterIDLocal0 < intRegisterIDLocal2 AndAlso Loopi = arrayBPActiveLocal(intRegisterIDLocal0) Then
                     lvi.StateImageIndex = 1
                     intRegisterIDLocal0 = intRegisterIDLocal0 + 1
                 Else
