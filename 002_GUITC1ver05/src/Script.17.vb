@@ -45,10 +45,10 @@ Partial Public Class Script
                     TPage.arrayFunc(index) = ""
 
                     TPage.TruePage(index).JumpTO = Current.Back_JumpTo
-                    TPage.TruePage(index).BreakPoint = Current.Back_BreakPoint
                     ' Current is pushed onto Forward_Stack only at the end of this iteration, so
                     ' this value is what redo of Add writes back.
                     Current.Forth_BreakPoint = TPage.TruePage(index).BreakPoint
+                    TPage.TruePage(index).BreakPoint = Current.Back_BreakPoint
                     TPage.arrayParam(8 * index + 0) = Current.Back_Param1
                     TPage.arrayParam(8 * index + 1) = Current.Back_Param2
                     TPage.arrayParam(8 * index + 2) = Current.Back_Param3
