@@ -338,7 +338,7 @@ Partial Public Class Script
                 ' This single forward cursor works because listbpstep is ascending: the scan ran
                 ' in index order and every shifted entry moved by the same amount. For example,
                 ' breakpoints at 2 and 5 with 3 steps pasted at 4 become 2 and 8.
-                If i = listbpstep(numBreakPoint) And listbpstep(numBreakPoint) <> 0 And numBreakPoint <= numBreakPointbef Then
+                If numBreakPoint < numBreakPointbef AndAlso i = listbpstep(numBreakPoint) Then
                     item.StateImageIndex = 1
                     numBreakPoint += 1
                 Else
