@@ -225,8 +225,8 @@ Partial Public Class Script
             PageEntity.arrayParam(temp_int * 8 + 1) = ValueRegConvert(TBox_HomeFastVel.Text, Unit2Cnt_V)
             PageEntity.arrayParam(temp_int * 8 + 2) = ValueRegConvert(TBox_HomeSlowVel.Text, Unit2Cnt_V)
             PageEntity.arrayParam(temp_int * 8 + 3) = ValueRegConvert(TBox_HomeAccDec.Text, Unit2Cnt_A)
-            PageEntity.arrayParam(temp_int * 8 + 4) = ValueRegConvert(TBox_HomeOffset.Text, Unit2Cnt_A)
-            If TBox_CurrCntLimit.Text.Contains("FR") Then
+            PageEntity.arrayParam(temp_int * 8 + 4) = ValueRegConvert(TBox_HomeOffset.Text, Unit2Cnt_P)
+            If TBox_HomeCurrentLimit.Text.Contains("FR") Then
                 PageEntity.arrayParam(temp_int * 8 + 5) = TBox_HomeCurrentLimit.Text
             Else
                 ' The text must be numeric here. It is scaled by 0.01, so 50 is stored as 0.5.
