@@ -536,12 +536,15 @@ Partial Public Class Script
         Dim FileName As String = ""
         FileName = sfdPanelText.FileName
         lnkfileWriter = New StreamWriter(FileName, False)
-        PageTmp = TabPage_List(TabControl_ScriptNumber.SelectedIndex)
-        For i As Integer = 0 To PageTmp.StepSize - 1
-            LineTxt = PageTmp.FunctionText.Items(i).SubItems(1).Text
-            lnkfileWriter.WriteLine(LineTxt)
-        Next
-        lnkfileWriter.Close()
+        Try
+            PageTmp = TabPage_List(TabControl_ScriptNumber.SelectedIndex)
+            For i As Integer = 0 To PageTmp.StepSize - 1
+                LineTxt = PageTmp.FunctionText.Items(i).SubItems(1).Text
+                lnkfileWriter.WriteLine(LineTxt)
+            Next
+        Finally
+            lnkfileWriter.Close()
+        End Try
     End Sub
 
 End Class
