@@ -58,10 +58,14 @@ Partial Public Class Script
                                                   fileIsNonReady = False
                                                   flashWrn = FLASH_Warn.No_Warn
                                                   'Copy the VM ImplementationFile to Flash file ....
-                                                  Dim Acc1 As New System.IO.FileInfo(functionPath)
-                                                  ' Overwrite is on, so the local flash copy is
-                                                  ' replaced to match the code the drive now reports.
-                                                  Acc1.CopyTo(flashCodeFile, True)
+                                                  ' An empty path means the script came from the flash
+                                                  ' copy itself, which already matches the drive.
+                                                  If Not String.IsNullOrEmpty(functionPath) Then
+                                                      Dim Acc1 As New System.IO.FileInfo(functionPath)
+                                                      ' Overwrite is on, so the local flash copy is
+                                                      ' replaced to match the code the drive now reports.
+                                                      Acc1.CopyTo(flashCodeFile, True)
+                                                  End If
                                                   closePb()
                                               Else
                                                   ToolStripButtonEnabled(Me, tsbSaveToRom, True)
