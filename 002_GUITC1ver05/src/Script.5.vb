@@ -531,14 +531,13 @@ Partial Public Class Script
 
 
     ''' <summary>
-    ''' Off the UI thread, the Invoke only runs the getter there and drops its result. The function
-    ''' then returns Nothing, which is 0 as an Integer. Callers on other threads therefore always
-    ''' get the first tab.
+    ''' Off the UI thread, the Invoke runs the getter there and returns its result. If the Invoke
+    ''' fails, the function returns Nothing, which is 0 as an Integer.
     ''' </summary>
     Private Function tcScriptNumberSelectedIndex() As Integer
         If TabControl_ScriptNumber.InvokeRequired Then
             Try
-                TabControl_ScriptNumber.Invoke(New EventHandler(Sub() tcScriptNumberSelectedIndex()))
+                Return CInt(TabControl_ScriptNumber.Invoke(New Func(Of Integer)(AddressOf tcScriptNumberSelectedIndex)))
             Catch ex As Exception
 
             End Try
@@ -842,7 +841,7 @@ Partial Public Class Script
         TBox_PositionTrackTime.Text = 0
         TBox_PositionFollowWdw.Text = 0
         TBox_PositionFollowTime.Text = 0
-        TBox_VelocityLimit.Text = 0
+        TBox_VelocityLimit.Text = 10000000
         TBox_VelLoopVp.Text = "0"
         TBox_VelLoopVi.Text = "0"
         TBox_VModeVelocity.Text = 0
