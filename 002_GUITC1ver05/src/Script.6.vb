@@ -29,7 +29,7 @@ Partial Public Class Script
         If Not SaveFile() Then Exit Sub
 
         ' Undo and redo history is dropped only after a successful save. The direct save below
-        ' drops it even when the save failed.
+        ' does the same.
         Forward_Stack.Clear()
         Operate_Stack.Clear()
         ToolStripButtonEnabled(Me, StripBtn_CaclUndo, False)
@@ -49,9 +49,11 @@ Partial Public Class Script
 
         If functionPath IsNot Nothing And Not functionPath = "" Then
             '保存文件
+            fileIsNonReady = False
             WriteToFile()
+            If fileIsNonReady Then Exit Sub
         Else
-            SaveFile()
+            If Not SaveFile() Then Exit Sub
         End If
 
         Forward_Stack.Clear()
@@ -98,6 +100,7 @@ Partial Public Class Script
                 End If
             End If
         End If
+        Try
         Do While ReadFile.EndOfStream = False
             line = ReadFile.ReadLine
             Dim str_array() As String = Split(line, " ")
@@ -120,8 +123,8 @@ Partial Public Class Script
             For i = 1 To num
                 If IsNumeric(str_array(i)) = False Then
                     str = Mid(str_array(i), 1, 2)
-                    ' Only the one character after the two-letter prefix is read as the index.
-                    num = Val(Mid(str_array(i), 3, 1))
+                    ' The characters after the two-letter prefix are read as the index.
+                    num = Val(Mid(str_array(i), 3))
                     If str <> "IR" And str <> "FR" Then Throw New ApplicationException
                     If num < 1 Or num > SCRIPTNUM Then Throw New ApplicationException
                     ' Validation of the file ends at the first IR/FR token found.
@@ -131,8 +134,10 @@ Partial Public Class Script
 
         Loop
 check:
-        ReadFile.Close()
-        ReadFile.Dispose()
+        Finally
+            ReadFile.Close()
+            ReadFile.Dispose()
+        End Try
     End Sub
     Private Sub LoadFunctions2()
         Dim currentpage = New ScriptTabPage
@@ -196,6 +201,7 @@ check:
 
         m = 0
 
+        Try
         Do While ReadFile.EndOfStream = False
             line = ReadFile.ReadLine
             str_array = Split(line, " ")
@@ -231,8 +237,9 @@ check:
                 m = m + 1
             End If
         Loop
-
-        ReadFile.Close()
+        Finally
+            ReadFile.Close()
+        End Try
 
         'pre-handle file finished. Now initialize form, add tabs and add functions...
         If str_nametemp.Count = 0 Or str_desctemp.Count = 0 Then
@@ -610,17 +617,19 @@ check:
         If (SaveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             functionPath = SaveFileDialog.FileName
             If functionPath IsNot Nothing Then
+                fileIsNonReady = False
                 WriteToFile()
             End If
 
         Else
-            ' Cancelling the dialog still saves, to flashCodeFile, and returns True, so callers go
-            ' on as after a save.
+            ' Cancelling the dialog still saves, to flashCodeFile, but returns False, since the
+            ' chosen file was not saved.
             functionPath = flashCodeFile
             WriteToFile()
+            Return False
         End If
 
-        Return True
+        Return Not fileIsNonReady
 
     End Function
     '保存文件流程
@@ -694,6 +703,7 @@ check:
             If len = 0 Then
                 TheName = TabPage_List(j).Name
                 ShowWarning(Me, TheName & " is a blank script", True, "Warning")
+                fileIsNonReady = True
                 textStreamWriter.Close()
                 Exit Sub
             End If
