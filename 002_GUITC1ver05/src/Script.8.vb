@@ -293,7 +293,7 @@ Partial Public Class Script
                 retStrTemp &= IntOpr
                 If Not IntOpr = "" Then
                     If IntOpr = "NOT" Then
-                        retStrTemp &= "NOT " & Tpage.arrayParam(8 * Shift + 3)
+                        retStrTemp &= " " & Tpage.arrayParam(8 * Shift + 3)
                     Else
                         ' Slot 2 "0" marks slot 3 as a literal; otherwise slot 3 is shown as an IR
                         ' number.
