@@ -3,6 +3,7 @@ Imports System.Threading.Tasks
 Public Class ScriptSendData
     Private Shared ReadOnly _instance As New Lazy(Of ScriptSendData)(Function() New ScriptSendData(), System.Threading.LazyThreadSafetyMode.ExecutionAndPublication)
     Private Start_Flag As Boolean = False
+    Private ReadOnly sendLock As New Object()
     Private agent As ComLib.RS232Agent = ComLib.RS232Agent.Instance
     Public Shared ReadOnly Property Instance() As ScriptSendData
         Get
@@ -20,8 +21,12 @@ Public Class ScriptSendData
             Exit Sub
         End If
 
+        SyncLock sendLock
+            If Start_Flag Then Exit Sub
+            Start_Flag = True
+        End SyncLock
         Task.Factory.StartNew(Sub()
-                                  Start_Flag = True
+                                  Try
                                   RaiseEvent ScriptSend_Status(0)
                                   Dim count As Integer = Data.Count
                                   ' This is the last block index. 130 bytes gives Ceiling(2.03 -
@@ -47,6 +52,9 @@ Public Class ScriptSendData
                                       If Start_Flag = False Then Exit Sub
                                   Next
                                   Start_Flag = False
+                                  Catch ex As Exception
+                                  Start_Flag = False
+                                  End Try
                               End Sub)
     End Sub
     Public Sub Stop_SendScript()
