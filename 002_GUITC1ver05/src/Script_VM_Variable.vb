@@ -419,7 +419,7 @@ New Variable(VType.FLOAT, RWAuthority.ReadWrite, "\t.asg Table+ 652,SetptsIqTgt\
 New Variable(VType.FLOAT, RWAuthority.ReadWrite, "\t.asg Table+ 654,SetptsVdRef\n"), _
 New Variable(VType.LONGLONG, RWAuthority.Read, "\t.asg Table+ 656,SetptsPosRefAux\n"), _
 New Variable(VType.INT, RWAuthority.ReadWrite, "\t.asg Table+ 658,SetptsPosRefSoft\n"), _
-New Variable(VType.FLOAT, RWAuthority.ReadWrite, "\t.asg Table+ 660,SetptsVdRef\n"), _
+New Variable(VType.FLOAT, RWAuthority.ReadWrite, "\t.asg Table+ 660,SetptsPosTgt\n"), _
 New Variable(VType.LONGLONG, RWAuthority.Read, "\t.asg Table+ 662,SetptsVelRefAux\n"), _
 New Variable(VType.INT, RWAuthority.ReadWrite, "\t.asg Table+ 664,SetptsVelRefSoft\n"), _
 New Variable(VType.INT, RWAuthority.ReadWrite, "\t.asg Table+ 666,SetptsVelTgt\n"), _
