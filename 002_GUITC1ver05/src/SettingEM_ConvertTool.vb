@@ -153,6 +153,10 @@ Public Class SettingEM_ConvertTool
             ' A finer spacing only adds points, so once one exceeds 255 no smaller power is tried.
             ' Lists stored before it are kept.
             If BlockStoreList.Count > 255 Then
+                If eachBlocklist.Count = 0 Then
+                    ShowWarning(Me, "Too much points to convert.", True, "Warning")
+                    Return
+                End If
                 Exit Do
             End If
             eachBlocklist.Add(BlockStoreList)
@@ -431,7 +435,7 @@ Public Class SettingEM_ConvertTool
 
     Private Sub dgvConverted_CellEndEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvConverted.CellEndEdit
         ' Edits must stay below the converted spacing; power 8 allows |value| < 256.
-        If Not IsNumeric(dgvConverted.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) OrElse Math.Abs(Val(dgvConverted.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)) >= (2 ^ power) Then
+        If Not IsNumeric(dgvConverted.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) OrElse Math.Abs(Val(dgvConverted.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)) * CurrentUnitToCount(1) >= (2 ^ power) Then
             dgvConverted.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = ConvertedCellTempValue
         End If
         If dgvConverted.CurrentRow.Index = dgvConverted.Rows.Count - 1 Then
@@ -473,7 +477,7 @@ Public Class SettingEM_ConvertTool
                 ' Takes the first converted segment whose end reaches the hovered X, or index 0 if
                 ' none does.
                 For i As Integer = 0 To NewList.Count - 2
-                    If NewList(i + 1).position >= ChartView.Series(0).Points(result.PointIndex).XValue Then
+                    If Math.Round(NewList(i + 1).position / CurrentUnitToCount(0), 2) >= ChartView.Series(0).Points(result.PointIndex).XValue Then
                         ConvPoint = i
                         Exit For
                     End If
@@ -520,7 +524,7 @@ Public Class SettingEM_ConvertTool
                 ' Takes the first original point at or past X, or the last point if none is.
                 For i As Integer = 0 To OriPointArray.Length - 1
                     If i <> OriPointArray.Length - 1 Then
-                        If OriPointArray(i).position >= ChartView.Series(1).Points(result.PointIndex).XValue Then
+                        If Math.Round(OriPointArray(i).position / CurrentUnitToCount(0) + Val(TxtBox_Start.Text), 2) >= ChartView.Series(1).Points(result.PointIndex).XValue Then
                             OriPoint = i
                             Exit For
                         End If
@@ -594,12 +598,12 @@ Public Class SettingEM_ConvertTool
         If caller.Equals(TxtBox_Points) Then            ' *點數
             DataGridViewClear(dgvUserDefine)
             DataGridViewClear(dgvConverted)
-            ' The grid and array are rebuilt with zero errors. Array positions stay zero until the
-            ' next CellEnter rebuild.
+            ' The grid and array are rebuilt with zero errors. Array positions are recomputed in
+            ' counts relative to start.
             ReDim OriPointArray(tempPointCount - 1)
             For i = 0 To tempPointCount - 1
                 DataGridViewAdd(dgvUserDefine, (i + 1), tempStart + (i * tempInterval), "0")
-                OriPointArray(i) = New ErrMapBinder(0.0, 0.0)
+                OriPointArray(i) = New ErrMapBinder(i * tempInterval * CurrentUnitToCount(0), 0.0)
             Next
         Else
             ' Start or interval changed: errors are kept and positions recomputed. The grid must
