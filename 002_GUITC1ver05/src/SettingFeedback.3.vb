@@ -271,9 +271,15 @@ Partial Public Class SettingFeedback
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
         ' For a linear motor only a warning is shown and no ENID is sent.
         If ModuleUnit.MotTyp = ModuleUnit.MotorType.Rotary Then
-            ' The text is parsed as hexadecimal, with an optional 0x prefix. Text that is not
-            ' hexadecimal, or is wider than 32 bits, throws here.
-            Dim tmp As UInt32 = Convert.ToUInt32(txtTWAReceiveENID.Text, 16)
+            ' The text is parsed as hexadecimal, with an optional 0x prefix. Text that is empty,
+            ' not hexadecimal, or wider than 32 bits shows a warning and nothing is sent.
+            Dim tmp As UInt32
+            Try
+                tmp = Convert.ToUInt32(txtTWAReceiveENID.Text, 16)
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is ArgumentException
+                ModuleCrossThreads.ShowWarning(Me, "Invalid ENID value.", True, "Warning")
+                Exit Sub
+            End Try
             KeyInENID(tmp)
         Else
             ModuleCrossThreads.ShowWarning(Me, "Can't set when motor type is linear.", True, "Warning")
