@@ -131,6 +131,10 @@ Partial Class SettingFeedback
         If (PolePitchCnts.Contains(".")) Then
             ' Digits are counted from the text, so trailing zeros count: "12.50" gives 1250/100.
             digitAfterDecimalPoint = PolePitchCnts.Length() - (PolePitchCnts.IndexOf(".") + 1)
+            ' Drop decimal digits while the scaled value does not fit, so Mul and Div keep the ratio.
+            While (digitAfterDecimalPoint > 0 AndAlso CDbl(PolePitchCnts) * System.Math.Pow(10, digitAfterDecimalPoint) > Int32.MaxValue)
+                digitAfterDecimalPoint -= 1
+            End While
             ' Mul is capped at Int32.MaxValue even though it is a UInt32.
             If (CDbl(PolePitchCnts) * System.Math.Pow(10, digitAfterDecimalPoint) > Int32.MaxValue) Then
                 valueMul = Int32.MaxValue
