@@ -259,7 +259,7 @@ Partial Public Class SettingFeedback
         Select Case Revisions.ControlFunction > 5 '20140507 Add
             Case True
 
-                Dim Temp1 As UInteger, Temp2 As UShort, Temp3, Temp4 As UInteger
+                Dim Temp1 As UInteger, Temp2 As UInteger, Temp3, Temp4 As UInteger
 
                 Temp1 = CUInt(Await GetValueAsync(CType(&H321501, ComLib.ODList)))
                 Temp2 = CUShort(Await GetValueAsync(CType(&H321502, ComLib.ODList)))
@@ -274,8 +274,8 @@ Partial Public Class SettingFeedback
                         Temp3 = CUInt(Await GetValueAsync(CType(&H320F03, ComLib.ODList)))
 
                         ' Pole pairs = resolution / Temp1 * Temp2, e.g. 10000 / 2500 * 2 = 8. A
-                        ' result above 65535 makes CUShort throw.
-                        Dim Temp5 As UShort = CUShort(Math.Round(Math.Round(Math.Round(CDbl(Temp3) / CDbl(Temp1) * CDbl(Temp2)))))
+                        ' result above 4294967295 makes CUInt throw.
+                        Dim Temp5 As UInteger = CUInt(Math.Round(Math.Round(Math.Round(CDbl(Temp3) / CDbl(Temp1) * CDbl(Temp2)))))
 
                         ' A small ratio rounds to 0, e.g. 100 / 1000 * 1 = 0.1 -> 0, so it is
                         ' forced to 1.
