@@ -156,12 +156,14 @@ Partial Public Class SettingFieldbus
 
 
         For index1 As Integer = 0 To RxPDO.Length - 1
-            AddHandler RxPDO(index1).applyButton.Click, Sub(s As Object, p As EventArgs) Sleep100BeforeCall(AddressOf btnApplyWaitingThread_Click, index1)
+            Dim i1 As Integer = index1
+            AddHandler RxPDO(index1).applyButton.Click, Sub(s As Object, p As EventArgs) Sleep100BeforeCall(AddressOf btnApplyWaitingThread_Click, i1)
 
             For index2 As Integer = 0 To 3
+                Dim i2 As Integer = index2
                 ' The index must be hex with a 0x prefix and at least one digit, in the range 0 to
                 ' &HFFFF. The sub-index below uses the same pattern with the range 0 to 255.
-                TextBoxBinderPatternAndCompare(RxPDO(index1).subItem(index2).txtIdx, Sub(state As Object) DeleteSpaceBeforeCall(waitForEndOfUpdate(RxPDO(index1).subItem(index2))), "^0[xX]{1}[0-9a-fA-F]{1}[0-9a-fA-F]*$\b", (16).ToString, 0, &HFFFFUS, False)
+                TextBoxBinderPatternAndCompare(RxPDO(index1).subItem(index2).txtIdx, Sub(state As Object) DeleteSpaceBeforeCall(waitForEndOfUpdate(RxPDO(i1).subItem(i2))), "^0[xX]{1}[0-9a-fA-F]{1}[0-9a-fA-F]*$\b", (16).ToString, 0, &HFFFFUS, False)
 
                 ' The sub-index callback is empty, so editing this box sends nothing to the
                 ' device.
@@ -176,10 +178,12 @@ Partial Public Class SettingFieldbus
         Next
 
         For index1 As Integer = 0 To TxPDO.Length - 1
-            AddHandler TxPDO(index1).applyButton.Click, Sub(s As Object, p As EventArgs) Sleep100BeforeCall(AddressOf btnApplyWaitingThread_Click, index1)
+            Dim i1 As Integer = index1
+            AddHandler TxPDO(index1).applyButton.Click, Sub(s As Object, p As EventArgs) Sleep100BeforeCall(AddressOf btnApplyWaitingThread_Click, i1)
 
             For index2 As Integer = 0 To 3
-                TextBoxBinderPatternAndCompare(TxPDO(index1).subItem(index2).txtIdx, Sub(state As Object) DeleteSpaceBeforeCall(waitForEndOfUpdate(TxPDO(index1).subItem(index2))), "^0[xX]{1}[0-9a-fA-F]{1}[0-9a-fA-F]*$\b", (16).ToString, 0, &HFFFFUS, False)
+                Dim i2 As Integer = index2
+                TextBoxBinderPatternAndCompare(TxPDO(index1).subItem(index2).txtIdx, Sub(state As Object) DeleteSpaceBeforeCall(waitForEndOfUpdate(TxPDO(i1).subItem(i2))), "^0[xX]{1}[0-9a-fA-F]{1}[0-9a-fA-F]*$\b", (16).ToString, 0, &HFFFFUS, False)
 
                 TextBoxBinderPatternAndCompare(TxPDO(index1).subItem(index2).txtSubIdx, Sub()
                                                                                         End Sub, "^0[xX]{1}[0-9a-fA-F]{1}[0-9a-fA-F]*$\b", (16).ToString, 0, 255.0, False)
@@ -287,7 +291,7 @@ Partial Public Class SettingFieldbus
 
         e.DrawBackground()
         Dim myBrush As Brush = SystemBrushes.WindowText
-        Select Case e.State
+        Select Case e.State And DrawItemState.Selected
             Case DrawItemState.Selected
 
                 e.Graphics.FillRectangle(SystemBrushes.Highlight, e.Bounds)
