@@ -88,6 +88,9 @@ Partial Public Class SettingFieldbus
     ''' so the drive never holds a half-edited mapping as active.
     ''' </summary>
     Private Sub clickWriteGroup(PDOArr() As PDOMapping, ByVal startIdx As ODList, ByVal buf As Integer)
+        For i As Integer = 0 To 3
+            PDOArr(buf).subItem(i).updateValue()
+        Next
         Threading.Interlocked.Exchange(breakBool, False)
         FieldbusWriteEvent.Reset()
         agent.Write(PDOArr(buf).ODindexOfLength, 0)    'å¯«0
@@ -106,8 +109,8 @@ Partial Public Class SettingFieldbus
             FieldbusWriteEvent.Reset()
             ' Entry address is startIdx + buf*&H100 + i, e.g. buf 1, i 2 gives startIdx + &H102.
             agent.Write(startIdx + (buf * &H100) + i, PDOArr(buf).subItem(i).getValue())
-            ' A timeout here is not checked; the loop goes on to the next entry.
-            FieldbusWriteEvent.WaitOne(2000)
+            ' A timeout here stops before the length is written back.
+            If FieldbusWriteEvent.WaitOne(2000) = False Then Exit Sub
             ' count is one past the last nonzero entry, so zeros at 0,2,3 and nonzero at 1 give 2.
             If CBool(PDOArr(buf).subItem(i).getValue()) = True Then count = i + 1
         Next
