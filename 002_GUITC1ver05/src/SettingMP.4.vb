@@ -142,7 +142,7 @@ Partial Public Class SettingMP
     End Sub
 
     Private Sub limitReadyTime()
-        TextBoxLimiter(txtReadyTime, False, False, 1, 100000)
+        TextBoxLimiter(txtReadyTime, False, False, 1, UInt16.MaxValue)
     End Sub
 
     Private Sub setOverFreqLevel()
