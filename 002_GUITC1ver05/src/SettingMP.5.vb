@@ -64,7 +64,7 @@ Partial Public Class SettingMP
 
         ' The limit fields are re-enabled whenever bits 6 and 7 are not both set.
         If moveForward And moveBackward Then
-            If MotTyp = MotorType.Linear Or MotorType.Rotary Then
+            If MotTyp = MotorType.Linear Or MotTyp = MotorType.Rotary Then
                 ControlEnabled(Me.txtCommandForwardLimit, False)
                 ControlEnabled(Me.txtCommandBackwardLimit, False)
             End If
