@@ -46,7 +46,7 @@ Public Class SettingMT
             motorOperationTimer.Stop()
             ' Activated removes "Rotary type" and this puts it back, both only when
             ' ControlFunction is 5 or less. While the page is active the item is absent.
-            If Revisions.ControlFunction <= 5 Then cbbMotorType.Items.Add("Rotary type")
+            If Revisions.ControlFunction <= 5 AndAlso Not cbbMotorType.Items.Contains("Rotary type") Then cbbMotorType.Items.Add("Rotary type")
         End If
     End Sub
 
