@@ -363,9 +363,8 @@ Public Class SettingMotorData_DefineNewMotor
         If Revisions.EncoderFeedback > 4 Then
             Dim fundTemp As UInteger = Convert.ToUInt32(txtFundCycleCnt.Text)
             ' Resolution is the interpolation factor times the fundamental cycle count, e.g. 1024
-            ' × 2 = 2048. The product is a UInteger, so a result above UInteger.MaxValue raises
-            ' OverflowException.
-            Dim encRes = interFactor * fundTemp
+            ' × 2 = 2048. The product is a ULong, so any two UInteger inputs fit.
+            Dim encRes = CULng(interFactor) * fundTemp
             ControlText(lblSinCosEncResResult, encRes)
         End If
     End Sub
@@ -374,7 +373,7 @@ Public Class SettingMotorData_DefineNewMotor
         If Revisions.EncoderFeedback > 4 Then
             Dim interFactorTemp As UInteger = Convert.ToUInt32(txtInterpolationFactor.Text)
             Dim fundTemp As UInteger = Convert.ToUInt32(txtFundCycleCnt.Text)
-            Dim encRes = interFactorTemp * fundTemp
+            Dim encRes = CULng(interFactorTemp) * fundTemp
             ControlText(lblSinCosEncResResult, encRes)
         End If
     End Sub
