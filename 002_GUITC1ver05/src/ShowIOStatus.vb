@@ -77,7 +77,7 @@ Public Class ShowIOStatus
             Next
 
             Total = 0
-            For J = 0 To 2
+            For J = 0 To DInPinCnt.Count - 1
                 Total += DInPinCnt(J)
             Next
 
