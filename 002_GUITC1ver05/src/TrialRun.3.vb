@@ -281,9 +281,9 @@ Partial Public Class TrialRun
 
         Dim btn As Button = CType(sender, Button)
 
-        ' If a conversion or write below throws, the button stays disabled, because no Try/Finally
-        ' re-enables it.
+        ' If a conversion or write below throws, the Finally block still re-enables the button.
         btn.Enabled = False
+        Try
 
         ' At this moment, Internal control mode is same as pull down combobox index
         ' PP, PV, PC, comes last is set to absolute number to avoid any change in the future.
@@ -320,7 +320,9 @@ Partial Public Class TrialRun
                 RunCur(Convert.ToSingle(txtPCTC.Text), IIf(Revisions.ControlLoop = 1, curPeak, CurContF32))
         End Select
 
-        btn.Enabled = True
+        Finally
+            btn.Enabled = True
+        End Try
 
     End Sub
 
