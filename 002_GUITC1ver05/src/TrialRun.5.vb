@@ -98,7 +98,7 @@ Partial Public Class TrialRun
             ' (±2147483647) is allowed, converted to user units.
             If PP_Limit = 0 And PP_Limit_Pos = 0 Then
                 TextBoxLimiter(txtPPTP, False, True, 0, 2147483647 * CntToUnit_P)
-                TextBoxLimiter(txtDPTP, False, True, -2147483647 * CntToUnit_P, 2147483647 * CntToUnit_P)
+                TextBoxLimiter(txtDPTP, True, True, -2147483647 * CntToUnit_P, 2147483647 * CntToUnit_P)
                 TextBoxLimiter(txtPP_AbsPosA, True, True, -2147483647 * CntToUnit_P, 2147483647 * CntToUnit_P)
                 TextBoxLimiter(txtPP_AbsPosB, True, True, -2147483647 * CntToUnit_P, 2147483647 * CntToUnit_P)
             Else
