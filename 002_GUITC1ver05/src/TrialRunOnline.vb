@@ -264,11 +264,11 @@ Partial Public Class TrialRun
                 Dim t1 As Double = Math.Sqrt(2 * a / (acc + acc * acc / dec))
                 Dim t2 As Double = acc * t1 / dec
                 time = t1 + t2
-                If time * acc < vmax Then
+                If t1 * acc < vmax Then
                     time = t1 + t2
                 Else
                     ' This is the trapezoid case: cruise time plus half of each ramp. For length
-                    ' 10000, acc = dec = 1000 and vmax 2000, t1 = t2 ≈ 3.16 gives 6.32 * 1000 ≥
+                    ' 10000, acc = dec = 1000 and vmax 2000, t1 = t2 ≈ 3.16 gives 3.16 * 1000 ≥
                     ' 2000, so the time is 5 + 1 + 1 = 7.
                     time = a / vmax + (vmax / 2) / acc + (vmax / 2) / dec
                 End If
