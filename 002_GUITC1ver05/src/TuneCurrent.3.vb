@@ -319,6 +319,10 @@ Partial Public Class TuneCurrent
         BodePlotPhase(Chart2, bodePlotData.Freq, bodePlotData.Phase, True)
 
         btnZoom.FlatStyle = Windows.Forms.FlatStyle.Standard
+        RemoveHandler Chart1.MouseMove, AddressOf Chart1_MouseMove
+        RemoveHandler Chart2.MouseMove, AddressOf Chart1_MouseMove
+        AddHandler Chart1.MouseMove, AddressOf Chart1_MouseMove
+        AddHandler Chart2.MouseMove, AddressOf Chart1_MouseMove
 
         ' Chart1 annotations 3, 4 and 5 and Chart2 annotations 0, 1 and 2 are the cursor label and
         ' lines placed by Chart1_MouseMove.
@@ -567,7 +571,7 @@ Partial Public Class TuneCurrent
                 XpProgressBarColorBarBorder(pbAT, Color.Red)
                 ' The fault code is looked up in AtErrCode_LUT and appended to the state name
                 ' already shown on the bar.
-                ControlText(pbAT, pbAT.Text + ", " + AtErrCode_LUT(sts.ErrorCode))
+                ControlText(pbAT, ModuleRegex.CamelCase(sts.FSM.ToString) + ", " + AtErrCode_LUT(sts.ErrorCode))
                 WorkingDone()
 
         End Select
