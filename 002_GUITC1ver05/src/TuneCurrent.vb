@@ -86,7 +86,7 @@ Partial Public Class TuneCurrent
     ''' count wraps after about 49.7 days, so elapsed time should be taken as the difference of two
     ''' readings, never from one reading alone.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
 #End Region
 End Class
