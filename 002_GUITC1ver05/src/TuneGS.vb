@@ -31,6 +31,7 @@ Public Class TuneGS
 
     Dim tsmis() As ToolStripMenuItem
     Dim selectTsmiIndex As Integer = 0
+    Dim deactivateCount As Integer = 0
 
     ''' <summary>
     ''' Index 0 holds the unsuffixed box, and 1 and 2 hold the boxes ending in 1 and 2. The arrays
@@ -151,6 +152,7 @@ Public Class TuneGS
     Private Sub TuneGS_Deactivate(sender As System.Object, e As System.EventArgs) Handles MyBase.Deactivate
         ' Stops heartbeat updates while the page is inactive, and TuneGS_Activated subscribes
         ' again.
+        deactivateCount += 1
         RemoveHandler ModuleHeartBeat.HeartBeat, AddressOf HeartBeatHandler
         ModuleHeartBeat.StopRecording(500)
     End Sub
@@ -249,6 +251,7 @@ Public Class TuneGS
             Exit Sub
         End If
         ModuleDataReader.clearRequestAndReceive()
+        Dim startDeactivateCount As Integer = deactivateCount
         ' All five reads are started before the first Await, so they are queued together after the
         ' reader is cleared.
         Dim GainModeTask As Task(Of Object) = ModuleDataReader.GetValueAsync(ComLib.ODList.GS_GainMode)
@@ -288,6 +291,7 @@ Public Class TuneGS
             ModuleCrossThreads.ControlText(lblSwitchLevelUnit, "cnt")
             ModuleCrossThreads.ControlText(lblSwitchHysteresisLevelUnit, "cnt")
         End If
+        If startDeactivateCount <> deactivateCount Then Exit Sub
         ModuleHeartBeat.StartRecording({ModuleHeartBeat.ChShowList.Din}, 100)
         ' Removing first keeps repeated activations from subscribing HeartBeatHandler more than
         ' once.
