@@ -4,6 +4,8 @@ Partial Public Class TunePhase
     Inherits System.Windows.Forms.Form
     Implements IActivate
 
+    Private hallPlotGraphics As System.Drawing.Graphics
+
     ''' <summary>
     ''' Reactivation reuses the Activated handler, so both paths behave the same.
     ''' </summary>
@@ -166,7 +168,9 @@ Partial Public Class TunePhase
             PhasingDataList.Clear()
             plotBuffer.Dispose()
 
-            plotBuffer = currentContext.Allocate(pnlPlot.CreateGraphics(), pnlPlot.ClientRectangle)
+            If hallPlotGraphics IsNot Nothing Then hallPlotGraphics.Dispose()
+            hallPlotGraphics = pnlPlot.CreateGraphics()
+            plotBuffer = currentContext.Allocate(hallPlotGraphics, pnlPlot.ClientRectangle)
             drawGrid(plotBuffer.Graphics)
             plotBuffer.Render()
 
@@ -308,7 +312,9 @@ Partial Public Class TunePhase
         ElseIf ModuleCrossThreads.tabControlSelectedIndex(tc) = 1 Then
 
             plotBuffer.Dispose()
-            plotBuffer = currentContext.Allocate(pnlPlot.CreateGraphics(), pnlPlot.ClientRectangle)
+            If hallPlotGraphics IsNot Nothing Then hallPlotGraphics.Dispose()
+            hallPlotGraphics = pnlPlot.CreateGraphics()
+            plotBuffer = currentContext.Allocate(hallPlotGraphics, pnlPlot.ClientRectangle)
             drawGrid(plotBuffer.Graphics)
 
             ModuleCrossThreads.ControlText(txtManualXValue, "")
