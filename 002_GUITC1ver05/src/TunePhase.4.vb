@@ -144,20 +144,20 @@ Partial Public Class TunePhase
                 'draw substraction title
                 str = (countTheta / 6).ToString()
                 length = TextRenderer.MeasureText(str, lblFont)
-                g.DrawString(str, lblFont, New SolidBrush(Color.White), New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 10))
+                g.DrawString(str, lblFont, Brushes.White, New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 10))
             Else
                 'draw substraction title
                 str = countTheta.ToString()
                 length = TextRenderer.MeasureText(str, lblFont)
-                g.DrawString(countTheta, lblFont, New SolidBrush(Color.White), New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 7))
-                g.DrawString("—", lblFont, New SolidBrush(Color.White), New PointF(pos - (length.Width / 2) - 3, pbHeight - drawingPadding.Bottom + 16))
-                g.DrawString("6", lblFont, New SolidBrush(Color.White), New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 27))
+                g.DrawString(countTheta, lblFont, Brushes.White, New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 7))
+                g.DrawString("—", lblFont, Brushes.White, New PointF(pos - (length.Width / 2) - 3, pbHeight - drawingPadding.Bottom + 16))
+                g.DrawString("6", lblFont, Brushes.White, New PointF(pos - (length.Width / 2), pbHeight - drawingPadding.Bottom + 27))
             End If
 
             'draw Label to show magnitude per scale
             If xPos = drawingPadding.Left Then
                 length = TextRenderer.MeasureText("(Cycle)", lblFont)
-                g.DrawString("(Cycle)", lblFont, New SolidBrush(Color.DimGray), New PointF(pos - (length.Width / 3), pbHeight - drawingPadding.Bottom + 28))
+                g.DrawString("(Cycle)", lblFont, Brushes.DimGray, New PointF(pos - (length.Width / 3), pbHeight - drawingPadding.Bottom + 28))
             End If
 
             X += interval
@@ -180,7 +180,7 @@ Partial Public Class TunePhase
             ' plain rounded values.
             Dim label As String = IIf(scaleCurrent > 1000 OrElse scaleCurrent < 0.001, value.ToString("0.###E+0", CultureInfo.InvariantCulture), Math.Round(value, 3))
             Dim length As SizeF = TextRenderer.MeasureText(label, lblFont)
-            g.DrawString(label, lblFont, New SolidBrush(Color.White), New PointF(drawingPadding.Left - length.Width, yPos - (length.Height / 2)))
+            g.DrawString(label, lblFont, Brushes.White, New PointF(drawingPadding.Left - length.Width, yPos - (length.Height / 2)))
             X += 1
 
             'draw Label to show magnitude per scale
@@ -188,7 +188,8 @@ Partial Public Class TunePhase
                 Dim strFormat As New StringFormat
                 strFormat.FormatFlags = StringFormatFlags.DirectionVertical
                 length = TextRenderer.MeasureText("(HallCode)", lblFont)
-                g.DrawString("(HallCode)", lblFont, New SolidBrush(Color.DimGray), New PointF(drawingPadding.Left - 35, yPos - 15), strFormat)
+                g.DrawString("(HallCode)", lblFont, Brushes.DimGray, New PointF(drawingPadding.Left - 35, yPos - 15), strFormat)
+                strFormat.Dispose()
             End If
         Next
     End Sub
