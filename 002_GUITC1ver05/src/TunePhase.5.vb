@@ -241,8 +241,8 @@ Partial Public Class TunePhase
                         ' bounds are fixed on entry, so the "hth" keys added here are not
                         ' revisited.
                         If EdgeDic.Keys(i)(0) = EdgeDic.Keys(j).Substring(EdgeDic.Keys(j).Length - 1, 1) Then
-                            If EdgeDic.Keys(i)(0) = edgeHall.ToString Then
-                                ' Hall edgeHall spans 2π, so 2π is added before averaging.
+                            If EdgeDic.Keys(i)(0) = edgeHall.ToString AndAlso EdgeDic.Values(i) < EdgeDic.Values(j) Then
+                                ' When hall edgeHall spans 2π, 2π is added before averaging.
                                 ' Example: out 0.1, in 5.9 gives (0.1 + 5.9 + 6.283) / 2 = 6.142.
                                 Dim middle As Single = (EdgeDic.Values(i) + EdgeDic.Values(j) + (2 * Math.PI)) / 2
                                 If middle > 2 * Math.PI Then
@@ -281,7 +281,9 @@ Partial Public Class TunePhase
     Private Sub drawACircle(ByRef g As Graphics, ByRef center As PointF, ByVal radius As Integer, ByVal c As Color, ByVal alpha As Byte)
         Dim penC As Color = Color.FromArgb(alpha, c.R, c.G, c.B)
         Dim drawingPen As Rectangle = New Rectangle(center.X - radius, center.Y - radius, radius * 2, radius * 2)
-        g.FillEllipse(New SolidBrush(penC), drawingPen)
+        Using br As New SolidBrush(penC)
+            g.FillEllipse(br, drawingPen)
+        End Using
     End Sub
 
     Private Sub hallEdgeChecker(ByVal hallNumber As Integer, ByVal radian As Single)
