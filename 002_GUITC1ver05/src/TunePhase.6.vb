@@ -4,6 +4,8 @@ Partial Public Class TunePhase
     Inherits Form
     Implements IActivate
 
+    Private plotTargetGraphics As Graphics
+
     Private Async Sub TunePhase_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' When offline and no stored data exists, only the mode tab text is cleared and no drive
         ' values are read.
@@ -102,7 +104,9 @@ Partial Public Class TunePhase
 
         If Await Task_HallSource > 0 Then tabControlSelectedIndexSet(tcHall, 1)
         plotBuffer.Dispose()
-        plotBuffer = currentContext.Allocate(pnlPlot.CreateGraphics(), pnlPlot.ClientRectangle)
+        If plotTargetGraphics IsNot Nothing Then plotTargetGraphics.Dispose()
+        plotTargetGraphics = pnlPlot.CreateGraphics()
+        plotBuffer = currentContext.Allocate(plotTargetGraphics, pnlPlot.ClientRectangle)
         drawGrid(plotBuffer.Graphics)
         plotBuffer.Render()
 
