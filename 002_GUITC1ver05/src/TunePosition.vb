@@ -30,7 +30,7 @@ Public Class TunePosition
     Private tracePlotData As Trace_Data 'for Save
     Private ttime As Double
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
 #Region " Public Modules "
     ' Re-activates the control.
@@ -119,8 +119,10 @@ Public Class TunePosition
         ' The button tags "0", "1" and "2" select the gain set and must match the Case values
         ' below.
         gainIndex = CType(btn.Tag, Int32)
+        cbbGainSet.SelectedIndex = gainIndex
 
         txtPosKp.Text = txtACPosKp.Text
+        PosGain(gainIndex).PosKp = Convert.ToSingle(txtACPosKp.Text)
 
         Select Case btn.Tag
             Case 0
