@@ -226,6 +226,10 @@ Partial Public Class TuneVelocity
             BodePlotPhase(Chart2, bodePlotData.Freq, bodePlotData.Phase, True)
 
             btnZoomMode.FlatStyle = FlatStyle.Standard
+            RemoveHandler Chart1.MouseMove, AddressOf Chart1_MouseMove
+            RemoveHandler Chart2.MouseMove, AddressOf Chart1_MouseMove
+            AddHandler Chart1.MouseMove, AddressOf Chart1_MouseMove
+            AddHandler Chart2.MouseMove, AddressOf Chart1_MouseMove
             ChartAnnotationsVisible(Chart1, 5, True)
             ChartAnnotationsVisible(Chart1, 4, True)
             ChartAnnotationsVisible(Chart1, 3, True)
@@ -269,6 +273,7 @@ Partial Public Class TuneVelocity
         ' For example, a velFreqMax of 3 and a slider at 50 give 10^3 * 50 / 100 = 500.
         Dim Gain As Single = (10 ^ velFreqMax) * (tbAutoCalculate.Value) / 100
         gainIndex = btn.Tag
+        cbbGainSet.SelectedIndex = gainIndex
 
         If gainIndex = btn.Tag Then
             txtVelKp.Text = txtACVelKp.Text
@@ -357,6 +362,11 @@ Partial Public Class TuneVelocity
         Dim isMotorOFF As Boolean = motorOperationFlag()
         If isMotorOFF Then
             ShowWarning(Me, Main.WarningStr_MotorOffTryAgain, True, "Warning")
+            Exit Sub
+        End If
+
+        ' A zero frequency has no finite period, so no trace is started.
+        If CSng(txtFrequency.Text) = 0 Then
             Exit Sub
         End If
 
