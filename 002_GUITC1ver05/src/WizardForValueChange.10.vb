@@ -61,8 +61,10 @@ Public Class WizardForValueChange
             End Select
         Next
         ' This needs an item selected in the loop above. If the drive's type was not listed,
-        ' SelectedItem is Nothing.
-        ControlText(txt_MT_CurrentEncoderType, cbb_MT_NewEncoderType.SelectedItem.ToString())
+        ' SelectedItem is Nothing and the current type is left as it is.
+        If cbb_MT_NewEncoderType.SelectedItem IsNot Nothing Then
+            ControlText(txt_MT_CurrentEncoderType, cbb_MT_NewEncoderType.SelectedItem.ToString())
+        End If
     End Sub
     Private Async Sub SetMotorTypeCombobox()
         Dim MotTypeValue As UInt16 = Await GetValueAsync(ODList.FEATURE_MotorControlType)
@@ -105,7 +107,7 @@ Public Class WizardForValueChange
             End Select
 
             ControlText(txt_MT_CurrentMT, cbb_MT_NewMotorType.SelectedItem.ToString())
-            ControlText(txt_MT_CurrentRotaryMode, cbb_MT_NewRotaryMode.SelectedItem.ToString())
+            ControlText(txt_MT_CurrentRotaryMode, If(cbb_MT_NewRotaryMode.SelectedItem, String.Empty).ToString())
         Else
             If cbb_MT_NewRotaryMode.Items.Count = 4 Then
                 cbb_MT_NewRotaryMode.Items.RemoveAt(2)
@@ -305,7 +307,7 @@ Public Class WizardForValueChange
                 Dim tamagawaENID As UInt32 = Convert.ToUInt32(CStr(Await tamagawaENIDTask), 16)
                 ControlText(txt_FB_TamagawaSTurnBitLen, Await tamagawaSTTask)
                 ControlText(txt_FB_TamagawaMTurnBitLen, Await tamagawaMTTask)
-                ControlText(txt_FB_TamagawaENID, "0x" & CStr(tamagawaENID))
+                ControlText(txt_FB_TamagawaENID, "0x" & tamagawaENID.ToString("X"))
                 ' Tamagawa always uses 2 raised to the single-turn bit length, whatever the motor
                 ' type.
                 SetFeedbackNewResolution(CStr(Math.Pow(2, Convert.ToInt64(txt_FB_TamagawaSTurnBitLen.Text))))
@@ -450,10 +452,10 @@ Public Class WizardForValueChange
         ControlText(txt_FB_CUrrentProfileDec, CStr(Math.Round((Await profileDecTask) * Ori_cntToUnitA, 3)))
         ControlText(txt_FB_NewResolution, SettingFeedback.txtMotorEncoderResolution.Text)
         ControlText(txt_FB_NewPolepitch, SettingFeedback.txtMotorPolePitch.Text)
-        ' This blocks the calling thread in 20 ms steps and only returns once both new-value boxes
-        ' hold text.
+        ' This waits in 20 ms steps without blocking the UI thread and only carries on once both
+        ' new-value boxes hold text.
         Do
-            Thread.Sleep(20)
+            Await Task.Delay(20)
         Loop While txt_FB_NewResolution.Text = "" OrElse txt_FB_NewPolepitch.Text = ""
         NewResolutionSimulator()
         LoadFeedbackUnit()
@@ -629,6 +631,9 @@ Public Class WizardForValueChange
                 Dim pitchDenominator As UInt32 = 1
                 If pitchCountsText.Contains(".") Then
                     decimalDigits = pitchCountsText.Length - (pitchCountsText.IndexOf(".") + 1)
+                    Do While decimalDigits > 0 AndAlso (decimalDigits > 9 OrElse CDbl(pitchCountsText) * Math.Pow(10, decimalDigits) > 2147483647)
+                        decimalDigits -= 1
+                    Loop
                     If CDbl(pitchCountsText) * Math.Pow(10, decimalDigits) > 2147483647 Then
                         pitchNumerator = 2147483647
                     Else
