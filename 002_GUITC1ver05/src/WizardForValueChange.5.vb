@@ -47,7 +47,7 @@ Partial Class WizardForValueChange
                     End If
             End Select
             ControlText(txt_MT_CurrentMT, cbb_MT_NewMotorType.SelectedItem.ToString)
-            ControlText(txt_MT_CurrentRotaryMode, cbb_MT_NewRotaryMode.SelectedItem.ToString)
+            ControlText(txt_MT_CurrentRotaryMode, If(cbb_MT_NewRotaryMode.SelectedItem, String.Empty).ToString)
         Else
             ' Older control firmware offers only linear type, so only Normal and Optimized stay
             ' listed.
