@@ -139,9 +139,9 @@ Partial Public Class WizardForValueChange
         ModuleCrossThreads.ControlText(txt_FB_NewPolepitch, SettingFeedback.txtMotorPolePitch.Text)
         Dim status As Boolean
         ' Polls every 20 ms until both new-value fields are non-empty. The loop does not exit
-        ' while either SettingFeedback field stays empty.
+        ' while either new-value field stays empty.
         Do
-            Thread.Sleep(20)
+            Await Task.Delay(20)
             If txt_FB_NewResolution.Text <> "" AndAlso txt_FB_NewPolepitch.Text <> "" Then
                 status = True
             End If
