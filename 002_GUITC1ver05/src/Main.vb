@@ -239,7 +239,7 @@ Public Class Main
 
 #Region "Files and flash"
     Private Sub tsbLoadFile_Click(sender As Object, e As EventArgs) Handles tsbLoadFile.Click
-        Dim opf As New OpenFileDialog()
+        Using opf As New OpenFileDialog()
         opf.Filter = "cfg files (*.cfg)|*.cfg"
         opf.RestoreDirectory = True
         If opf.ShowDialog() = DialogResult.OK Then
@@ -248,6 +248,7 @@ Public Class Main
             ShowProgress(Me, "Loading From File")
             ModuleFileIO.LoadFromFile(opf.FileName)
         End If
+        End Using
     End Sub
 
     Private Sub tsmiSaveToFile_Click(sender As Object, e As EventArgs) Handles tsmiSaveToFile.Click
