@@ -23,6 +23,7 @@ Partial Module ModuleBodePlot
     End Structure
 
     Private Async Function BodePlot(ByVal param As BodePlotParam) As Task
+        fsmEvent.Reset()
         ' This is paired with SetLimitPKT(0) at the end.
         agent.SetLimitPKT(1)
         ' The current control mode is saved so it can be restored after Done, Fault or Cancel.
@@ -31,9 +32,15 @@ Partial Module ModuleBodePlot
         RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 0, .FSM = FSMList.WaitingForChooseLoop, .ErrorCode = ErrList.ATEC_None})
 
         Dim ptSts As PT_Sts_List
-        ' This polls with no delay and no timeout until the test function reports Run.
+        ' This polls every 500 ms until the test function reports Run, or until fsmEvent is set.
         Do
             ptSts = Await ModuleDataReader.GetValueAsync(ODList.Pt_Status)
+            If (ptSts <> PT_Sts_List.Run) AndAlso fsmEvent.WaitOne(500) Then
+                RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 0, .FSM = FSMList.Cancelled, .ErrorCode = ErrList.ATEC_None})
+                agent.Write(ODList.CtrlMode, preMotorMode)
+                agent.SetLimitPKT(0)
+                Return
+            End If
         Loop While (ptSts <> PT_Sts_List.Run)
 
         RaiseEvent BodePlotStatus(New BodePlotSts With {.Progress = 0, .FSM = FSMList.WaitingForChooseLoop, .ErrorCode = ErrList.ATEC_None})
