@@ -34,8 +34,6 @@ Partial Public Class ErrorLog
         Dim index As Integer = CInt(Await ModuleDataReader.GetValueAsync(ODList.ErrorIndex))
         Dim count As Integer = CInt(Await ModuleDataReader.GetValueAsync(ODList.ErrorCount))
         If index <> errIndex OrElse count <> errCount Then
-            errIndex = index
-            errCount = count
             ModuleCrossThreads.DataGridViewClear(dgvError)
             For i As Integer = 0 To count - 1
                 Dim pos As Integer = i + index
@@ -52,6 +50,8 @@ Partial Public Class ErrorLog
                 Dim row As Object() = New Object() {timeText, "0x" & Hex(code), ModuleErrorHandler.GetErrorName(code), ModuleErrorHandler.GetErrorDescription(code), ModuleErrorHandler.GetErrorAction(code)}
                 ModuleCrossThreads.DataGridViewAdd(dgvError, row)
             Next
+            errIndex = index
+            errCount = count
         End If
     End Sub
 #End Region
