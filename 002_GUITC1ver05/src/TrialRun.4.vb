@@ -15,6 +15,7 @@ Partial Public Class TrialRun
     Private Sub btnReverse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReverse.Click
         Dim btn As Button = DirectCast(sender, Button)
         btn.Enabled = False     '防止反复点击按键时某些动作反复发生而导致暂时性的未知错误，先禁止该按键继续工作。
+        Try
         Select Case cbbControlMode.SelectedIndex
             Case 0 '"Position Control", "位置模式"   "0"
                 ' The field is negated first so it shows the value actually sent, and the next
@@ -49,7 +50,9 @@ Partial Public Class TrialRun
                 agent.Write(ODList.PCmode_Speed_Speed, IIf(Revisions.ControlLoop = LoopType.Current, txtPCCS.Text * 1000 / curPeak * 1000, txtPCCS.Text / CurContF32 * 1000), False)
                 ModuleMotorControl.RunCur(Convert.ToSingle(txtPCTC.Text), IIf(Revisions.ControlLoop = LoopType.Current, curPeak, CurContF32))
         End Select
+        Finally
         btn.Enabled = True      '允许启用该按键
+        End Try
     End Sub
 
     Private Sub btnZero_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnZero.Click
