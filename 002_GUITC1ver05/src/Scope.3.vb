@@ -157,6 +157,7 @@ Partial Public Class Scope
     End Sub
     Private Sub Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRun.Click
         sender.Enabled = False
+        Try
         Select Case MD.CtrlMode
             Case ModuleMotorControl.ModeOfOperation.DirectPosition
                 ' Fix truncates toward zero, so 1.7 counts gives 1 and -1.7 gives -1.
@@ -187,10 +188,13 @@ Partial Public Class Scope
                 txtCurrentSlope.BackColor = Color.White
         End Select
         txtTarget.BackColor = Color.White
+        Finally
         sender.Enabled = True
+        End Try
     End Sub
     Private Sub Reverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReverse.Click
         sender.Enabled = False
+        Try
         ' The sign is flipped in the text first, so the field shows the new direction and each
         ' click alternates it. Profiles are not rewritten here.
         txtTarget.Text = -CDbl(txtTarget.Text)
@@ -211,7 +215,9 @@ Partial Public Class Scope
                 timerEnable(timerPPmodeDwellTime, False)
         End Select
         txtTarget.BackColor = Color.White
+        Finally
         sender.Enabled = True
+        End Try
     End Sub
 
     '=== Script pogram =================================
