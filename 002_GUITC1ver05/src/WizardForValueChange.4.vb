@@ -426,8 +426,10 @@ Partial Public Class WizardForValueChange
         Next
 
         ' Relies on one of the cases above having selected an item. If the drive reports a type
-        ' that was not listed, SelectedItem is Nothing.
-        ControlText(txt_MT_CurrentEncoderType, cbb_MT_NewEncoderType.SelectedItem.ToString)
+        ' that was not listed, SelectedItem is Nothing and the current type is left as it is.
+        If cbb_MT_NewEncoderType.SelectedItem IsNot Nothing Then
+            ControlText(txt_MT_CurrentEncoderType, cbb_MT_NewEncoderType.SelectedItem.ToString)
+        End If
     End Sub
 
 End Class
