@@ -180,7 +180,11 @@ Partial Public Class WizardForValueChange
                 Dim pitchNumerator As UInt32 = 1
                 Dim pitchDenominator As UInt32 = 1
                 If pitchCountsText.Contains(".") Then
-                    pitchDenominator = CUInt(Pow(10, pitchCountsText.Length - (pitchCountsText.IndexOf(".") + 1)))
+                    Dim decimalDigits As Integer = pitchCountsText.Length - (pitchCountsText.IndexOf(".") + 1)
+                    Do While decimalDigits > 0 AndAlso (decimalDigits > 9 OrElse CDbl(pitchCountsText) * Pow(10, decimalDigits) > 2147483647)
+                        decimalDigits -= 1
+                    Loop
+                    pitchDenominator = CUInt(Pow(10, decimalDigits))
                     If CDbl(pitchCountsText) * pitchDenominator > 2147483647 Then
                         pitchNumerator = 2147483647
                     Else
