@@ -218,8 +218,9 @@ Partial Public Class ODTable
         '----------------------------------------------------------------------------------
 
         _index = &H1600
-        ' Each of 0x1600 to 0x1603 has the same layout: a u8 RO count at subindex 0 and four u32
-        ' RW mapping slots at 1 to 4.
+        ' Each of 0x1600 to 0x1603 has the same layout: a u8 RW count at subindex 0 (Apply in
+        ' SettingFieldbus writes it 0, then the entries, then the count) and four u32 RW mapping
+        ' slots at 1 to 4.
         _subindex = 4
 
         Index_LUT(_index).Name = "RX PDO Mapping 0"
@@ -230,7 +231,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -254,7 +255,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -278,7 +279,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -302,7 +303,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -320,7 +321,7 @@ Partial Public Class ODTable
         '----------------------------------------------------------------------------------
 
         _index = &H1A00
-        ' 0x1A00 to 0x1A03 mirror the Rx mapping layout: a u8 RO count and four u32 RW slots.
+        ' 0x1A00 to 0x1A03 mirror the Rx mapping layout: a u8 RW count and four u32 RW slots.
         _subindex = 4
 
         Index_LUT(_index).Name = "TX PDO Mapping 0"
@@ -331,7 +332,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -355,7 +356,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -379,7 +380,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
@@ -403,7 +404,7 @@ Partial Public Class ODTable
         ReDim Index_LUT(_index).R_W(_subindex)
 
         Index_LUT(_index).DataType(0) = DType.Datatype_u8
-        Index_LUT(_index).R_W(0) = R_WType.RO
+        Index_LUT(_index).R_W(0) = R_WType.RW
 
         _i = 1
 
