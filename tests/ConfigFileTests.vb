@@ -142,7 +142,9 @@ Public Class ConfigFileTests
 
     ''' <summary>
     ''' Load File writes a .cfg's values into the drive, a float from the hex of its double; an
-    ''' entry whose feature version the drive lacks (judgeVersion) is left out.
+    ''' entry whose feature version the drive lacks (judgeVersion) is left out. A file holding only
+    ''' the legacy velocity gains gives this drive (ControlLoop 3) Kp = 5000 / 1000 and
+    ''' Ki = 200 / 1000 × Kp.
     ''' </summary>
     <Fact>
     Public Sub LoadFromFileWritesTheFilesValuesIntoTheDrive()
@@ -157,6 +159,14 @@ Public Class ConfigFileTests
         Assert.Equal(4321, CInt(GetValueAsync(ODList.OD_607D_02).Result))
         Assert.Equal(1.5, CDbl(GetValueAsync(ODList.VelocityLoop_Kp).Result))
         Assert.Equal(-100, CInt(GetValueAsync(ODList.OD_607D_01).Result))
+
+        file = Cfg("legacy.cfg", $"<ODLists>{vbLf}  <FileVersion><Value>2</Value></FileVersion>{vbLf}" &
+                   Entry(ODList.VelocityLoop_Kp_Legacy, 5000) & Entry(ODList.VelocityLoop_Ki_Legacy, 200) & "</ODLists>")
+        ChooseFile(Sub() MainWindow.tsbLoadFile.PerformClick(), file)
+        Assert.NotNull(Shown("FileIOProgressBar"))
+        Assert.True(WaitUntil(Function() Not Progressing(), 60))
+        Assert.Equal(5.0, CDbl(GetValueAsync(ODList.VelocityLoop_Kp).Result))
+        Assert.Equal(1.0, CDbl(GetValueAsync(ODList.VelocityLoop_Ki).Result), 6)
     End Sub
 
     ''' <summary>

@@ -164,6 +164,10 @@ Public Class ScriptTests
         Assert.Equal({"1 MotorOff"}, Steps(form))
     End Sub
 
+    ''' <summary>
+    ''' Steps the page refuses with a warning and leaves out: one setting a read-only variable, and
+    ''' a conditional jump on "IR" with no register number.
+    ''' </summary>
     <Fact>
     Public Sub AStepSettingAReadOnlyVariableIsRefused()
         Dim form = NewScript()
@@ -175,6 +179,15 @@ Public Class ScriptTests
             End Sub)
         ClickLater(AddressOf form.btnFunctionAdd.PerformClick)
         Assert.Equal("Parameter ID 3 points to a read only parameter !", Answer())
+        Assert.Empty(Steps(form))
+
+        PickFunction(form, "Node_Conditional_Jump_Int")
+        Run(Sub()
+                form.Combo_CondJumpReg.Text = "IR"
+                form.TBox_CondJumpVal.Text = "1"
+            End Sub)
+        ClickLater(AddressOf form.btnFunctionAdd.PerformClick)
+        Assert.Equal("Register should be IR1~IR32 !", Answer())
         Assert.Empty(Steps(form))
     End Sub
 

@@ -383,6 +383,28 @@ Public Class SettingPagesTests
     End Sub
 
     ''' <summary>
+    ''' SettingFieldbus's EtherCAT mapping (the drive's Fieldbus revision 0): an Rx buffer's Apply
+    ''' writes each entry as index, sub-index and bit length, then the count of entries up to the
+    ''' last one set.
+    ''' </summary>
+    <Fact>
+    Public Sub EtherCatMappingReachesTheDriveOnApply()
+        Connect()
+        Dim fieldbus = Page(Of SettingFieldbus)("SettingFieldbus")
+        Run(Sub() fieldbus.tcFieldbus.SelectedIndex = 1)
+        Filled(fieldbus.txtRx_Buf0_Sub0_0)
+        Run(Sub()
+                fieldbus.txtRx_Buf0_Sub0_0.Text = "0x6040"
+                fieldbus.txtRx_Buf0_Sub0_1.Text = "0x0"
+                fieldbus.cbbRx_Buf0_Sub0_2.SelectedIndex = 2
+                fieldbus.btnApply1600.PerformClick()
+            End Sub)
+        Holds(&H60400010, ODList.PDO_Mapping_Rec0_Buf1)
+        Holds(1, ODList.PDO_Mapping_Rec0_Legnth)
+        Run(Sub() fieldbus.tcFieldbus.SelectedIndex = 0)
+    End Sub
+
+    ''' <summary>
     ''' Change Type on SettingFeedback opens WizardForValueChange's feedback page with the drive's
     ''' values; a new resolution, Next, Rescale and Apply write the resolution (times 1000 on this
     ''' revision), the pole pitch converted to it and the encoder type, and the limits back in counts;
