@@ -170,7 +170,7 @@ Public Class BLClientLogic
     End Function
 
     '''--- Force the host device into the ready state.
-    '''    throw an exception if it can't do this.  (Requirement 1b)
+    '''    throw an exception if it can't do this.
     Private Sub SetReady()
         Dim cmdRet As Char
 
@@ -270,7 +270,7 @@ Public Class BLClientLogic
             xd.XmlResolver = Nothing
             xd.Load(FWFilePath)
 
-            '' Check file for validity (Requirement 1d)
+            '' Check file for validity
             ''' check device type string
             Dim xnl As XmlNodeList
             xnl = xd.GetElementsByTagName("TargetPlatform")
@@ -441,7 +441,7 @@ L_Replied_boot:
                 Throw New Exception("File and connected device don't have matching bootloader version")
             End If
 
-            ''' Check if the cnt has good firmware loaded (Requirement 1a)
+            ''' Check if the cnt has good firmware loaded
             Try
                 If (CheckFirmware() <> 0) Then
                     worker.ReportProgress(0, vbNewLine & "Host firmware is ready to boot")
@@ -455,7 +455,7 @@ L_Replied_boot:
                 Exit Sub
             End Try                                                 'end of 'checking firmware part' 第一部分檢查韌體是否能夠配對
 
-            ''' Drive type check (Requirement 1f)
+            ''' Drive type check
             ''' ====特殊狀態==== Compatiable between TC1 and WILL1
             Dim CmpDeviceName As String = CntDeviceName
             ' TC1 and Will1 names count as the same family. For example, device "TC1-A" against
@@ -475,7 +475,7 @@ L_Replied_boot:
                 Throw New Exception("Firmware file is not valid for connected device")
             End If
 
-            ''' Hardware version type check (Requirement 1g)
+            ''' Hardware version type check
 
             ''' device and software type match, now check hardware revision compatibility
             If (CntDeviceHwVer <> FileHwVer) Then               'check hardware version
@@ -485,7 +485,7 @@ L_Replied_boot:
 
             ''' If we got this far, bootloader is there and FW files
             ''' are compatible.  Erase the host flash.
-            ''' Erase the host flash (Requirement 1c)
+            ''' Erase the host flash
             worker.ReportProgress(0, vbNewLine & "Erasing flash")
             SetReady()
             CmdRet = SendCmd("E")
@@ -518,7 +518,7 @@ L_Replied_boot:
                 Throw New Exception("Host encountered a fault")
             End If
 
-            ''' step through each write task block (Requirement 1e)
+            ''' step through each write task block
             Progress = 50
             For i = 0 To WTBCnt - 1
 
@@ -600,10 +600,10 @@ L_Replied_boot:
                 Progress = (50 + ((CDec(i + 1) / WTBCnt) * 50))
             Next
 
-            ''' Verify checksum (Requirement 1h)
+            ''' Verify checksum
             worker.ReportProgress(0, vbNewLine & "Checking Host firmware status")
             If CheckFirmware() <> 0 Then
-                ''' Exit and let the firmware start executing (Requirement 1i)
+                ''' Exit and let the firmware start executing
                 Progress = 100
                 worker.ReportProgress(0, vbNewLine & "Host firmware is ready to boot, ")
                 worker.ReportProgress(0, "restarting under new firmware.")

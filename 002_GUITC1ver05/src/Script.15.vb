@@ -200,7 +200,7 @@ Partial Public Class Script
                             Cnt.arrayParam(ArrParam + 2) = ValueRegConvert(TBox_VModeDeceleration.Text, Unit2Cnt_A)
                             If ChkBox_WaitForVelocity.Checked Then
                                 Cnt.arrayParam(ArrParam + 3) = "1"
-                            Else : Cnt.arrayParam(ArrParam + 3) = "0" ''Fix bug 352, 20130320
+                            Else : Cnt.arrayParam(ArrParam + 3) = "0"
                             End If
                             Cnt.arrayParam(ArrParam + 4) = ""
                             Cnt.arrayParam(ArrParam + 5) = ""
@@ -627,7 +627,7 @@ Partial Public Class Script
                     ' Marks the script as changed so closing asks to save.
                     askSaveFile = True
                     ' While connected, an edit enables saving to ROM and disables Run and Step.
-                    If flag_ConnectStatus Then 'bug fix 342 
+                    If flag_ConnectStatus Then
                         ToolStripButtonEnabled(Me, tsbSaveToRom, True)  'If undo = enable when add function save to ROM active
                         ToolStripButtonEnabled(Me, tsbRun, False)
                         ToolStripButtonEnabled(Me, tsbStep, False)

@@ -98,7 +98,6 @@ Partial Public Class Script
         firstClick = 0
         unitToCount = 1
 
-        '#293
         Call UnitLabel(0) 'Change to 0 is count
         unit_VM = "Count"
 
@@ -263,7 +262,6 @@ Partial Public Class Script
             Else
 
                 If flag_ConnectStatus Then
-                    '#13
                     ToolStripButtonEnabled(Me, tsbRun, True)
                     ToolStripButtonEnabled(Me, tsbStep, True)
 
@@ -482,7 +480,6 @@ Partial Public Class Script
         ' The breakpoint list is built once per send, until breakpointSend is cleared.
         If Cnt = 100 Then
 
-            '#95
             If breakpointSend = False Then
                 breakpointSend = True
                 Call GraphicBPToBPList()
@@ -497,7 +494,6 @@ Partial Public Class Script
                     ' the init command.
                     Task.Factory.StartNew(Sub()
 
-                                              '#229
                                               mach16BitArr = crcCalculator.ByteArrayTo16BitArray(machineArray)
                                               crc = crcCalculator.CRC32_GZIP(mach16BitArr, Count(mach16BitArr))
                                               agent.Write(ComLib.ODList.PRCI_VmCodeCrc, crc, False)
@@ -515,7 +511,7 @@ Partial Public Class Script
 
 
                                               If flag_DeleteGenFile Then
-                                                  DeletePreviousFiles() '#213
+                                                  DeletePreviousFiles()
                                               End If
 
 
@@ -555,7 +551,6 @@ Partial Public Class Script
         If Not Me.Visible Then Exit Sub
         If Not canlisten Then Exit Sub
 
-        '#28
         Dim stwStep = beat.VmSTW.StepNumber
         Dim nowTable As ScriptTabPage
         nowTable = TabPage_List.Item(tcScriptNumberSelectedIndex)
@@ -731,7 +726,6 @@ Partial Public Class Script
         currentPage.FunctionText.Items.Clear()
         TabPage_List.Item(tcScriptNumberSelectedIndex) = currentPage
 
-        '#133
         TabPage_List.Clear()
         Operate_Stack.Clear()
 
@@ -783,7 +777,6 @@ Partial Public Class Script
         bpList = New Integer(8) {}
         clearAllBreakPoints()
 
-        '#218
         bpListAct = 0
 
         'Script mode reset
