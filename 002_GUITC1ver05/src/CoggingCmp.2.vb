@@ -254,7 +254,7 @@ Partial Public Class CoggingCmp
         CalDFT()
     End Sub
 
-    Private Sub Chart1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chartDFT.MouseMove
+    Private Sub chartDFT_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chartDFT.MouseMove
         'ใช้ HitTest() เพื่อตรวจสอบว่า Mouse อยู่บนส่วนไหนของ Chart 
         Dim htr As HitTestResult = chartDFT.HitTest(e.X, e.Y)
         Dim chartSize As Size = chartDFT.Size

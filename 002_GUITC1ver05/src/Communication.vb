@@ -153,7 +153,7 @@ Public Class Communication
         DBG("WriteOK: " + str, True)
     End Sub
 
-    Public Sub agent_ReadSegment(ByVal index As ODList, ByVal value As Object, ByVal flag As Boolean) Handles agent.NewSegment
+    Public Sub agent_NewSegment(ByVal index As ODList, ByVal value As Object, ByVal flag As Boolean) Handles agent.NewSegment
         If Not Visible Then Return
 
         Dim str As String = IndexName(index)

@@ -13,7 +13,7 @@ Public Class FileIOProgressBar
         ControlVisible(Button1, flag)
     End Sub
 
-    Private Sub LoadFileProgress_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FileIOProgressBar_Load(sender As Object, e As EventArgs) Handles Me.Load
         pbFileIO.Position = 0
     End Sub
 
@@ -21,7 +21,7 @@ Public Class FileIOProgressBar
     ''' The form is only hidden, so the same instance can be shown again. A modal close already
     ''' keeps the form; cancelling it would leave its owner disabled under Mono.
     ''' </summary>
-    Private Sub LoadFileProgress_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FileIOProgressBar_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Visible = False
         e.Cancel = Not Me.Modal
     End Sub

@@ -133,7 +133,7 @@ Public Class Preference
 #End Region
 
 #Region "單位設定"
-    Private Sub cbbUnit_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbbUnitPosition.SelectedIndexChanged
+    Private Sub cbbUnitPosition_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbbUnitPosition.SelectedIndexChanged
         Dim sndr As ComboBox = CType(sender, ComboBox)
         Dim iFindSelectedIndex As Integer
         ' The position of the shown text in UnitShowing_Position is cast to UnitType, so the

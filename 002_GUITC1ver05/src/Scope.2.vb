@@ -152,7 +152,7 @@ Partial Public Class Scope
     Private Sub Scope_LocationChanged(sender As Object, e As EventArgs) Handles Me.LocationChanged
     End Sub
 
-    Private Sub TabControlEx1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tceScope.SelectedIndexChanged
+    Private Sub tceScope_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tceScope.SelectedIndexChanged
         ' Resizing is skipped unless the form is visible and is neither disposing nor disposed.
         If Not (Me.Visible AndAlso Not Me.Disposing) OrElse Me.IsDisposed Then Return
         ' While the collapse button shows "▼", the panel keeps its current height on every tab.

@@ -344,7 +344,7 @@ Public Class Script_IL_Editor
     ''' <summary>
     ''' Runs on every activation; the cached connection status is also checked by To FLASH and Load.
     ''' </summary>
-    Private Sub IL_Deactibe() Handles Me.Activated
+    Private Sub IL_Activated() Handles Me.Activated
         blConnectStatus = agent.IsConnected
         ToolStripButtonEnabled(Me, tsbRun, blConnectStatus)
         ToolStripButtonEnabled(Me, tsbPause, blConnectStatus)
@@ -360,7 +360,7 @@ Public Class Script_IL_Editor
     ''' a page brought back into view.
     ''' </summary>
     Public Sub ReActivate() Implements IActivate.ReActivate
-        IL_Deactibe()
+        IL_Activated()
     End Sub
     Public Sub DeActivate() Implements IActivate.DeActivate
     End Sub
