@@ -227,27 +227,27 @@ Partial Public Class SettingMP
         ' pile up. The flag is set back only after the last read completes.
         If timerDone Then
             timerDone = False
-            Dim encoderK = GetValueAsync(ODList.R_ENC_SHADOW)
+            Dim vdc = GetValueAsync(ODList.R_ENC_SHADOW)
             If ModuleReadOnlyData.Revisions.ControlFunction > 5 Then
-                Dim driverTemperature = GetValueAsync(ODList.INPUT_DRV_TEMPER2)
+                Dim tempAnaInput = GetValueAsync(ODList.INPUT_DRV_TEMPER2)
 
-                Dim tempAnaInput = GetValueAsync(ODList.INPUT_MI2_TEMP)
+                Dim acLineFreq = GetValueAsync(ODList.INPUT_MI2_TEMP)
 
 
                 If ModuleReadOnlyData.Revisions.PowerStage > 6 Then
-                    Dim vdc = GetValueAsync(ODList.I_INPUT_BUSVOLT)
-                    Dim temp As Single = CSng(Await vdc)
+                    Dim driverTemperature = GetValueAsync(ODList.I_INPUT_BUSVOLT)
+                    Dim temp As Single = CSng(Await driverTemperature)
                     ControlText(txtDriverTemperature, Math.Round(temp, 1).ToString("F1"))
                 End If
 
                 ' The raw value is shown divided by 10, e.g. 605 is shown as 60.5.
-                ControlText(txtACFreq, CStr(Await tempAnaInput / 10))
+                ControlText(txtACFreq, CStr(Await acLineFreq / 10))
 
-                Dim temp1 As Single = CSng(Await driverTemperature)
+                Dim temp1 As Single = CSng(Await tempAnaInput)
                 ControlText(txtTempAnaInput, Math.Round(temp1, 3).ToString("F3"))
             End If
 
-            Dim temp2 As Single = CSng(Await encoderK)
+            Dim temp2 As Single = CSng(Await vdc)
             ControlText(txtVDC, Math.Round(temp2, 3).ToString("F3"))
 
             timerDone = True
