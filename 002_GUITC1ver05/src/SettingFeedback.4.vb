@@ -378,10 +378,10 @@ Partial Public Class SettingFeedback
         chartSeriesClear(ChartResolverRadius, 1)
 
         'radius and angle of sincos point
-        Dim pointR As New List(Of Double)
         Dim pointA As New List(Of Double)
-        Dim pointModifiedR As New List(Of Double)
+        Dim pointR As New List(Of Double)
         Dim pointModifiedA As New List(Of Double)
+        Dim pointModifiedR As New List(Of Double)
 
         Dim tmpR As Double = 0.0
         Dim tmpA As Double = 0.0
@@ -403,10 +403,8 @@ Partial Public Class SettingFeedback
                     tmpA = tmpA + 360
                 End If
 
-                ' pointR receives the angle and pointA the radius; the names are used as they
-                ' stand.
-                pointR.Add(tmpA)
-                pointA.Add(tmpR)
+                pointA.Add(tmpA)
+                pointR.Add(tmpR)
 
                 ' ListModifiedPoints(i) is read with the raw index, so it must be empty or as long
                 ' as ListSinCosPoints.
@@ -419,8 +417,8 @@ Partial Public Class SettingFeedback
                         tmpModifiedA = tmpModifiedA + 360
                     End If
 
-                    pointModifiedR.Add(tmpModifiedA)
-                    pointModifiedA.Add(tmpModifiedR)
+                    pointModifiedA.Add(tmpModifiedA)
+                    pointModifiedR.Add(tmpModifiedR)
                 End If
 
             ElseIf txtEncoderType.Text = EncResolver Then
@@ -433,8 +431,8 @@ Partial Public Class SettingFeedback
                     tmpA = tmpA + 360
                 End If
 
-                pointR.Add(tmpA)
-                pointA.Add(tmpR)
+                pointA.Add(tmpA)
+                pointR.Add(tmpR)
 
                 If ListModifiedPoints.Count > 0 Then
 
@@ -445,28 +443,28 @@ Partial Public Class SettingFeedback
                         tmpModifiedA = tmpModifiedA + 360
                     End If
 
-                    pointModifiedR.Add(tmpModifiedA)
-                    pointModifiedA.Add(tmpModifiedR)
+                    pointModifiedA.Add(tmpModifiedA)
+                    pointModifiedR.Add(tmpModifiedR)
                 End If
             End If
         Next
 
         ' Average throws on an empty list; the Selecting handlers only open this page with at
         ' least 10 samples.
-        avgR = pointA.Average
-        If ListModifiedPoints.Count > 0 Then avgModifiedR = pointModifiedA.Average
+        avgR = pointR.Average
+        If ListModifiedPoints.Count > 0 Then avgModifiedR = pointModifiedR.Average
 
 
         Dim yAxis As Double = 0.0
         Dim xAxis As Double = 0.0
 
         If txtEncoderType.Text = EncSinCos Then
-            For i As Integer = 0 To pointR.Count - 1
+            For i As Integer = 0 To pointA.Count - 1
 
-                chartSeriesAddXY(ChartSinCosRadius, pointR.Item(i), pointA.Item(i) - avgR, 0)
+                chartSeriesAddXY(ChartSinCosRadius, pointA.Item(i), pointR.Item(i) - avgR, 0)
 
 
-                If ListModifiedPoints.Count > 0 Then chartSeriesAddXY(ChartSinCosRadius, pointModifiedR.Item(i), pointModifiedA(i) - avgModifiedR, 1)
+                If ListModifiedPoints.Count > 0 Then chartSeriesAddXY(ChartSinCosRadius, pointModifiedA.Item(i), pointModifiedR(i) - avgModifiedR, 1)
             Next
 
             ' Y range is ±10% of the summed mean radii, e.g. 0.5 + 0.5 gives ±0.1; without
@@ -475,13 +473,13 @@ Partial Public Class SettingFeedback
             chartSetAxisYMinimum(ChartSinCosRadius, 0, -(avgModifiedR + avgR) * 0.1)
 
         ElseIf txtEncoderType.Text = EncResolver Then
-            For i As Integer = 0 To pointR.Count - 1
+            For i As Integer = 0 To pointA.Count - 1
 
 
-                chartSeriesAddXY(ChartResolverRadius, pointR.Item(i), pointA.Item(i) - avgR, 0)
+                chartSeriesAddXY(ChartResolverRadius, pointA.Item(i), pointR.Item(i) - avgR, 0)
 
 
-                If ListModifiedPoints.Count > 0 Then chartSeriesAddXY(ChartResolverRadius, pointModifiedR.Item(i), pointModifiedA(i) - avgModifiedR, 1)
+                If ListModifiedPoints.Count > 0 Then chartSeriesAddXY(ChartResolverRadius, pointModifiedA.Item(i), pointModifiedR(i) - avgModifiedR, 1)
 
             Next
 
@@ -528,8 +526,8 @@ Partial Public Class SettingFeedback
         Dim tmpR As Double = 0.0
         Dim tmpA As Double = 0.0
 
-        Dim pointR As New List(Of Double)
         Dim pointA As New List(Of Double)
+        Dim pointR As New List(Of Double)
         Dim avgR As Double
 
         For i As Integer = 0 To Data.Count - 1
@@ -542,8 +540,8 @@ Partial Public Class SettingFeedback
                 If tmpA < 0.0 Then
                     tmpA = tmpA + 360
                 End If
-                pointR.Add(tmpA)
-                pointA.Add(tmpR)
+                pointA.Add(tmpA)
+                pointR.Add(tmpR)
 
             ElseIf txtEncoderType.Text = EncResolver Then
 
@@ -553,8 +551,8 @@ Partial Public Class SettingFeedback
                 If tmpA < 0.0 Then
                     tmpA = tmpA + 360
                 End If
-                pointR.Add(tmpA)
-                pointA.Add(tmpR)
+                pointA.Add(tmpA)
+                pointR.Add(tmpR)
             End If
 
         Next
@@ -562,21 +560,21 @@ Partial Public Class SettingFeedback
         avgR = 0.0
         If ListModifiedPoints.Count > 0 Then
 
-            avgR = pointA.Average
+            avgR = pointR.Average
 
             If txtEncoderType.Text = EncSinCos Then
 
                 Dim MaxValue, MinValue, MaxMinDifferent As Single
 
-                For i As Integer = 0 To pointR.Count - 1
+                For i As Integer = 0 To pointA.Count - 1
 
-                    chartSeriesAddXY(ChartSinCosRadius, pointR.Item(i), pointA.Item(i) - avgR, 1)
+                    chartSeriesAddXY(ChartSinCosRadius, pointA.Item(i), pointR.Item(i) - avgR, 1)
                 Next
 
                 ' Series 0 must already hold the raw deviations drawn by SinCosCalculatrRadius.
                 ' The range is 1.5 times the largest absolute deviation, e.g. 0.02 gives ±0.03.
-                MaxValue = CSng(Math.Max(ChartSinCosRadius.Series(0).Points.FindMaxByValue.YValues(0), pointA.Max - avgR))
-                MinValue = CSng(Math.Min(ChartSinCosRadius.Series(0).Points.FindMinByValue.YValues(0), pointA.Min - avgR))
+                MaxValue = CSng(Math.Max(ChartSinCosRadius.Series(0).Points.FindMaxByValue.YValues(0), pointR.Max - avgR))
+                MinValue = CSng(Math.Min(ChartSinCosRadius.Series(0).Points.FindMinByValue.YValues(0), pointR.Min - avgR))
                 MaxMinDifferent = Math.Max(Math.Abs(MaxValue), Math.Abs(MinValue))
 
                 chartSetAxisYMaximum(ChartSinCosRadius, 0, MaxMinDifferent * 1.5)
@@ -586,13 +584,13 @@ Partial Public Class SettingFeedback
 
                 Dim MaxValue, MinValue, MaxMinDifferent As Single
 
-                For i As Integer = 0 To pointR.Count - 1
+                For i As Integer = 0 To pointA.Count - 1
 
-                    chartSeriesAddXY(ChartResolverRadius, pointR.Item(i), pointA.Item(i) - avgR, 1)
+                    chartSeriesAddXY(ChartResolverRadius, pointA.Item(i), pointR.Item(i) - avgR, 1)
                 Next
 
-                MaxValue = CSng(Math.Max(ChartResolverRadius.Series(0).Points.FindMaxByValue.YValues(0), pointA.Max - avgR))
-                MinValue = CSng(Math.Min(ChartResolverRadius.Series(0).Points.FindMinByValue.YValues(0), pointA.Min - avgR))
+                MaxValue = CSng(Math.Max(ChartResolverRadius.Series(0).Points.FindMaxByValue.YValues(0), pointR.Max - avgR))
+                MinValue = CSng(Math.Min(ChartResolverRadius.Series(0).Points.FindMinByValue.YValues(0), pointR.Min - avgR))
                 MaxMinDifferent = Math.Max(Math.Abs(MaxValue), Math.Abs(MinValue))
 
                 chartSetAxisYMaximum(ChartResolverRadius, 0, MaxMinDifferent * 1.5)
