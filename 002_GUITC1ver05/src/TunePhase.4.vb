@@ -5,7 +5,7 @@ Partial Public Class TunePhase
 
 #Region "Heartbeat"
     Private Sub HeartBeatHandler(ByVal data As HbData)
-        Dim isCAN As Boolean = GetBit(data.STW, 2)
+        Dim isMotorOn As Boolean = GetBit(data.STW, 2)
 
         If Not data.ChData(0) Is Nothing Then
             Dim HallFeedback As UShort = CType(data.ChData(0), UShort)
@@ -35,15 +35,15 @@ Partial Public Class TunePhase
         End If
 
         ' This runs on every heartbeat, even with no Hall data, so the lock follows STW bit 2
-        ' (CAN) from beat to beat.
-        ControlEnabled(cbbPhasingMode, Not isCAN)
-        ControlEnabled(gbHallHexagon, Not isCAN)
-        ControlEnabled(chkAutoPhase, Not isCAN)
-        ControlEnabled(chkHallCommu, Not isCAN)
-        ControlEnabled(chkHallContChk, Not isCAN)
-        ControlEnabled(chkSwap, Not isCAN)
-        ControlEnabled(chkWait, Not isCAN)
-        ControlEnabled(txtTWAAbsEncSTZeroOffset, Not isCAN)
+        ' (motor on) from beat to beat.
+        ControlEnabled(cbbPhasingMode, Not isMotorOn)
+        ControlEnabled(gbHallHexagon, Not isMotorOn)
+        ControlEnabled(chkAutoPhase, Not isMotorOn)
+        ControlEnabled(chkHallCommu, Not isMotorOn)
+        ControlEnabled(chkHallContChk, Not isMotorOn)
+        ControlEnabled(chkSwap, Not isMotorOn)
+        ControlEnabled(chkWait, Not isMotorOn)
+        ControlEnabled(txtTWAAbsEncSTZeroOffset, Not isMotorOn)
     End Sub
 
 #End Region

@@ -154,9 +154,9 @@ Partial Public Class TuneVelocity
 
     Private Sub btnATStart_Click(sender As Object, e As EventArgs) Handles btnATStart.Click
 
-        ' A True result means the motor is off, and no test is started.
-        Dim isMotorOFF As Boolean = motorOperationFlag()
-        If isMotorOFF Then
+        ' A True result means the motor is on, and no test is started.
+        Dim isMotorOn As Boolean = motorOperationFlag()
+        If isMotorOn Then
             ShowWarning(Me, Main.WarningStr_MotorOffTryAgain, True, "Warning")
             Exit Sub
         End If
@@ -305,8 +305,8 @@ Partial Public Class TuneVelocity
     End Sub
 
     Private Sub btnBPStart_Click(sender As Object, e As EventArgs) Handles btnBPStart.Click
-        Dim isMotorOFF As Boolean = motorOperationFlag()
-        If isMotorOFF Then
+        Dim isMotorOn As Boolean = motorOperationFlag()
+        If isMotorOn Then
             ShowWarning(Me, Main.WarningStr_MotorOffTryAgain, True, "Warning")
             Exit Sub
         End If
@@ -359,8 +359,8 @@ Partial Public Class TuneVelocity
 
     Private Sub btnTraceStart_Click(sender As Object, e As EventArgs) Handles btnTraceStart.Click
 
-        Dim isMotorOFF As Boolean = motorOperationFlag()
-        If isMotorOFF Then
+        Dim isMotorOn As Boolean = motorOperationFlag()
+        If isMotorOn Then
             ShowWarning(Me, Main.WarningStr_MotorOffTryAgain, True, "Warning")
             Exit Sub
         End If
