@@ -44,21 +44,21 @@ Module ModuleBigData
                                   ' The samples are read as 64-byte blocks of 16 floats. A
                                   ' StartIndex of 20 gives byte offset 80, so reading starts at
                                   ' block 1, and the first 16 bytes of that block are dropped.
-                                  Dim Offset_Treasure As Integer = CInt(Math.Floor((Param.StartIndex * 4) / 64)) ' 4 = 4byte / float
-                                  Dim REM_Treasure As Integer = (Param.StartIndex * 4) Mod 64
+                                  Dim blockIndex As Integer = CInt(Math.Floor((Param.StartIndex * 4) / 64)) ' 4 = 4byte / float
+                                  Dim leadBytes As Integer = (Param.StartIndex * 4) Mod 64
                                   Dim Start_Byte As Integer = total_byte_left
                                   Dim ByteCnt As Integer = 0
                                   Dim TaskCnt As Integer
-                                  If REM_Treasure > 0 Then
+                                  If leadBytes > 0 Then
                                       ' TaskCnt counts the blocks that cover the dropped lead
                                       ' bytes plus the n bytes, rounded up. DataCnt 100 with REM
                                       ' 16 needs 416 bytes, which is 6 full blocks plus 1 partial
                                       ' block, so 7.
-                                      TaskCnt = (n + REM_Treasure) \ 64
+                                      TaskCnt = (n + leadBytes) \ 64
                                   Else
                                       TaskCnt = n \ 64
                                   End If
-                                  If ((n + REM_Treasure) Mod 64) > 0 Then
+                                  If ((n + leadBytes) Mod 64) > 0 Then
                                       TaskCnt = TaskCnt + 1
                                   End If
                                   Dim tasks(0 To TaskCnt) As Task(Of Object)
@@ -66,9 +66,9 @@ Module ModuleBigData
                                       ' Offsets 0 to 127 map to &H233001 onward and offsets 128 to
                                       ' 255 map to &H233101 onward, so offset 130 reads &H233103.
                                       ' After 255 the offset wraps to 0.
-                                      tasks(i) = ModuleDataReader.GetValueAsync(IIf(Offset_Treasure < 128, &H233001 + Offset_Treasure, &H233101 + (Offset_Treasure Mod 128)))
-                                      Offset_Treasure = Offset_Treasure + 1
-                                      Offset_Treasure = Offset_Treasure Mod 256
+                                      tasks(i) = ModuleDataReader.GetValueAsync(IIf(blockIndex < 128, &H233001 + blockIndex, &H233101 + (blockIndex Mod 128)))
+                                      blockIndex = blockIndex + 1
+                                      blockIndex = blockIndex Mod 256
                                       System.Threading.Thread.Sleep(5)
                                   Next
                                   ' This pass awaits the blocks only to report progress. The last
@@ -94,9 +94,9 @@ Module ModuleBigData
                                               Dim Current_list As List(Of Byte) = Temp.ToList
                                               ' Only the first block holds lead bytes from before
                                               ' StartIndex.
-                                              If REM_Treasure <> 0 Then
-                                                  Current_list.RemoveRange(0, REM_Treasure)
-                                                  REM_Treasure = 0
+                                              If leadBytes <> 0 Then
+                                                  Current_list.RemoveRange(0, leadBytes)
+                                                  leadBytes = 0
                                               End If
                                               ' The last block is trimmed so that mem holds
                                               ' exactly n bytes.

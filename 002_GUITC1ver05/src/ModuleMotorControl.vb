@@ -188,7 +188,7 @@ Public Module ModuleMotorControl
                                               ' then 63, then 47 again; relative adds bit 6: 111,
                                               ' 127, 111. Bit 4 goes high and then low again, so
                                               ' the drive sees one rising edge per call.
-                                              Dim stw As UInt16 = 15
+                                              Dim ctw As UInt16 = 15
                                               agent.Write(ODList.pp_target, target, False)
                                               ' Each write waits up to 1 s for its WriteOK
                                               ' acknowledgement. On timeout the next step is still
@@ -196,17 +196,17 @@ Public Module ModuleMotorControl
                                               ' acknowledgement.
                                               stepByStepEvent.WaitOne(1000)
                                               If relative = True Then
-                                                  SetBit(stw, 6, True)
+                                                  SetBit(ctw, 6, True)
                                               End If
 
-                                              SetBit(stw, 5, True)
-                                              agent.Write(ODList.cmd_set_stw, stw, False)
+                                              SetBit(ctw, 5, True)
+                                              agent.Write(ODList.cmd_set_stw, ctw, False)
                                               stepByStepEvent.WaitOne(1000)
-                                              SetBit(stw, 4, True)
-                                              agent.Write(ODList.cmd_set_stw, stw, False)
+                                              SetBit(ctw, 4, True)
+                                              agent.Write(ODList.cmd_set_stw, ctw, False)
                                               stepByStepEvent.WaitOne(1000)
-                                              SetBit(stw, 4, False)
-                                              agent.Write(ODList.cmd_set_stw, stw, False)
+                                              SetBit(ctw, 4, False)
+                                              agent.Write(ODList.cmd_set_stw, ctw, False)
                                               stepByStepEvent.WaitOne(1000)
                                       End Select
                                       RemoveHandler agent.WriteOK, AddressOf agent_WriteOK

@@ -81,7 +81,7 @@ Module ModuleScopeLogger
     Public Sub Start_Log(ByVal Auto As Boolean)
         ' A second start while a recording runs is ignored.
         If Start_Flag = True Then Exit Sub
-        gogogo()
+        ArmLogger()
     End Sub
     Public Sub Stop_Log()
         Complete()
@@ -161,7 +161,7 @@ Module ModuleScopeLogger
 
 #End Region
 #Region "Function"
-    Private Sub gogogo()
+    Private Sub ArmLogger()
         ' Removing first keeps repeated starts from hooking the handler twice.
         RemoveHandler agentEvent.NewData, AddressOf NewData
         AddHandler agentEvent.NewData, AddressOf NewData
