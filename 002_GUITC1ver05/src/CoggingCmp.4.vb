@@ -111,8 +111,8 @@ Partial Public Class CoggingCmp
     Private Async Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         If timerDone Then
             Dim currentDeg, currentTorque As Double
-            Dim errorPercent As Single
-            Dim errorCount As Integer
+            Dim travelled As Single
+            Dim range As Integer
             Dim avePeak, aveDip As Double
 
             ' Blocks further ticks while the awaits below are pending, so reads from overlapping
@@ -135,16 +135,16 @@ Partial Public Class CoggingCmp
             ' -1 also stops sampling.
             If currentDeg < 360 AndAlso Not timeCount = -1 Then
                 currentPos = Await Task_PosFdb
-                errorPercent = Round((currentPos - startPos) * CntToUnit_P, 1)
+                travelled = Round((currentPos - startPos) * CntToUnit_P, 1)
 
                 ' Clamps progress to the target in either direction, e.g. a target of 10 with 10.3
                 ' travelled shows 10, so the bar never passes 100%.
-                If (errorPercent > 0 AndAlso errorPercent >= targetPos) OrElse (errorPercent < 0 AndAlso errorPercent <= targetPos) Then
-                    errorPercent = targetPos
+                If (travelled > 0 AndAlso travelled >= targetPos) OrElse (travelled < 0 AndAlso travelled <= targetPos) Then
+                    travelled = targetPos
                 End If
 
-                XpProgressBarPosition(pbMoveProgress, Round(errorPercent / targetPos * 100), False)
-                ControlText(pbMoveProgress, Round(errorPercent) & " / " & targetPos)
+                XpProgressBarPosition(pbMoveProgress, Round(travelled / targetPos * 100), False)
+                ControlText(pbMoveProgress, Round(travelled) & " / " & targetPos)
                 ' Each degree keeps every sample, and the chart plots their average.
                 Me.CoggingPointsArr(CInt(Round(currentDeg))).add(currentTorque, False)
                 ' Remove the previous points from the chart.
@@ -157,9 +157,9 @@ Partial Public Class CoggingCmp
 
                 avePeak = Abs(Me.ChartCogging.Series(0).Points.FindMaxByValue().YValues(0))
                 aveDip = Abs(Me.ChartCogging.Series(0).Points.FindMinByValue().YValues(0))
-                errorCount = Round(Math.Ceiling(Math.Max(avePeak, aveDip) * 10))
+                range = Round(Math.Ceiling(Math.Max(avePeak, aveDip) * 10))
 
-                changeChartRange(Me.ChartCogging, Round(errorCount * 0.1, 2), 0)
+                changeChartRange(Me.ChartCogging, Round(range * 0.1, 2), 0)
             End If
             If timeCount <> -1 Then
                 timeCount += Timer1.Interval

@@ -83,11 +83,11 @@ Public Class ErrorLog
                 For i = 0 To uiErrCount - 1
                     ' The controller keeps 16 fault slots in a ring, so reading wraps past the
                     ' end. With index 14 and count 4 this reads slots 14, 15, 0 and 1.
-                    Dim isErrOccuredIndex As Integer = (i + uiErrIndex) Mod 16
-                    Dim errCode As ErrorCode_List = CType(CInt(Await GetValueAsync(ODList.FAULT_RECORD_TCU_CODE + isErrOccuredIndex)), ErrorCode_List)
+                    Dim slot As Integer = (i + uiErrIndex) Mod 16
+                    Dim errCode As ErrorCode_List = CType(CInt(Await GetValueAsync(ODList.FAULT_RECORD_TCU_CODE + slot)), ErrorCode_List)
                     ' Time is DriverStartTime plus LSW milliseconds plus MSW days. LSW 3600000
                     ' with MSW 2 gives start plus 2 days 1 hour.
-                    Dim errDate = DriverStartTime.AddMilliseconds(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_LSW + isErrOccuredIndex))).AddDays(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_MSW + isErrOccuredIndex))).ToString("yyyy/MM/dd/HH:mm:ss")
+                    Dim errDate = DriverStartTime.AddMilliseconds(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_LSW + slot))).AddDays(CDbl(Await GetValueAsync(ODList.FAULT_RECORD_TCU_SYS_TIMESTAMP_MSW + slot))).ToString("yyyy/MM/dd/HH:mm:ss")
                     ModuleCrossThreads.DataGridViewAdd(dgvError, errDate, "0x" + Hex(CInt(errCode)), ModuleErrorHandler.GetErrorName(errCode), ModuleErrorHandler.GetErrorDescription(errCode), ModuleErrorHandler.GetErrorAction(errCode))
                 Next
                 errIndex = uiErrIndex
