@@ -1305,14 +1305,10 @@ Public Enum ODList As UInteger
     NikonErrorBitMask = Nikon_ErrBitMask
     U_CONFIG_ENDAT_22_CONF_REGISTER = Nikon_ErrBitMask
     NikonOTPLimit = Nikon_OTPLim
-    r1_TXZ = EncFdb_ServoLoop_OptionReg
     ServoLoopOption = EncFdb_ServoLoop_OptionReg
     ServoLoopOptionRegister = EncFdb_ServoLoop_OptionReg
-    r2_KR4 = EncFdb_ServoLoop_Kp
     ServoLoopKp = EncFdb_ServoLoop_Kp
-    r3_FCR = EncFdb_ServoLoop_Ki
     ServoLoopKi = EncFdb_ServoLoop_Ki
-    r4_B3T = EncFdb_ServoLoop_Kd
     ServoLoopKd = EncFdb_ServoLoop_Kd
     Auxiliary_Input = MCP1_CF_AuxRefEnable
     ControlWordExtend = MCP1_CF_AuxRefEnable

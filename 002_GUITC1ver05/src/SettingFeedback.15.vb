@@ -14,10 +14,10 @@ Partial Public Class SettingFeedback
 #Region "Get All"
     Private Async Sub loadServoLoop()
         ' All four reads start before the first Await, so they run at the same time.
-        Dim r1 As Task(Of Object) = GetValueAsync(ODList.r1_TXZ)
-        Dim r2 As Task(Of Object) = GetValueAsync(ODList.r2_KR4)
-        Dim r3 As Task(Of Object) = GetValueAsync(ODList.r3_FCR)
-        Dim r4 As Task(Of Object) = GetValueAsync(ODList.r4_B3T)
+        Dim r1 As Task(Of Object) = GetValueAsync(ODList.ServoLoopOption)
+        Dim r2 As Task(Of Object) = GetValueAsync(ODList.ServoLoopKp)
+        Dim r3 As Task(Of Object) = GetValueAsync(ODList.ServoLoopKi)
+        Dim r4 As Task(Of Object) = GetValueAsync(ODList.ServoLoopKd)
 
         ' Boxes fill in this fixed order; a failed read stops the boxes after it from updating.
         ControlText(txtServoLoopOptionReg, Await r1)
