@@ -1809,13 +1809,4 @@ Public Enum ODList As UInteger
     _3305476 = &H327004
     _3305477 = &H327005
     _3305478 = &H327006
-    ''' <summary>
-    ''' Scope writes ODList.GainTuning.VelKp and the like. Visual Basic reads a member reached
-    ''' through another member as that member itself, so ODList.Loop.KpId is ODList.KpId. These
-    ''' four only qualify the name; each takes the value of the first member it qualifies.
-    ''' </summary>
-    [Loop] = MCP1_Lp_CurKp
-    GainTuning = MCP1_Lp_VelPosPISet0_PosKp
-    General = MotorMode
-    Velocity = VelRefSoft
 End Enum

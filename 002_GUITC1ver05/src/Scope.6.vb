@@ -31,9 +31,9 @@ Partial Public Class Scope
 
     TextBoxBinder(Me.txtTriggerLevel1, Nothing, True, True, Single.MinValue, Single.MaxValue)
     TextBoxBinder(Me.txtTriggerLevel2, Nothing, True, True, Single.MinValue, Single.MaxValue)
-    TextBoxBinder(Me.txtDVTV, Nothing, True, True, ODList.Velocity.TargetVelocity)
+    TextBoxBinder(Me.txtDVTV, Nothing, True, True, ODList.TargetVelocity)
     TextBoxBinder(Me.txtDCTC, Nothing, AddressOf Me.txtTCLimitRefresh)
-    TextBoxBinder(Me.txtIdRefSoft, AddressOf Me.txtIdRefSoft_LostFocus, True, True, ODList.Loop.IdRefSoft)
+    TextBoxBinder(Me.txtIdRefSoft, AddressOf Me.txtIdRefSoft_LostFocus, True, True, ODList.IdRefSoft)
     TextBoxBinder(Me.txtSCurveSmplTime, AddressOf Me.txtSCurveSmplTime_LostFocus, False, False, 0, 100)
     TextBoxBinder(Me.txtPPVelocity, AddressOf Me.txtPPVelocity_LostFocus, False, True, 1, Integer.MaxValue, , "V")
     TextBoxBinder(Me.txtPPAcceleration, AddressOf Me.txtPPAcceleration_LostFocus, False, True, 1, Integer.MaxValue, , "A")
@@ -43,29 +43,29 @@ Partial Public Class Scope
     TextBoxBinder(Me.txtPP_AbsPosB, AddressOf Me.txtPPAbsPosB_LostFocus, Sub()
                                                                       End Sub)
     TextBoxBinder(Me.txtPPDwellTime, AddressOf Me.txtPPDwell_LostFocus, False, False, 100, 65534)
-    TextBoxBinder(Me.txtTargetVelocity, Nothing, True, True, ODList.Velocity.TargetVelocity)
+    TextBoxBinder(Me.txtTargetVelocity, Nothing, True, True, ODList.TargetVelocity)
     TextBoxBinder(Me.txtPVVelocity, AddressOf Me.txtPVVelocity_LostFocus, False, True, 1, Integer.MaxValue, , "V")
     TextBoxBinder(Me.txtPVAcceleration, AddressOf Me.txtPVAcceleration_LostFocus, False, True, 1, Integer.MaxValue, , "A")
     TextBoxBinder(Me.txtPVDeceleration, AddressOf Me.txtPVDecelerationComplete, False, True, 1, Integer.MaxValue, , "A")
     TextBoxBinder(Me.txtTargetCurrent, Nothing, AddressOf Me.txtTargetCurrentComplete)
     TextBoxBinder(Me.txtCurrentSlope, AddressOf Me.txtCurrentSlopeComplete, False, True, 0, Single.MaxValue)
-    TextBoxBinder(Me.txtCurKp, AddressOf Me.txtCurKpComplete, False, True, ODList.Loop.KpId)
-    TextBoxBinder(Me.txtCurKi, AddressOf Me.txtCurKiComplete, False, True, ODList.Loop.KiId)
-    TextBoxBinder(Me.txtCurKpRFF, AddressOf Me.txtCurKpRFFComplete, False, True, ODList.Loop.KpRffId)
-    TextBoxBinder(Me.txtVelKpVI, AddressOf Me.txtVelKpVIComplete, False, True, ODList.GainTuning.ControlOnVelKpVI)
-    TextBoxBinder(Me.txtVelKpAI, AddressOf Me.txtVelKpAIComplete, False, True, ODList.GainTuning.ControlOnVelKpAI)
-    TextBoxBinder(Me.txtVelKp, AddressOf Me.txtVelKpComplete, False, True, ODList.GainTuning.VelKp)
-    TextBoxBinder(Me.txtVelKi, AddressOf Me.txtVelKiComplete, False, True, ODList.GainTuning.VelKi)
-    TextBoxBinder(Me.txtPosKp, AddressOf Me.txtPosKpComplete, False, True, ODList.GainTuning.PosKp)
-    TextBoxBinder(Me.txtPosKi, AddressOf Me.txtPosKiComplete, False, True, ODList.GainTuning.PosKi)
-    TextBoxBinder(Me.txtPosIKp, AddressOf Me.txtPosIKpComplete, False, True, ODList.GainTuning.PosIKp)
-    TextBoxBinder(Me.txtPosIKi, AddressOf Me.txtPosIKiComplete, False, True, ODList.GainTuning.PosIKi)
-    TextBoxBinder(Me.txtPosIKd, AddressOf Me.txtPosIKdComplete, False, True, ODList.GainTuning.PosIKd)
-    TextBoxBinder(Me.txtI0, AddressOf Me.txtI0Complete, True, True, ODList.GainTuning.CurrentLimit_I0)
-    TextBoxBinder(Me.txtI1, AddressOf Me.txtI1Complete, True, True, ODList.GainTuning.CurrentLimit_I1)
-    TextBoxBinder(Me.txtI2, AddressOf Me.txtI2Complete, True, True, ODList.GainTuning.CurrentLimit_I2)
-    TextBoxBinder(Me.txtV0, AddressOf Me.txtV0Complete, True, True, ODList.GainTuning.VoltageLimit_V0)
-    TextBoxBinder(Me.txtV1, AddressOf Me.txtV1Complete, True, True, ODList.GainTuning.VoltageLimit_V1)
+    TextBoxBinder(Me.txtCurKp, AddressOf Me.txtCurKpComplete, False, True, ODList.KpId)
+    TextBoxBinder(Me.txtCurKi, AddressOf Me.txtCurKiComplete, False, True, ODList.KiId)
+    TextBoxBinder(Me.txtCurKpRFF, AddressOf Me.txtCurKpRFFComplete, False, True, ODList.KpRffId)
+    TextBoxBinder(Me.txtVelKpVI, AddressOf Me.txtVelKpVIComplete, False, True, ODList.ControlOnVelKpVI)
+    TextBoxBinder(Me.txtVelKpAI, AddressOf Me.txtVelKpAIComplete, False, True, ODList.ControlOnVelKpAI)
+    TextBoxBinder(Me.txtVelKp, AddressOf Me.txtVelKpComplete, False, True, ODList.VelKp)
+    TextBoxBinder(Me.txtVelKi, AddressOf Me.txtVelKiComplete, False, True, ODList.VelKi)
+    TextBoxBinder(Me.txtPosKp, AddressOf Me.txtPosKpComplete, False, True, ODList.PosKp)
+    TextBoxBinder(Me.txtPosKi, AddressOf Me.txtPosKiComplete, False, True, ODList.PosKi)
+    TextBoxBinder(Me.txtPosIKp, AddressOf Me.txtPosIKpComplete, False, True, ODList.PosIKp)
+    TextBoxBinder(Me.txtPosIKi, AddressOf Me.txtPosIKiComplete, False, True, ODList.PosIKi)
+    TextBoxBinder(Me.txtPosIKd, AddressOf Me.txtPosIKdComplete, False, True, ODList.PosIKd)
+    TextBoxBinder(Me.txtI0, AddressOf Me.txtI0Complete, True, True, ODList.CurrentLimit_I0)
+    TextBoxBinder(Me.txtI1, AddressOf Me.txtI1Complete, True, True, ODList.CurrentLimit_I1)
+    TextBoxBinder(Me.txtI2, AddressOf Me.txtI2Complete, True, True, ODList.CurrentLimit_I2)
+    TextBoxBinder(Me.txtV0, AddressOf Me.txtV0Complete, True, True, ODList.VoltageLimit_V0)
+    TextBoxBinder(Me.txtV1, AddressOf Me.txtV1Complete, True, True, ODList.VoltageLimit_V1)
     ' The same remove-then-add pattern keeps each agent and drive event bound only once.
     RemoveHandler agent.StatusChanged, AddressOf StatusChanged
     AddHandler agent.StatusChanged, AddressOf StatusChanged
@@ -108,7 +108,7 @@ Partial Public Class Scope
     With Me
       ' Load is an Async Sub, so the form keeps running while this read is pending. StartRecording
       ' and SyncMotorMode only run after the drive's control mode has arrived.
-      .MD.CtrlMode = Await GetValueAsync(ODList.General.ControlMode)
+      .MD.CtrlMode = Await GetValueAsync(ODList.ControlMode)
     End With
 
     ' ChShowList(0) declares a one-element array, because the upper bound is 0.
@@ -150,30 +150,30 @@ Partial Public Class Scope
       ' result is negative or too large, which includes CurContF32 being zero.
       .MD.CurSlop = CUInt(CType(.txtCurrentSlope.Text, Double) / .MD.CurContF32 * 1000)
 
-      Me.agent.Write(ODList.General.CurrentSlope, .MD.CurSlop, False)
+      Me.agent.Write(ODList.CurrentSlope, .MD.CurSlop, False)
     End With
   End Sub
 
   Private Sub txtCurKpComplete()
     ' Convert.ToSingle parses with the current culture, so the decimal separator follows the
     ' system settings.
-    Me.agent.Write(ODList.Loop.KpId, Convert.ToSingle(Me.txtCurKp.Text), False)
+    Me.agent.Write(ODList.KpId, Convert.ToSingle(Me.txtCurKp.Text), False)
   End Sub
 
   Private Sub txtCurKiComplete()
-    Me.agent.Write(ODList.Loop.KiId, Convert.ToSingle(Me.txtCurKi.Text), False)
+    Me.agent.Write(ODList.KiId, Convert.ToSingle(Me.txtCurKi.Text), False)
   End Sub
 
   Private Sub txtCurKpRFFComplete()
-    Me.agent.Write(ODList.Loop.KpRffId, Convert.ToSingle(Me.txtCurKpRFF.Text), False)
+    Me.agent.Write(ODList.KpRffId, Convert.ToSingle(Me.txtCurKpRFF.Text), False)
   End Sub
 
   Private Sub txtVelKpVIComplete()
-    Me.agent.Write(ODList.GainTuning.ControlOnVelKpVI, Convert.ToSingle(Me.txtVelKpVI.Text), False)
+    Me.agent.Write(ODList.ControlOnVelKpVI, Convert.ToSingle(Me.txtVelKpVI.Text), False)
   End Sub
 
   Private Sub txtVelKpAIComplete()
-    Me.agent.Write(ODList.GainTuning.ControlOnVelKpAI, Convert.ToSingle(Me.txtVelKpAI.Text), False)
+    Me.agent.Write(ODList.ControlOnVelKpAI, Convert.ToSingle(Me.txtVelKpAI.Text), False)
   End Sub
 
   Private Sub txtVelKpComplete()
@@ -181,7 +181,7 @@ Partial Public Class Scope
       Dim uid As ODList
       ' Each gain set takes its own block of 0x100 object IDs, so the set index is scaled before
       ' being added to the base ID. For example, gainIndex 2 writes VelKp + &H200.
-      uid = CType((ODList.GainTuning.VelKp + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.VelKp + (.gainIndex * &H100)), ODList)
       ' The text is passed as-is, not converted to Single as the current-loop handlers do.
       Me.agent.Write(uid, .txtVelKp.Text, False)
       ' GainSet rows keep a local copy of each set in the order PosKp, PosKi, PosIKp, PosIKi,
@@ -193,7 +193,7 @@ Partial Public Class Scope
   Private Sub txtVelKiComplete()
     With Me
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.VelKi + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.VelKi + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtVelKi.Text, False)
       Me.GainSet(.gainIndex)(6) = Me.txtVelKi.Text
     End With
@@ -202,7 +202,7 @@ Partial Public Class Scope
   Private Sub txtPosKpComplete()
     With Me
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.PosKp + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.PosKp + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtPosKp.Text, False)
       Me.GainSet(.gainIndex)(0) = Me.txtPosKp.Text
     End With
@@ -211,7 +211,7 @@ Partial Public Class Scope
   Private Sub txtPosKiComplete()
     With Me
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.PosKi + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.PosKi + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtPosKi.Text, False)
       Me.GainSet(.gainIndex)(1) = Me.txtPosKi.Text
     End With
@@ -220,7 +220,7 @@ Partial Public Class Scope
   Private Sub txtPosIKpComplete()
     With Me
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.PosIKp + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.PosIKp + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtPosIKp.Text, False)
       Me.GainSet(.gainIndex)(2) = Me.txtPosIKp.Text
     End With
@@ -229,7 +229,7 @@ Partial Public Class Scope
   Private Sub txtPosIKiComplete()
     With Me
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.PosIKi + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.PosIKi + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtPosIKi.Text, False)
       Me.GainSet(.gainIndex)(3) = Me.txtPosIKi.Text
     End With
@@ -240,32 +240,32 @@ Partial Public Class Scope
     With Me
 
       Dim uid As ODList
-      uid = CType((ODList.GainTuning.PosIKd + (.gainIndex * &H100)), ODList)
+      uid = CType((ODList.PosIKd + (.gainIndex * &H100)), ODList)
       Me.agent.Write(uid, .txtPosIKd.Text, False)
       Me.GainSet(.gainIndex)(4) = Me.txtPosIKd.Text
     End With
   End Sub
 
   Private Sub txtI0Complete()
-    Me.agent.Write(ODList.GainTuning.CurrentLimit_I0, Convert.ToSingle(Me.txtI0.Text), False)
+    Me.agent.Write(ODList.CurrentLimit_I0, Convert.ToSingle(Me.txtI0.Text), False)
   End Sub
 
   Private Sub txtI1Complete()
-    Me.agent.Write(ODList.GainTuning.CurrentLimit_I1, Convert.ToSingle(Me.txtI1.Text), False)
+    Me.agent.Write(ODList.CurrentLimit_I1, Convert.ToSingle(Me.txtI1.Text), False)
   End Sub
 
   Private Sub txtI2Complete()
-    Me.agent.Write(ODList.GainTuning.CurrentLimit_I2, Convert.ToSingle(Me.txtI2.Text), False)
+    Me.agent.Write(ODList.CurrentLimit_I2, Convert.ToSingle(Me.txtI2.Text), False)
   End Sub
 
   Private Sub txtV0Complete()
     ' The voltage limits are written as Int32, so text with a fractional part makes
     ' Convert.ToInt32 throw FormatException.
-    Me.agent.Write(ODList.GainTuning.VoltageLimit_V0, Convert.ToInt32(Me.txtV0.Text), False)
+    Me.agent.Write(ODList.VoltageLimit_V0, Convert.ToInt32(Me.txtV0.Text), False)
   End Sub
 
   Private Sub txtV1Complete()
-    Me.agent.Write(ODList.GainTuning.VoltageLimit_V1, Convert.ToInt32(Me.txtV1.Text), False)
+    Me.agent.Write(ODList.VoltageLimit_V1, Convert.ToInt32(Me.txtV1.Text), False)
   End Sub
 #End Region
 
