@@ -628,7 +628,7 @@ Public Class RS232Agent
                             ' Replies for index 0x205400 do not clear its pending entry, so a
                             ' request for it stays pending and keeps being resent until it
                             ' times out.
-                            If pkt.ODIndex <> &H205400 Then
+                            If pkt.ODIndex <> ODList.HB_Buf Then
                                 SyncLock TempDIctionary
                                     If TempDIctionary.ContainsKey(pkt.ODIndex) Then
                                         TempDIctionary.TryRemove(pkt.ODIndex, Nothing)
@@ -701,7 +701,7 @@ Public Class RS232Agent
                         Dim int_value16 As UInt16 = BitConverter.ToUInt16(pkt.Data.ToArray, 0)
                         ' If index 0x200F02 answers 0 or 1, it is reported as an unsupported
                         ' revision instead of as data.
-                        If pkt.ODIndex = &H200F02 AndAlso int_value16 <= 1 Then
+                        If pkt.ODIndex = ODList.DriveRevision_RS232Com AndAlso int_value16 <= 1 Then
                             RaiseEvent RS232ErrorReceived("Unsupport RS232 Revision.")
                         Else
                             RaiseEvent NewData(pkt.ODIndex, int_value16)

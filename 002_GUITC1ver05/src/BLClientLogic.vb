@@ -583,7 +583,7 @@ L_Replied_boot:
                         TM.Restart()
                         worker.ReportProgress(0, ".")
                     End If
-                    If ST.Elapsed.Seconds >= 5.0 Then
+                    If ST.Elapsed.Seconds >= WriteTimeout Then
                         Throw New Exception("Write operation timed out")
                     End If
                 End While

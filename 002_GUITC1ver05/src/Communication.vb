@@ -139,7 +139,7 @@ Public Class Communication
         Dim str As String = IndexName(index)
         ' Drops the first two characters of the hex form of the index. For example, "00601000" is
         ' shown as "601000".
-        str += "    0x" + CType(index, ODList).ToString("X").Substring(2)
+        str += "    0x" + index.ToString("X").Substring(2)
 
         DBG("ReadOK: " + str + " -> " + value.ToString, True)
     End Sub
@@ -148,7 +148,7 @@ Public Class Communication
         If Not Visible Then Return
 
         Dim str As String = IndexName(index)
-        str += "    0x" + CType(index, ODList).ToString("X").Substring(2)
+        str += "    0x" + index.ToString("X").Substring(2)
 
         DBG("WriteOK: " + str, True)
     End Sub
@@ -159,7 +159,7 @@ Public Class Communication
         Dim str As String = IndexName(index)
         ' Unlike the read and write logs, the hex index is shown only when no name is found.
         If String.IsNullOrEmpty(str) Then
-            str = "0x" + CType(index, ODList).ToString("X").Substring(2)
+            str = "0x" + index.ToString("X").Substring(2)
         End If
 
         DBG(CStr(flag) + " NewSegment: " + str + " -> " + value.ToString, True)

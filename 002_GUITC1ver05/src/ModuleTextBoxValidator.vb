@@ -110,8 +110,8 @@ Module ModuleTextBoxValidator
                 max = Single.MaxValue
 
             Case ComLib.ODTable.DType.SByte
-                min = -128
-                max = 127
+                min = SByte.MinValue
+                max = SByte.MaxValue
 
             Case ComLib.ODTable.DType.Bool
                 min = 0
