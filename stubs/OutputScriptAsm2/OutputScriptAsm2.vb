@@ -1,4 +1,4 @@
-' A plain stand-in for the outside script assembler OutputScriptAsm2.exe, written from its caller Script.ExecMachineCode (Script.6.vb).
+' A plain stand-in for the outside script assembler OutputScriptAsm2.exe, written from its caller Script.ExecMachineCode (Script.Files.vb).
 
 ''' <summary>
 ''' Called by Script.ExecMachineCode through Shell as
@@ -22,7 +22,7 @@ Module OutputScriptAsm2
 
     ''' <summary>
     ''' The script's functions with their parameter counts, in the order of Script.Chk_FunctionName
-    ''' (Script.7.vb). CAss2Byte uses the same table and encoding.
+    ''' (Script.FunctionNames.vb). CAss2Byte uses the same table and encoding.
     ''' </summary>
     Friend ReadOnly FunctionTable() As String = {
         "SetPositionTrackingParam 4", "SetVelocityTrackingParam 2", "SetPositionLoopGain 1",

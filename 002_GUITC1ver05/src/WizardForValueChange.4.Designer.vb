@@ -1,4 +1,0 @@
-Partial Class WizardForValueChange
-    Inherits System.Windows.Forms.Form
-
-End Class
