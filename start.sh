@@ -14,4 +14,4 @@ socat pty,raw,echo=0,link="$link" pty,raw,echo=0,link="$dir/drive.pty" &
 [ "$link" = "$dir/ttyHOST" ] || ln -s "$link" "$dir/ttyHOST"
 mono stubs/StandInDrive/bin/Debug/net48/StandInDrive.exe "$dir/drive.pty" "$@" &
 COMLIB_PORTS_DIR="$dir" MONO_IOMAP=all LD_PRELOAD="$PWD/stubs/SerialLines/bin/libseriallines.so" \
-    mono 002_GUITC1ver05/src/bin/Debug/net48/GUITC1ver05.exe
+    mono GUI_TC1_ver_0_5/bin/Debug/net48/GUITC1ver05.exe
