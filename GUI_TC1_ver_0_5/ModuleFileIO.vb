@@ -763,7 +763,7 @@ Module ModuleFileIO
 
                 ' The current password and FOE_Support are read first so they can be restored
                 ' after the load, including on cancel.
-                Dim saveNumberOfODList As Integer = Await ModuleDataReader.GetValueAsync(ODList.NewPassword)
+                Dim NewPassword As Integer = Await ModuleDataReader.GetValueAsync(ODList.NewPassword)
                 Dim FOE_Support As Integer = Await ModuleDataReader.GetValueAsync(ODList.FOE_Support)
                 agent.Write(ODList.NewPassword, 1000, False)
                 agent.Write(ODList.FOE_Support, 0, False)
@@ -782,7 +782,7 @@ Module ModuleFileIO
                         If (sReader.IsStartElement) AndAlso (sReader.Name = "ODLists") Then
                             While sReader.Read()
                                 If IOflag = False Then
-                                    agent.Write(ODList.NewPassword, saveNumberOfODList, False)
+                                    agent.Write(ODList.NewPassword, NewPassword, False)
                                     agent.Write(ODList.FOE_Support, FOE_Support, False)
                                     IOflag = True
                                     Exit Function
@@ -960,7 +960,7 @@ Module ModuleFileIO
                     If IOflag = False Then
                         RemoveHandler agent.WriteOK, AddressOf agent_WriteOK
                         agent.SetCIAndRP(0)
-                        agent.Write(ODList.NewPassword, saveNumberOfODList, False)
+                        agent.Write(ODList.NewPassword, NewPassword, False)
                         agent.Write(ODList.FOE_Support, FOE_Support, False)
                         IOflag = True
                         Exit Function
@@ -1081,14 +1081,14 @@ Module ModuleFileIO
 
                 agent.SetCIAndRP(0)
 
-                agent.Write(ODList.NewPassword, saveNumberOfODList, False)
+                agent.Write(ODList.NewPassword, NewPassword, False)
                 agent.Write(ODList.FOE_Support, FOE_Support, False)
 
                 IOflag = True
                 Catch ex As Exception
                     RemoveHandler agent.WriteOK, AddressOf agent_WriteOK
                     agent.SetCIAndRP(0)
-                    agent.Write(ODList.NewPassword, saveNumberOfODList, False)
+                    agent.Write(ODList.NewPassword, NewPassword, False)
                     agent.Write(ODList.FOE_Support, FOE_Support, False)
                     IOflag = True
                     WriteLogger(ex.ToString)

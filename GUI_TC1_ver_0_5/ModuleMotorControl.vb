@@ -41,11 +41,11 @@ Public Module ModuleMotorControl
     End Enum
 
     Function GetMotorStatus(ByVal stw As UInt32) As MotorStatus
-        Dim sw_on As Boolean = GetBit(stw, 0)
-        Dim voltage_enable As Boolean = GetBit(stw, 1)
-        Dim switched_on As Boolean = GetBit(stw, 2)
+        Dim ready_to_switch_on As Boolean = GetBit(stw, 0)
+        Dim switched_on As Boolean = GetBit(stw, 1)
+        Dim operation_enabled As Boolean = GetBit(stw, 2)
         Dim fault As Boolean = GetBit(stw, 3)
-        Dim voltage_disconnect As Boolean = GetBit(stw, 4)
+        Dim voltage_enabled As Boolean = GetBit(stw, 4)
         Dim quick_stop As Boolean = GetBit(stw, 5)
         Dim switch_on_disable As Boolean = GetBit(stw, 6)
 
@@ -54,13 +54,13 @@ Public Module ModuleMotorControl
         ' OperationEnabled. Bit 4 is read but never used.
         If fault = True Then
             Return MotorStatus.Fault
-        ElseIf ((quick_stop = False) And (switched_on = True) And (voltage_enable = True)) And (sw_on = True) Then
+        ElseIf ((quick_stop = False) And (operation_enabled = True) And (switched_on = True)) And (ready_to_switch_on = True) Then
             Return MotorStatus.QuickStop
-        ElseIf switched_on = True Then
+        ElseIf operation_enabled = True Then
             Return MotorStatus.OperationEnabled
-        ElseIf voltage_enable = True Then
+        ElseIf switched_on = True Then
             Return MotorStatus.SwitchOn
-        ElseIf sw_on = True Then
+        ElseIf ready_to_switch_on = True Then
             Return MotorStatus.ReadyToSwitchOn
         ElseIf switch_on_disable = True Then
             Return MotorStatus.SwitchOnDisable

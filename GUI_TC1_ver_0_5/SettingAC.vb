@@ -414,10 +414,10 @@ Public Class SettingAC
     Private Sub HeartBeatHandler(data As HbData)
         Const rightAligmentFloatFormat As String = "N3"
         ' While bit 2 of STW is set, these controls stay disabled.
-        Dim EMGSTP = GetBit(data.STW, 2)
-        ControlEnabled(cbbEOS, Not EMGSTP)
-        ControlEnabled(cbbAuxiliaryInput, Not EMGSTP)
-        ControlEnabled(tlpIPEFF, Not EMGSTP)
+        Dim isMotorOn = GetBit(data.STW, 2)
+        ControlEnabled(cbbEOS, Not isMotorOn)
+        ControlEnabled(cbbAuxiliaryInput, Not isMotorOn)
+        ControlEnabled(tlpIPEFF, Not isMotorOn)
         If txtSource.Visible Then
             Select Case ComboBoxSelectedIndex(cbbMode)
                 Case 0

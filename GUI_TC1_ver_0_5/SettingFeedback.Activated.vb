@@ -26,7 +26,7 @@ Partial Public Class SettingFeedback
         ' The commutation-mode read starts before the label and list work so it runs alongside it;
         ' formActivatedFlag is set here and rechecked after the loads, so a reset while awaits are
         ' pending stops the handler.
-        clearRequestAndReceive() : Dim Task_CommutMode As Task(Of Object) = GetValueAsync(CType(&H328400, ComLib.ODList)) : Interlocked.Exchange(formActivatedFlag, True)
+        clearRequestAndReceive() : Dim Task_HallSource As Task(Of Object) = GetValueAsync(CType(&H328400, ComLib.ODList)) : Interlocked.Exchange(formActivatedFlag, True)
 
         ' These unit labels must agree with the values written to the resolution and pole-pitch
         ' boxes further down, which use the same ControlFunction > 5 split.
@@ -55,7 +55,7 @@ Partial Public Class SettingFeedback
                 End If
         End Select
 
-        ComboBoxSelectedIndex(cbbHS, Await Task_CommutMode)
+        ComboBoxSelectedIndex(cbbHS, Await Task_HallSource)
 
         ' Shown by default; the older-feedback branch hides them again.
         ControlVisible(lblPositionOrSingle, True) : ControlVisible(txtPositionOrSingle, True)

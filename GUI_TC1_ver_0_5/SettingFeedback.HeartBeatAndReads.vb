@@ -8,18 +8,18 @@ Partial Class SettingFeedback
 #Region "Window ( Do not modify )"
     Private Sub HeartBeatHandler(data As ModuleHeartBeat.HbData)
 
-        ' Bit 2 of the control word locks the fields. While it is set, all encoder fields are
-        ' disabled so settings cannot change while the drive is enabled.
-        Dim bitControlWordUsedForEnable As Boolean = GetBit(data.STW, 2)
-        ControlEnabled(pnlFeedback, Not (bitControlWordUsedForEnable))
-        ControlEnabled(tlpMULDIV, Not (bitControlWordUsedForEnable))
+        ' Bit 2 of the status word (motor on) locks the fields. While it is set, all encoder
+        ' fields are disabled so settings cannot change while the drive is enabled.
+        Dim isMotorOn As Boolean = GetBit(data.STW, 2)
+        ControlEnabled(pnlFeedback, Not (isMotorOn))
+        ControlEnabled(tlpMULDIV, Not (isMotorOn))
         If (ModuleReadOnlyData.Revisions.EncoderFeedback > 4) Then
-            ControlEnabled(txtOptionRegister, Not (bitControlWordUsedForEnable))
-            ControlEnabled(txtInterpolationFactor, Not (bitControlWordUsedForEnable))
+            ControlEnabled(txtOptionRegister, Not (isMotorOn))
+            ControlEnabled(txtInterpolationFactor, Not (isMotorOn))
             Select Case tabControlSelectedIndex(tcEncIfo)
 
                 Case 0  'AB
-                    ControlEnabled(tpIncrement, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tpIncrement, Not (isMotorOn))
 
                 Case 1  'SinCos
                     ' A sample is taken only when both channels are nonzero. When either is zero,
@@ -52,30 +52,30 @@ Partial Class SettingFeedback
                     Else
                         ControlEnabled(btnSinCosCalculate, recordingFlag)
                     End If
-                    ControlEnabled(tlp31E0, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_SinCos, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertIndex_SinCos, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlp31E0, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_SinCos, Not (isMotorOn))
+                    ControlEnabled(chkInvertIndex_SinCos, Not (isMotorOn))
 
                 Case 2  'BISS
 
-                    ControlEnabled(tlpBiSSParam, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpBissSTOffset, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpBissDatas, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_Biss, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlpBiSSParam, Not (isMotorOn))
+                    ControlEnabled(tlpBissSTOffset, Not (isMotorOn))
+                    ControlEnabled(tlpBissDatas, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_Biss, Not (isMotorOn))
 
                 Case 3  'TWA
 
-                    ControlEnabled(tlpTWAParam, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(btnSet, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(txtTWACfgReg, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpTamagawaSTOffset, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_TAMAGAWA, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlpTWAParam, Not (isMotorOn))
+                    ControlEnabled(btnSet, Not (isMotorOn))
+                    ControlEnabled(txtTWACfgReg, Not (isMotorOn))
+                    ControlEnabled(tlpTamagawaSTOffset, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_TAMAGAWA, Not (isMotorOn))
 
                 Case 4  'ENDAT
-                    ControlEnabled(tlpEnDAT_Param, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpEnDatSTOffset, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpEnDAT_Data, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_EnDAT, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlpEnDAT_Param, Not (isMotorOn))
+                    ControlEnabled(tlpEnDatSTOffset, Not (isMotorOn))
+                    ControlEnabled(tlpEnDAT_Data, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_EnDAT, Not (isMotorOn))
 
                 Case 5  'RESOLVER
                     If (Not IsNothing(data.ChData(0))) AndAlso (data.ChData(0) <> 0 AndAlso data.ChData(1) <> 0) Then
@@ -100,22 +100,22 @@ Partial Class SettingFeedback
                     Else
                         ControlEnabled(btnResolverCalculate, recordingFlag)
                     End If
-                    ControlEnabled(tlpResolverParameter, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_Resolver, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlpResolverParameter, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_Resolver, Not (isMotorOn))
 
                 Case 6  'NIKON
 
-                    ControlEnabled(tlpNikon, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpNikonSTOffset, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(tlpNikonType, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(btnNikonSet, Not (bitControlWordUsedForEnable))
-                    ControlEnabled(chkInvertPolarity_Nikon, Not (bitControlWordUsedForEnable))
+                    ControlEnabled(tlpNikon, Not (isMotorOn))
+                    ControlEnabled(tlpNikonSTOffset, Not (isMotorOn))
+                    ControlEnabled(tlpNikonType, Not (isMotorOn))
+                    ControlEnabled(btnNikonSet, Not (isMotorOn))
+                    ControlEnabled(chkInvertPolarity_Nikon, Not (isMotorOn))
             End Select
         End If
         ' For revision 3 and later this runs after the Select, so its result wins over any
         ' tpIncrement state set above.
         If (ModuleReadOnlyData.Revisions.EncoderFeedback >= 3) Then
-            ControlEnabled(tpIncrement, Not (bitControlWordUsedForEnable))
+            ControlEnabled(tpIncrement, Not (isMotorOn))
         End If
     End Sub
 
