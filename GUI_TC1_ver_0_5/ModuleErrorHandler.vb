@@ -425,8 +425,8 @@ Module ModuleErrorHandler
 
         ' 128 sets only bit 7, and the next write clears it again. The word is left at 0 after
         ' each call, so every ClearFault goes through a fresh 0-to-1 change on that bit.
-        agent.Write(CType(&H604000, ODList), 128, False)
-        agent.Write(CType(&H604000, ODList), 0, False)
+        agent.Write(ODList.CTW, 128, False)
+        agent.Write(ODList.CTW, 0, False)
 
     End Sub
 
@@ -464,7 +464,7 @@ Module ModuleErrorHandler
 
 
         Select Case idx
-            Case CType(&H603F00, ODList)
+            Case ODList.ErrorState
                 ' val arrives as Object and is compared to the enum without a cast, so Option
                 ' Strict must stay Off. A code of 0 is not reported here; the return to no fault
                 ' is raised from HeartBeatHandler.
@@ -481,7 +481,7 @@ Module ModuleErrorHandler
     Private Sub readTimer_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs)
 
         ' The value is not returned here; it comes back through agent_NewData.
-        agent.Read(CType(&H603F00, ODList))
+        agent.Read(ODList.ErrorState)
     End Sub
 
     Private Sub HeartBeatHandler(data As ModuleHeartBeat.HbData)
@@ -492,8 +492,8 @@ Module ModuleErrorHandler
             ' The writes of 0 below are sent only when the user option is on and their own status
             ' bit is set. They repeat on every heartbeat that still shows the fault.
             If My.Settings.chkFaultTurnMotorOff Then
-                If GetBit(data.STW, 17) Then agent.Write(CType(&H303000, ODList), 0, False)
-                If GetBit(data.STW, 8) Then agent.Write(CType(&H204000, ODList), 0, False)
+                If GetBit(data.STW, 17) Then agent.Write(ODList.pwm_control_disable, 0, False)
+                If GetBit(data.STW, 8) Then agent.Write(ODList.VM1_FSM, 0, False)
             End If
             ' Starting the timer here is what begins fault-code polling. The Elapsed handler is
             ' attached only while the link is up.
@@ -515,8 +515,8 @@ Module ModuleErrorHandler
     Private Async Sub initDate()
         ' This can throw if the returned value is negative or does not fit UInt32. The throw is
         ' left to the Async Sub.
-        Dim lowPart As UInt32 = CUInt(Await ModuleDataReader.GetValueAsync(CType(&H200001, ODList)))
-        Dim highPart As UInt32 = CUInt(Await ModuleDataReader.GetValueAsync(CType(&H200002, ODList)))
+        Dim lowPart As UInt32 = CUInt(Await ModuleDataReader.GetValueAsync(ODList.SystemTime1))
+        Dim highPart As UInt32 = CUInt(Await ModuleDataReader.GetValueAsync(ODList.SystemTime2))
         ' The two reads are joined as the high and low 32-bit halves of one millisecond count. For
         ' example, high 1 and low 1000 give 4294967296 + 1000 = 4294968296 ms. highPart is
         ' multiplied by a Long so the product is not limited to 32 bits.

@@ -43,11 +43,11 @@ Module ModuleWaveGen
     ''' Each field goes out as its own write, from &amp;H31C000 through &amp;H31C400.
     ''' </summary>
     Sub SetWaveParam(ByVal P As Wave_Param)
-        agent.Write(CType(&H31C000UI, ODList), P.WaveMux, False)
-        agent.Write(CType(&H31C100UI, ODList), P.WaveType, False)
-        agent.Write(CType(&H31C200UI, ODList), P.Amp, False)
-        agent.Write(CType(&H31C300UI, ODList), P.Offset, False)
-        agent.Write(CType(&H31C400UI, ODList), P.Freq, False)
+        agent.Write(ODList.WaveGen_Mux, P.WaveMux, False)
+        agent.Write(ODList.WaveGen_Type, P.WaveType, False)
+        agent.Write(ODList.WaveGen_Amp, P.Amp, False)
+        agent.Write(ODList.WaveGen_Offset, P.Offset, False)
+        agent.Write(ODList.WaveGen_Freq, P.Freq, False)
     End Sub
     
     ''' <summary>
@@ -55,22 +55,22 @@ Module ModuleWaveGen
     ''' values.
     ''' </summary>
     Sub SetFreq(ByVal Freq As Single)
-        agent.Write(CType(&H31C400UI, ODList), Freq, False)
+        agent.Write(ODList.WaveGen_Freq, Freq, False)
     End Sub
     
     Public Sub ResetWave()
-        agent.Write(CType(&H31C000UI, ODList), WaveMux.Wave2None, False)
-        agent.Write(CType(&H31C100UI, ODList), WaveType.Wave_Off, False)
-        agent.Write(CType(&H31C200UI, ODList), 0, False)
-        agent.Write(CType(&H31C300UI, ODList), 0, False)
-        agent.Write(CType(&H31C400UI, ODList), 0, False)
+        agent.Write(ODList.WaveGen_Mux, WaveMux.Wave2None, False)
+        agent.Write(ODList.WaveGen_Type, WaveType.Wave_Off, False)
+        agent.Write(ODList.WaveGen_Amp, 0, False)
+        agent.Write(ODList.WaveGen_Offset, 0, False)
+        agent.Write(ODList.WaveGen_Freq, 0, False)
     End Sub
     
     ''' <summary>
     ''' Writes zero to &amp;H604000 before the generator is reset.
     ''' </summary>
     Public Sub Cancel()
-        agent.Write(CType(&H604000UI, ODList), 0, False)
+        agent.Write(ODList.CTW, 0, False)
         ResetWave()
     End Sub
 End Module
