@@ -266,16 +266,7 @@ Module ModuleReadOnlyData
         End If
         ' Loading is complete once every requested key has a value. The non-zero check stops an
         ' empty dictionary from counting as complete.
-        If progress = dic.Count AndAlso progress <> 0 Then
-            RemoveHandler agent.NewData, AddressOf agent_NewData
-            RemoveHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
-            InitUnit()
-            checkReceive.Dispose()
-            checkReceive = Nothing
-            callbackObj.Invoke(Nothing)
-            ModuleCrossThreads.CloseWaiting(target)
-            target = Nothing
-        End If
+        If progress = dic.Count AndAlso progress <> 0 Then FinishRequest()
     End Sub
 
     Private Sub agent_ErrorMessage(ByVal index As ComLib.ODList, ByVal msg As String)
@@ -289,18 +280,24 @@ Module ModuleReadOnlyData
             Interlocked.Increment(progress)
         End If
         ' The callback runs once every key has either answered or failed.
-        If progress = dic.Count Then
-            RemoveHandler agent.NewData, AddressOf agent_NewData
-            RemoveHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
-            InitUnit()
-            If IsNothing(checkReceive) = False Then
-                checkReceive.Dispose()
-                checkReceive = Nothing
-            End If
-            callbackObj.Invoke(Nothing)
-            ModuleCrossThreads.CloseWaiting(target)
-            target = Nothing
+        If progress = dic.Count Then FinishRequest()
+    End Sub
+
+    ''' <summary>
+    ''' Ends a request once every key has answered or failed: the handlers and the timeout go, the
+    ''' units are set up, the callback runs and the waiting dialog closes.
+    ''' </summary>
+    Private Sub FinishRequest()
+        RemoveHandler agent.NewData, AddressOf agent_NewData
+        RemoveHandler agent.ErrorMessage, AddressOf agent_ErrorMessage
+        InitUnit()
+        If IsNothing(checkReceive) = False Then
+            checkReceive.Dispose()
+            checkReceive = Nothing
         End If
+        callbackObj.Invoke(Nothing)
+        ModuleCrossThreads.CloseWaiting(target)
+        target = Nothing
     End Sub
 
     Public Async Sub RequestData(ByVal parent As System.Windows.Forms.Form, ByVal [callback] As Threading.WaitCallback)
