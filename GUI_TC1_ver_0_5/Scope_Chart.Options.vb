@@ -71,14 +71,14 @@ Partial Public Class Scope_Chart
                 (YMaxGap = Double.NegativeInfinity AndAlso YMinGap = Double.PositiveInfinity) Then
 
                     ' Flat data cannot give a span. Values inside (-1, 1) get limits of ±1.
-                    ' Otherwise the limits are ±10% around the integer value, so a constant 50
-                    ' gives 55 and 45.
+                    ' Otherwise the limits are ±10% around the value, so a constant 50 gives 55
+                    ' and 45.
                     If YMaxGap = YMinGap Then
                         If (YMaxGap = 0 AndAlso YMinGap = 0) OrElse (YMaxGap < 1 AndAlso YMinGap > -1) Then
                             YMaxGap = 1
                             YMinGap = -1
                         Else
-                            Dim yTemp = CInt(YMaxGap)
+                            Dim yTemp = YMaxGap
                             YMaxGap = Math.Round(yTemp + Math.Abs(yTemp * 0.1), 1)
                             YMinGap = Math.Round(yTemp - Math.Abs(yTemp * 0.1), 1)
                         End If
@@ -493,10 +493,13 @@ Partial Public Class Scope_Chart
                         Continue For
                     End If
                     If (showData.Abs.Min) <= 0 Then
+                        ' A sorted copy gives the second smallest magnitude; the bins keep their
+                        ' frequencies.
+                        Dim sortedAbs As Double() = CType(showData.Abs.Clone, Double())
+                        Array.Sort(sortedAbs)
                         For idxAbs As Integer = 0 To showData.Abs.Count - 1
-                            Array.Sort(showData.Abs)
                             If showData.Abs(idxAbs) = 0 Then
-                                showData.Abs(idxAbs) = showData.Abs(1)
+                                showData.Abs(idxAbs) = sortedAbs(1)
                             End If
                         Next
                     End If

@@ -252,7 +252,9 @@ Public Class ScopeTests
 #Region "Analyse"
     ''' <summary>
     ''' The FFT view of a signal the test gives the plot, 1.5 at 125 Hz over an offset, sampled at
-    ''' 1000 Hz: its peak stands at 125 Hz with the signal's amplitude.
+    ''' 1000 Hz: its peak stands at 125 Hz with the signal's amplitude. A constant 1.4 lies inside
+    ''' the autoscaled Y range. A staircase holding each value twice has nothing at 500 Hz, and its
+    ''' spectrum still peaks at the lowest bin.
     ''' </summary>
     <Fact>
     Public Sub FftViewPeaksAtTheGivenSignalsFrequency()
@@ -263,6 +265,18 @@ Public Class ScopeTests
             Dim peak = Run(Function() chart.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First())
             Assert.Equal(125.0, peak.XValue, 6)
             Assert.Equal(1.5, peak.YValues(0), 3)
+
+            Dim flat = NewPlot(scope, IqRef)
+            Run(Sub() flat.PlotXY(New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1}, .Y = {Enumerable.Repeat(1.4, 4096).ToArray()}}))
+            Assert.True(WaitUntil(Function() Run(Function() flat.txtXMax.Text) = "4096"), "drawn")
+            Assert.InRange(1.4, CDbl(Run(Function() flat.txtYMin.Text)), CDbl(Run(Function() flat.txtYMax.Text)))
+
+            Dim stairs = NewPlot(scope, IqRef)
+            Run(Sub() stairs.PlotXY(New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1}, .Y = {Enumerable.Range(0, 4096).Select(Function(k) CDbl(k \ 2)).ToArray()}}))
+            Assert.True(WaitUntil(Function() Run(Function() stairs.txtXMax.Text) = "4096"), "stairs drawn")
+            Run(Sub() stairs.tsmiFFT.PerformClick())
+            Assert.True(WaitUntil(Function() Run(Function() stairs.chartDFT.Series(0).Points.Count) = 2048, 30), "stairs spectrum")
+            Assert.Equal(1000 / 4096, Run(Function() stairs.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First().XValue), 6)
         Finally
             CloseScope(scope)
         End Try
