@@ -129,9 +129,9 @@ Public Class Wizard
         If currentStep = -1 OrElse settingProcess.Count = 0 Then   '2nd type of click then go here insted of 3rd
             '因為不是使用步驟，而是通過按下按鈕實現，在這種情況下直接設置currentStep=MainControlActive
             Dim MainControlActive As String = Main.currentForm
-            ' Main.currentForm must equal a member name exactly; otherwise IndexOf returns -1 and
-            ' message(-1) throws.
-            Dim MainControlActiveInInteger As Integer = Array.IndexOf([Enum].GetNames(GetType(WizardList)), MainControlActive)
+            ' Main.currentForm is a form name: SettingMP, whose two steps are SettingMP_Current and
+            ' SettingMP_PowerStage, starts at the first.
+            Dim MainControlActiveInInteger As Integer = Array.FindIndex([Enum].GetNames(GetType(WizardList)), Function(member) member.Split("_"c)(0) = MainControlActive)
             txtMessage.Text = message(MainControlActiveInInteger)
             y = MainControlActiveInInteger
             currentStep = 0
@@ -386,14 +386,14 @@ Public Class Wizard
                     ' No error lifts the block on Next on any step.
                     ControlEnabled(btnNext, True)
 
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         If hl.Visible Then hl.Hide()
                     End If
 
                 Case ErrorCode_List.EC_402_MainsFrequencyTooSmall, _
                  ErrorCode_List.EC_402_MainsFrequencyTooGreat
 
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         If Not hl.Visible Then hl.Show(Main)
                         tlp = SettingMP.tlpFreqlevel
                         ctrl = tlp.GetControlFromPosition(0, 1)
@@ -405,7 +405,7 @@ Public Class Wizard
                 Case ErrorCode_List.EC_402_DCLinkUnderVoltage, _
                  ErrorCode_List.EC_402_DCLinkOverVoltage
 
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         If Not hl.Visible Then hl.Show(Main)
                         tlp = SettingMP.tlpAdvancedOption
                         ctrl = tlp.GetControlFromPosition(0, 1)
@@ -416,7 +416,7 @@ Public Class Wizard
                     End If
 
                 Case ErrorCode_List.EC_TALSALIA_ExcessTemperatureMotor
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         If Not hl.Visible Then hl.Show(Main)
                         tlp = SettingMP.tlpOTP
                         ctrl = tlp.GetControlFromPosition(0, 1)
@@ -431,20 +431,20 @@ Public Class Wizard
                 Case ErrorCode_List.EC_402_FeedbackSensorFault
                     ' A feedback fault blocks Next only on the feedback step; on the power-stage
                     ' step it is not a power-stage problem, so Next is freed there.
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingFeedback Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingFeedback Then
 
                         ControlEnabled(btnNext, False)
 
-                    ElseIf settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    ElseIf currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         ControlEnabled(btnNext, True)
                         If hl.Visible Then hl.Hide()
                     End If
                 ' Any code not listed above frees Next on the feedback and power-stage steps.
                 Case Else
 
-                    If settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingFeedback Then
+                    If currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingFeedback Then
                         ControlEnabled(btnNext, True)
-                    ElseIf settingProcess.Count > 0 AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
+                    ElseIf currentStep < settingProcess.Count AndAlso settingProcess(currentStep) = WizardList.SettingMP_PowerStage Then
                         ControlEnabled(btnNext, True)
                         If hl.Visible Then hl.Hide()
                     End If
