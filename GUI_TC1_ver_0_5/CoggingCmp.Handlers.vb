@@ -302,9 +302,7 @@ Partial Public Class CoggingCmp
         If agent.IsConnected = False Then Exit Sub
 
         Dim motorOn As Boolean = GetBit(data.STW, 2)
-        ' CInt rounds to the nearest integer, so a move 0.5 unit short can already count as
-        ' reaching the target.
-        Dim movedDistance As Integer = CInt((currentPos - startPos) * CntToUnit_P)
+        Dim movedDistance As Double = (currentPos - startPos) * CntToUnit_P
 
         ' timeCount = -1 means no test is running. Once the move reaches the target length, the
         ' test aborts if status bit 10 is set or the move passes the target by more than 0.1%.

@@ -96,7 +96,7 @@ Partial Public Class CoggingCmp
                                       startPos = Await GetValueAsync(ODList.PositionActualValue)
                                       RunPos(CInt(Round(moveCnt)), True)
                                       currentPos = startPos
-                                      targetPos = CInt(txtMoveLength.Text)
+                                      targetPos = CDbl(txtMoveLength.Text)
                                       timerMax = -1
                                       timeCount = 0
                                       Threading.Thread.Sleep(1000)

@@ -78,7 +78,7 @@ Partial Public Class CoggingCmp
     Dim vmCnt As Double = 0
     Dim accCnt As Double = 0
     Dim currentPos As Int32 = 0
-    Dim targetPos As Int32 = 0
+    Dim targetPos As Double = 0
     'v-Task based on Timer
     Private timerDone As Boolean = True
     Private timeCount As Int32 = -1

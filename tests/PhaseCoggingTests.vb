@@ -205,7 +205,7 @@ Public Class PhaseCoggingTests
         Assert.True(WaitUntil(Function() Run(Function() form.btnStart.Enabled), 60), "measured")
         ' The run ends once the move has arrived (target reached), on its last step.
         Assert.Equal(start + 4500, Drive(ODList.PositionActualValue))
-        Assert.Equal("4 / 4", Run(Function() form.pbMoveProgress.Text))
+        Assert.Equal("4 / 4.5", Run(Function() form.pbMoveProgress.Text))
 
         Run(Sub() form.tbcChart.SelectedIndex = 1)
         Dim top = Run(Function() form.dgvDFT.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CDbl(c.Value)).ToArray()).ToArray())
