@@ -147,10 +147,10 @@ Partial Public Class Script
                 Else
                     ComboBox_WaitPosMoreLess.SelectedIndex = 1
                 End If
+                ' The label only picks the jump target; the timeout box stays as set above.
                 If ScriptTP.arrayParam(Begin + 4) = "" Then
-                    ChkBox_WaitPosTimeOut.Checked = False
+                    Combo_WPJLab.SelectedIndex = -1
                 Else
-                    ChkBox_WaitPosTimeOut.Checked = True
                     Combo_WPJLab.SelectedIndex = Combo_WPJLab.FindString(ScriptTP.arrayParam(Begin + 4))
                 End If
                 TabControl1.SelectedIndex = 10

@@ -147,6 +147,12 @@ Public Class ScriptTests
         Run(Sub() form.tsbAddScript.PerformClick())
         PickFunction(form, "Node_MotorOff")
         Run(Sub() form.btnFunctionAdd.PerformClick())
+        PickFunction(form, "Node_WaitPosition")
+        Run(Sub()
+                form.TBox_WaitPosPosition.Text = "5"
+                form.TBox_WaitPosTimeOut.Text = "500"
+                form.btnFunctionAdd.PerformClick()
+            End Sub)
         Dim file = Path.Combine(Files, "edited.txt")
         ClickLater(AddressOf form.tsbExport.PerformClick)
         ChooseFile(file)
@@ -161,7 +167,10 @@ Public Class ScriptTests
         Run(Sub() form.TabControl_ScriptNumber.SelectedIndex = 0)
         Assert.Equal(edited.Concat({"5 Script_Exit"}), Steps(form))
         Run(Sub() form.TabControl_ScriptNumber.SelectedIndex = 1)
-        Assert.Equal({"1 MotorOff"}, Steps(form))
+        Assert.Equal({"1 MotorOff", "2 WaitPosition Pos=5 TOut=500 LEQ"}, Steps(form))
+        ' The position wait has a timeout and no jump label: its timeout shows ticked.
+        SelectStep(form, 1)
+        Assert.True(Run(Function() form.ChkBox_WaitPosTimeOut.Checked AndAlso form.TBox_WaitPosTimeOut.Text = "500"))
     End Sub
 
     ''' <summary>
