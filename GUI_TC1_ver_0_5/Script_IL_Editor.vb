@@ -173,6 +173,12 @@ Public Class Script_IL_Editor
             Exit Sub
         End If
 
+        ' A failed compile has deleted the byte file.
+        If Not My.Computer.FileSystem.FileExists(bytePath) Then
+            ShowWarning(Me, "File should compile first.", True, "Warning")
+            Exit Sub
+        End If
+
         ' Every tab is expected to hold a Script_UCProgArea as Controls(0).
         Dim theUC As Script_UCProgArea = TabC_Program.TabPages(TabC_Program.SelectedIndex).Controls(0)
         Dim bpNum As Integer = 0
@@ -436,7 +442,7 @@ Public Class Script_IL_Editor
         Dim fileoffset As UInt16 = BitConverter.ToUInt16(byte_Arr, byte_Arr.Length - 8)
         Dim filecnt As UInt16 = BitConverter.ToUInt16(byte_Arr, byte_Arr.Length - 6)
         Dim version As UInt16 = BitConverter.ToUInt16(byte_Arr, byte_Arr.Length - 2)
-        Dim bytecode As UInt16 = BitConverter.ToInt16(byte_Arr, byte_Arr.Length - 10)
+        Dim bytecode As UInt16 = BitConverter.ToUInt16(byte_Arr, byte_Arr.Length - 10)
 
         ' An offset or length of 0 or 0xFFFF means no stored source; the method returns without a
         ' message.
@@ -510,7 +516,7 @@ Public Class Script_IL_Editor
     End Sub
 
     Private Sub tsbDeleteScript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDeleteScript.Click
-        TabC_Program.TabPages.RemoveAt(TabC_Program.SelectedIndex)
+        If TabC_Program.SelectedIndex >= 0 Then TabC_Program.TabPages.RemoveAt(TabC_Program.SelectedIndex)
     End Sub
 
     Private Sub tsbNewScript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbNewScript.Click

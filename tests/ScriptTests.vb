@@ -271,5 +271,21 @@ Public Class ScriptTests
         Assert.True(WaitUntil(Function() VmState() = 3), "run")
         Run(Sub() form.tsbStop.PerformClick())
         Assert.True(WaitUntil(Function() VmState() = 0), "stop")
+
+        ' A program that fails to compile leaves nothing to send; Delete with no tab left does nothing.
+        Run(Sub()
+                loaded.tbCont.Text = "Nonsense 1"
+                form.tsbCompiler.PerformClick()
+            End Sub)
+        Assert.Contains("no byte code written", Run(Function() form.tbLogM.Text))
+        ClickLater(AddressOf form.tsbSaveToFLASH.PerformClick)
+        Assert.Equal("File should compile first.", Answer())
+        Run(Sub()
+                While form.TabC_Program.TabCount > 0
+                    form.tsbDeleteScript.PerformClick()
+                End While
+                form.tsbDeleteScript.PerformClick()
+                form.tsbAddScript.PerformClick()
+            End Sub)
     End Sub
 End Class
