@@ -101,18 +101,31 @@ Public Class ScopeTests
         Return IO.File.ReadAllLines(file)
     End Function
 
+    ''' <summary>Plots on chart the 4096 samples y, 1 ms apart, on CH1, once they are drawn.</summary>
+    Private Shared Sub PlotOnCh1(chart As Scope_Chart, y As Double())
+        Run(Sub() chart.PlotXY(New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1}, .Y = {y}}))
+        Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
+    End Sub
+
+    ''' <summary>Plots y with PlotOnCh1 and switches chart to the FFT view, once its spectrum is drawn.</summary>
+    Private Shared Sub FftOf(chart As Scope_Chart, y As Double())
+        PlotOnCh1(chart, y)
+        Run(Sub() chart.tsmiFFT.PerformClick())
+        Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+    End Sub
+
     ''' <summary>
     ''' Plots on chart 4096 samples at 1 ms of 0.5 + 1.5·sin(2π·125 Hz·t) on CH1 and switches it to the FFT
     ''' view, once its spectrum is drawn.
     ''' </summary>
     Friend Shared Sub FftOfGivenSine(chart As Scope_Chart)
-        Dim signal As New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1},
-            .Y = {Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray()}}
-        Run(Sub() chart.PlotXY(signal))
-        Assert.True(WaitUntil(Function() Run(Function() chart.txtXMax.Text) = "4096"), "drawn")
-        Run(Sub() chart.tsmiFFT.PerformClick())
-        Assert.True(WaitUntil(Function() Run(Function() chart.chartDFT.Series(0).Points.Count) = 2048, 30), "spectrum")
+        FftOf(chart, Enumerable.Range(0, 4096).Select(Function(k) 0.5 + 1.5 * Math.Sin(2 * Math.PI * 125 * k / 1000)).ToArray())
     End Sub
+
+    ''' <summary>The highest point of chart's spectrum.</summary>
+    Private Shared Function Peak(chart As Scope_Chart) As DataVisualization.Charting.DataPoint
+        Return Run(Function() chart.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First())
+    End Function
 
     ''' <summary>The stand-in's logger sample k of recorded channel c: a sine of amplitude c + 1, 64 samples a period.</summary>
     Private Shared Function Logged(c As Integer, k As Integer) As Single
@@ -262,21 +275,17 @@ Public Class ScopeTests
         Try
             Dim chart = NewPlot(scope, IqRef)
             FftOfGivenSine(chart)
-            Dim peak = Run(Function() chart.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First())
-            Assert.Equal(125.0, peak.XValue, 6)
-            Assert.Equal(1.5, peak.YValues(0), 3)
+            Dim sinePeak = Peak(chart)
+            Assert.Equal(125.0, sinePeak.XValue, 6)
+            Assert.Equal(1.5, sinePeak.YValues(0), 3)
 
             Dim flat = NewPlot(scope, IqRef)
-            Run(Sub() flat.PlotXY(New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1}, .Y = {Enumerable.Repeat(1.4, 4096).ToArray()}}))
-            Assert.True(WaitUntil(Function() Run(Function() flat.txtXMax.Text) = "4096"), "drawn")
+            PlotOnCh1(flat, Enumerable.Repeat(1.4, 4096).ToArray())
             Assert.InRange(1.4, CDbl(Run(Function() flat.txtYMin.Text)), CDbl(Run(Function() flat.txtYMax.Text)))
 
             Dim stairs = NewPlot(scope, IqRef)
-            Run(Sub() stairs.PlotXY(New Scope_Chart.ChartData_Type With {.X = Enumerable.Repeat(1.0F, 4096).ToArray(), .Ch = {Scope_Chart.Ch_List.Ch1}, .Y = {Enumerable.Range(0, 4096).Select(Function(k) CDbl(k \ 2)).ToArray()}}))
-            Assert.True(WaitUntil(Function() Run(Function() stairs.txtXMax.Text) = "4096"), "stairs drawn")
-            Run(Sub() stairs.tsmiFFT.PerformClick())
-            Assert.True(WaitUntil(Function() Run(Function() stairs.chartDFT.Series(0).Points.Count) = 2048, 30), "stairs spectrum")
-            Assert.Equal(1000 / 4096, Run(Function() stairs.chartDFT.Series(0).Points.OrderByDescending(Function(p) p.YValues(0)).First().XValue), 6)
+            FftOf(stairs, Enumerable.Range(0, 4096).Select(Function(k) CDbl(k \ 2)).ToArray())
+            Assert.Equal(1000 / 4096, Peak(stairs).XValue, 6)
         Finally
             CloseScope(scope)
         End Try
